@@ -1,0 +1,739 @@
+Imports DevExpress.XtraTreeList.Nodes
+Imports System.IO
+Imports System.Text
+
+Imports Interfaces
+Imports System.CodeDom.Compiler
+
+Imports DevExpress.XtraBars
+Imports System.Math
+
+Partial Public NotInheritable Class DownloadControl
+    Inherits System.Windows.Forms.UserControl
+    Implements Interfaces.IHost
+
+    Private _scriptSource As String
+
+
+#Region " Events "
+    ''' <summary>
+    ''' Safe to call from any thread, because a worker-thread call is re-sent through Invoke to the
+    ''' UI thread. Only the first node whose Tag equals key has its column 0 set. An unknown key
+    ''' changes nothing.
+    ''' </summary>
+    Public Sub SetNodeValue(ByVal key As String, ByVal value As String)
+        If (Me.InvokeRequired) Then
+            Dim callback As New SetValueDelegate(AddressOf SetNodeValue)
+            Me.Invoke(callback, New Object() {key, value})
+        Else
+            For index As Integer = 0 To TreeListControl1.Nodes.Count - 1
+                If (TreeListControl1.Nodes.Item(index).Tag = key) Then
+                    TreeListControl1.Nodes.Item(index).Item(0) = value
+                    Exit For
+                End If
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Each call starts at most one download and at most one conversion. Otherwise it only
+    ''' refreshes counts and node text. VideoConfig.IsLoaded is checked before every phase because
+    ''' AddEntry sets it while it grows RecordList. Any Exit Sub still reaches the Finally block
+    ''' that clears _isBusy.
+    ''' </summary>
+    Private Sub ProcessQueue(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+
+            System.Windows.Forms.Application.DoEvents()
+
+            If _isBusy Then Exit Sub
+            If VideoConfig.IsLoaded Then Exit Sub
+            _isBusy = True
+' Deleting a node shifts the indexes of the nodes after it, so the scan restarts from the top
+' after each removal. Setting KeepVideo to True excludes that record from the next pass, so the
+' restarts always end.
+lnkdelete:
+            Dim node As TreeListNode
+
+            If VideoConfig.IsLoaded Then
+                Exit Sub
+            End If
+
+            For index As Integer = 0 To Utilities.RecordList.Length - 1
+                If VideoConfig.IsLoaded Then
+                    Exit Sub
+                End If
+                ' MarkSelected sets UseCustomPath on a record, and this step then removes that
+                ' record's node from the list.
+                If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).UseCustomPath = True And Utilities.RecordList(index).KeepVideo = False)) Then
+
+                    For nodeIndex As Integer = 0 To TreeListControl1.Nodes.Count - 1
+                        If (Utilities.RecordList(index).Codec = TreeListControl1.Nodes.Item(nodeIndex).Tag) Then
+                            node = TreeListControl1.Nodes.Item(nodeIndex)
+                            TreeListControl1.DeleteNode(node)
+                            Utilities.RecordList(index).KeepVideo = True
+                            GoTo lnkdelete
+                        End If
+                    Next
+
+                End If
+            Next
+
+            If VideoConfig.IsLoaded Then
+                Exit Sub
+            End If
+
+            Dim queuedCount As Integer = 0
+
+            For index As Integer = 0 To Utilities.RecordList.Length - 1
+                If VideoConfig.IsLoaded Then
+                    Exit Sub
+                End If
+                ' RetryCount 1 is set just before BeginConversion, so this counts conversions that
+                ' have begun and are not yet cleared.
+                If ((Not Utilities.RecordList(index) Is Nothing) AndAlso Utilities.RecordList(index).KeepVideo = False AndAlso Utilities.RecordList(index).RetryCount = 1) Then
+                    queuedCount += 1
+                End If
+            Next
+
+
+            ' When more than one conversion is allowed or running, VideoConfig.IsEnabled is forced
+            ' off and its checkbox is locked. The checkbox is unlocked only when both counts are
+            ' at most 1, and then it shows the stored value unchanged.
+            If Utilities.StartIndex > 1 Then
+                ProjectInstances.MainForm.IsEnabledLabel.Enabled = False
+                ProjectInstances.MainForm.IsEnabledCheckBox.Enabled = False
+                VideoConfig.IsEnabled = False
+                ProjectInstances.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+            Else
+                If queuedCount > 1 Then
+                    ProjectInstances.MainForm.IsEnabledLabel.Enabled = False
+                    ProjectInstances.MainForm.IsEnabledCheckBox.Enabled = False
+                    VideoConfig.IsEnabled = False
+                    ProjectInstances.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                Else
+                    ProjectInstances.MainForm.IsEnabledLabel.Enabled = True
+                    ProjectInstances.MainForm.IsEnabledCheckBox.Enabled = True
+                    ProjectInstances.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                End If
+            End If
+
+            If VideoConfig.IsLoaded Then
+                Exit Sub
+            End If
+
+            Dim runningCount As Integer = 0
+            Dim remainingCount As Integer = 0
+
+
+            For index As Integer = 0 To Utilities.RecordList.Length - 1
+                If VideoConfig.IsLoaded Then
+                    Exit Sub
+                End If
+                If (Not Utilities.RecordList(index) Is Nothing) Then
+                    ' TrimEnd 1 with Overwrite False counts toward the parallel limit in
+                    ' Utilities.RetryCount.
+                    If Utilities.RecordList(index).TrimEnd = 1 And Utilities.RecordList(index).Overwrite = False Then
+                        runningCount += 1
+                    End If
+                    If Utilities.RecordList(index).KeepVideo = False Then
+                        remainingCount += 1
+                    End If
+                End If
+            Next
+
+            If VideoConfig.IsLoaded Then
+                Exit Sub
+            End If
+
+            ProjectInstances.MainForm.StatusPanel.SummaryItem.Caption = StringDecryptor.LookupString(326089781) & remainingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue079 & StringDecryptor.LookupString(326091072) & runningCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue080 & StringDecryptor.LookupString(326091072) & queuedCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue081 & StringDecryptor.LookupString(326089773)
+
+
+            ' Only the first record that is waiting (TrimEnd 0 and not Overwrite) and is not
+            ' ShowLog gets started. Further downloads start on later calls while the running count
+            ' stays below the limit.
+            If (runningCount < Utilities.RetryCount) Then
+                For index As Integer = 0 To Utilities.RecordList.Length - 1
+                    If VideoConfig.IsLoaded Then
+                        Exit Sub
+                    End If
+                    If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).TrimEnd = 0 And Utilities.RecordList(index).Overwrite = False)) Then
+                        If Utilities.RecordList(index).ShowLog = True Then
+                            Continue For
+                        Else
+                            Utilities.RecordList(index).Start()
+                            Exit For
+                        End If
+                    End If
+                Next
+            End If
+
+            If VideoConfig.IsLoaded Then
+                Exit Sub
+            End If
+
+            Dim durationInSecs As Long = 0
+            Dim readedBytes As Long = 0
+            Dim fileLength As Long = 0
+            Dim fileSize As Long = 0
+            Dim rowIndex As Integer = 0
+
+            For index As Integer = 0 To Utilities.RecordList.Length - 1
+                If VideoConfig.IsLoaded Then
+                    Exit Sub
+                End If
+                If (Not Utilities.RecordList(index) Is Nothing) Then
+                    ' AutoStart records are skipped. AddEntry sets AutoStart to False once a
+                    ' record and its node exist.
+                    If Utilities.RecordList(index).AutoStart Then Continue For
+                    If Utilities.RecordList(index).KeepVideo = False Then
+                        durationInSecs = 0
+                        readedBytes = 0
+                        fileLength = 0
+                        fileSize = 0
+                        rowIndex = 0
+
+                        For nodeIndex As Integer = 0 To TreeListControl1.Nodes.Count - 1
+                            If VideoConfig.IsLoaded Then
+                                Exit Sub
+                            End If
+
+                            If (Utilities.RecordList(index).Codec = TreeListControl1.Nodes.Item(nodeIndex).Tag) Then
+                                ' UpdateStatus sets TrimEnd 2 when a download ends with error code
+                                ' 0.
+                                If (Utilities.RecordList(index).TrimEnd = 2) Then
+                                    If (Utilities.RecordList(index).RetryCount = 2) Then
+                                        ' When IsLoaded is set, the size check below uses the
+                                        ' converter's output file rather than the downloaded file.
+                                        If Utilities.RecordList(index).IsLoaded Then
+                                            Utilities.RecordList(index).Extension = Utilities.RecordList(index).Converter.OutputFile
+                                        End If
+
+                                        fileSize = 0
+                                        Dim infoReader As FileInfo
+                                        ' A missing file is given 1024 bytes, exactly the
+                                        ' threshold, so it takes the success branch rather than
+                                        ' the delete branch.
+                                        If File.Exists(Utilities.RecordList(index).Extension) Then
+                                            infoReader = New FileInfo(Utilities.RecordList(index).Extension)
+                                            fileSize = infoReader.Length
+                                        Else
+                                            fileSize = 1024
+                                        End If
+                                        ' Outputs under 1024 bytes are deleted and reported with a
+                                        ' message that depends on IsLoaded. The final TrimEnd (11
+                                        ' here, 10 on success) is no longer 2, so this record is
+                                        ' not examined again.
+                                        If (fileSize < 1024) Then
+                                            Utilities.RecordList(index).TrimEnd = 6
+                                            File.Delete(Utilities.RecordList(index).Extension)
+                                            Dim message As String
+                                            If (Utilities.RecordList(index).IsLoaded = False) Then
+                                                message = IniSettings.ConfigValue064
+                                            Else
+                                                message = IniSettings.ConfigValue088
+                                            End If
+                                            UpdateTreeNode(Utilities.RecordList(index).Codec, 4, message, StringDecryptor.LookupString(326089765), 0, _blueColor, String.Empty, Utilities.RecordList(index).FileName)
+                                            Utilities.RecordList(index).TrimEnd = 11
+                                        Else
+                                            UpdateTreeNode(Utilities.RecordList(index).Codec, 2, IniSettings.ConfigValue062, StringDecryptor.LookupString(326089765), 100, _greenColor, String.Empty, Utilities.RecordList(index).FileName)
+                                            Utilities.RecordList(index).TrimEnd = 10
+                                            NotifyCompleted()
+                                        End If
+                                    ElseIf (Utilities.RecordList(index).RetryCount = 1) Then
+                                        UpdateTreeNode(Utilities.RecordList(index).Codec, 1, IniSettings.ConfigValue063 + StringDecryptor.LookupString(326102360) + CStr(Utilities.RecordList(index).Volume) + StringDecryptor.LookupString(326089809), Utilities.RecordList(index).Priority.ToString + StringDecryptor.LookupString(326089804), CType(Utilities.RecordList(index).Priority.ToString, Long), _greenColor, Utilities.FormatDuration(Utilities.RecordList(index).Height), Utilities.RecordList(index).FileName)
+                                    Else
+                                        UpdateTreeNode(Utilities.RecordList(index).Codec, 3, IniSettings.ConfigValue065, String.Empty, 0, _blueColor, String.Empty, String.Empty)
+                                    End If
+
+                                    ' A conversion is begun only while begun conversions stay
+                                    ' below Utilities.StartIndex and the links dialog is hidden.
+                                    ' Returning right away keeps it to one per call, and the
+                                    ' counts are rebuilt on the next call.
+                                    If (queuedCount < Utilities.StartIndex) Then
+                                        If (Utilities.RecordList(index).RetryCount = 0 And ProjectInstances.MainForm.LinksDialog.Visible = False) Then
+                                            Utilities.RecordList(index).RetryCount = 1
+                                            Utilities.RecordList(index).BeginConversion()
+                                            Exit Sub
+                                        End If
+                                    End If
+                                    ' Verbose asks for a one-time rename to Notes. Clearing the
+                                    ' flag keeps File.Move from running again on the next call.
+                                    If Utilities.RecordList(index).Verbose Then
+                                        File.Move(Utilities.RecordList(index).Extension, Utilities.RecordList(index).Notes)
+                                        Utilities.RecordList(index).Extension = Utilities.RecordList(index).Notes
+                                        Utilities.RecordList(index).Verbose = False
+                                    End If
+                                ElseIf (Utilities.RecordList(index).TrimEnd = 6) Then
+                                    Utilities.RecordList(index).Quality = IniSettings.ConfigValue066
+                                    Utilities.RecordList(index).Overwrite = True
+                                    Utilities.RecordList(index).TrimEnd = 6
+                                    UpdateTreeNode(CStr(nodeIndex), 4, Utilities.RecordList(index).Quality, 0 & "", 0, _blueColor, String.Empty, String.Empty)
+                                End If
+                            End If
+                        Next
+                    End If
+                End If
+            Next
+        Catch ex As Exception
+        Finally
+            ' Errors in any phase are swallowed, and the flag is released so the next tick can run
+            ' again.
+            _isBusy = False
+        End Try
+    End Sub
+
+#End Region
+#Region " Functions "
+    ''' <summary>
+    ''' Non-positive inputs return a fixed text instead of dividing by zero. For example, total
+    ''' 3,000,000 and done 1,000,000 gives 33.33 followed by the suffix.
+    ''' </summary>
+    Private Function FormatPercent(ByVal total As Long, ByVal done As Long) As String
+        If (total <= 0 Or done <= 0) Then
+            Return StringDecryptor.LookupString(326089797)
+        End If
+        Dim percent As Double = done
+        percent /= total
+        percent *= 100
+        percent = Math.Round(percent, 2)
+        Return percent.ToString + StringDecryptor.LookupString(326089804)
+    End Function
+    ''' <summary>
+    ''' Rounds to a whole percent with Math.Round's default to-even rule, so 12.5 becomes 12 and
+    ''' 13.5 becomes 14. A non-positive total or done returns 0.
+    ''' </summary>
+    Private Function ComputePercent(ByVal total As Long, ByVal done As Long) As Long
+        If (total <= 0 Or done <= 0) Then
+            Return 0
+        End If
+        Dim percent As Double = done
+        percent /= total
+        percent *= 100
+        percent = Math.Round(percent, 0)
+        Return CLng(percent.ToString)
+    End Function
+    Private Function FormatCount(ByVal value As Long) As String
+        Dim result As String = value.ToString + StringDecryptor.LookupString(326089855)
+        Return result
+    End Function
+    ''' <summary>
+    ''' Bytes to mebibytes at one decimal. For example, 1,572,864 bytes gives 1.5 followed by the
+    ''' suffix.
+    ''' </summary>
+    Private Function FormatMegabytes(ByVal value As Long) As String
+        Dim result As String
+        Dim megabytes As Double = value
+        megabytes = megabytes / 1024 / 1024
+        megabytes = Math.Round(megabytes, 1)
+        result = megabytes.ToString + StringDecryptor.LookupString(326089835)
+        Return result
+    End Function
+    ''' <summary>
+    ''' Clipboard text is copied into TextBox1 only when its first 4 or first 3 characters,
+    ''' lowercased, equal the expected prefixes. Any clipboard error jumps to the handler and is
+    ''' ignored.
+    ''' </summary>
+    Private Sub PasteUrl(ByVal sender As Object, ByVal e As System.EventArgs)
+        On Error GoTo ErrorHandler
+        Dim _clipboardData As IDataObject = System.Windows.Forms.Clipboard.GetDataObject()
+        Dim data As IDataObject = _clipboardData
+        If data.GetDataPresent(DataFormats.Text) Then
+            Dim text As String = CStr(data.GetData(DataFormats.Text))
+            If LCase(Mid(text, 1, 4)) = StringDecryptor.LookupString(326089829) Or LCase(Mid(text, 1, 3)) = StringDecryptor.LookupString(326090128) Then
+                TextBox1.Text = text
+            End If
+
+        End If
+        data = Nothing
+ErrorHandler:
+    End Sub
+    ''' <summary>
+    ''' On Error Resume Next lets a failing Dispose or Cancel skip that item and go on with the
+    ''' rest.
+    ''' </summary>
+    Public Sub ClearAll()
+        On Error Resume Next
+        For i As Integer = 0 To Me._downloadItems.Length - 1
+            If (Not Me._downloadItems(i) Is Nothing) Then
+                Me._downloadItems(i).Dispose()
+                Me._downloadItems(i) = Nothing
+            End If
+        Next
+        ' Both arrays are reset to one empty slot, not zero length. AddEntry depends on RecordList
+        ' always ending in an empty slot.
+        Me._downloadItems = New DownloadItem(0) {}
+
+        For idx As Integer = 0 To Utilities.RecordList.Length - 1
+            If (Not Utilities.RecordList(idx) Is Nothing) Then
+                Utilities.RecordList(idx).Cancel()
+            End If
+        Next
+
+        Utilities.RecordList = New ConversionSettings(0) {}
+        TreeListControl1.Nodes.Clear()
+
+        VideoConfig.History.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Runs on _scanThread. Controls are disabled for the whole scan and re-enabled in Finally,
+    ''' also after the early exit.
+    ''' </summary>
+    Private Sub ScanUrls()
+        Try
+            SetControlsEnabled(False)
+            For i As Integer = 0 To Utilities.PrimaryTokens.Length - 1
+                If Utilities.IsInitialized = False Then
+                    ' When Utilities.IsInitialized is False, a message is shown at the 21st link
+                    ' and the scan stops, so at most 20 links are added.
+                    If i = 20 Then
+                        MsgBox(IniSettings.ConfigValue077, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, StringDecryptor.LookupString(326103356))
+                        Exit Sub
+                    End If
+                End If
+                ' For the matched tokens, the page returned by DownloadPage is discarded. Only one
+                ' branch rewrites the token itself, by adding a prefix to its lowercased form
+                ' before it is added.
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326090122))) > 0 Then
+                    Utilities.DownloadPage(StringDecryptor.LookupString(326090169))
+                End If
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326090185))) > 0 Then
+                    Utilities.DownloadPage(StringDecryptor.LookupString(326090234))
+                End If
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326089997))) > 0 Then
+                    Utilities.DownloadPage(StringDecryptor.LookupString(326090032))
+                End If
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326090053))) > 0 Then
+                    Utilities.DownloadPage(StringDecryptor.LookupString(326090098))
+                End If
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326089393))) > 0 Then
+                    Utilities.DownloadPage(StringDecryptor.LookupString(326089391))
+                End If
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326089461))) > 0 Then
+                    Utilities.PrimaryTokens(i) = StringDecryptor.LookupString(326089240) & Utilities.PrimaryTokens(i).ToLower
+                End If
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326089256))) > 0 Then
+                    Utilities.DownloadPage(StringDecryptor.LookupString(326089306))
+                End If
+                If InStr(LCase(Utilities.PrimaryTokens(i).ToLower), LCase(StringDecryptor.LookupString(326089317))) > 0 Then
+                    Utilities.DownloadPage(StringDecryptor.LookupString(326089621))
+                End If
+                AddDownloadItem(Utilities.PrimaryTokens(i), Utilities.PrimaryTokens(i), False)
+            Next
+        Catch ex As Exception
+
+        Finally
+            SetControlsEnabled(True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' These IHost members are handed to the compiled script through _script.Initialize(Me).
+    ''' </summary>
+    Public Sub hostShowMessage(ByVal message As String) Implements IHost.ShowMessage
+        MessageBox.Show(message)
+    End Sub
+    Public Function hostHTMLdecoder(ByVal text As String) As String Implements IHost.HTMLdecoder
+        Return Utilities.ReplaceEncodedTokens(text)
+    End Function
+    Public Function hostreplaceWrongCharacters(ByVal text As String) As String Implements IHost.replaceWrongCharacters
+        Return Utilities.StripReservedCharacters(text)
+    End Function
+    Public Function hostHTMLtoString(ByRef text As String) As String Implements IHost.HTMLtoString
+        Return FieldExtractor.HtmlToText(text)
+    End Function
+    ''' <summary>
+    ''' The arguments are passed ByRef so that changes FieldExtractor makes to position and found
+    ''' reach the script.
+    ''' </summary>
+    Public Function hoststrExtractString(ByRef source As String, ByRef beginMarker As String, ByRef endMarker As String, Optional ByRef position As Short = Nothing, Optional ByRef found As Boolean = Nothing) As String Implements IHost.strExtractString
+        Return FieldExtractor.ExtractString(source, beginMarker, endMarker, position, found)
+    End Function
+    Public Function hostGetWebDataSource(ByVal url As String) As String Implements IHost.GetWebDataSource
+        Return Utilities.DownloadPage(url)
+    End Function
+
+#End Region
+    ''' <summary>
+    ''' The script file name is the site name plus a fixed suffix, tried in the first folder and
+    ''' then the second. scriptPath is left at the last path tried even when False is returned. An
+    ''' empty or excluded site name returns False.
+    ''' </summary>
+    Private Function FindScriptFile(ByVal url As String, ByRef scriptPath As String) As Boolean
+        Dim siteName As String = ExtractSiteName(url)
+        If siteName.ToLower = StringDecryptor.LookupString(326089694) Then
+            Return False
+        End If
+        If siteName.Length > 0 Then
+            Dim found As Boolean = False
+            siteName = siteName + StringDecryptor.LookupString(326104938)
+
+            scriptPath = StringDecryptor.LookupString(326089678) + siteName
+            found = File.Exists(scriptPath)
+
+            If found = False Then
+                scriptPath = StringDecryptor.LookupString(326089725) + siteName
+                found = File.Exists(scriptPath)
+
+            End If
+            Return found
+        Else
+            Return False
+        End If
+    End Function
+    ''' <summary>
+    ''' Compiles the site script and keeps it in _script. Returns False on compile errors, after
+    ''' listing each one with its line number, and on any exception.
+    ''' </summary>
+    Private Function CompileScript(ByVal fileName As String) As Boolean
+        Try
+            Dim fileStream As System.IO.FileStream = New FileStream(fileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+
+            Dim inputStream As System.IO.Stream = fileStream
+            Dim buffer(Convert.ToInt32(inputStream.Length) - 1) As Byte
+
+            inputStream.Read(buffer, 0, Convert.ToInt32(inputStream.Length))
+
+            ' ASCII decoding turns every byte above 127 into '?', so scripts must be plain ASCII.
+            _scriptSource = Encoding.ASCII.GetString(buffer)
+            fileStream.Close()
+
+
+            Dim folder As String = Path.GetDirectoryName(Application.ExecutablePath)
+            ' Adds the separator only when it is missing, so the folder name appended next is
+            ' never doubled or glued on.
+            If folder.EndsWith(StringDecryptor.LookupString(326098344)) = False Then folder = folder & StringDecryptor.LookupString(326098344)
+            folder = folder + StringDecryptor.LookupString(326089696)
+
+            Dim results As CompilerResults = ScriptLoader.Compile(_scriptSource, folder, ScriptLoader.LoadOptions.Default)
+            If results.Errors.Count = 0 Then
+                _script = CType(ScriptLoader.CreateInstance(results.CompiledAssembly, StringDecryptor.LookupString(326089493)), Interfaces.IScript)
+                _script.Initialize(Me)
+
+                Return True
+
+            Else
+                Dim errorText As String = String.Empty
+                For Each compileError As CompilerError In results.Errors
+                    errorText = errorText & compileError.ErrorText & StringDecryptor.LookupString(326089475) & compileError.Line.ToString & StringDecryptor.LookupString(326089532)
+                Next
+
+                MessageBox.Show(IniSettings.ConfigValue067 + StringDecryptor.LookupString(326102360) + results.Errors.Count.ToString() + StringDecryptor.LookupString(326089524) + errorText, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
+            End If
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Applies the quality preset for the selected mode, then overrides VideoConfig only from keys
+    ''' that hold text in that mode's section. Empty keys keep the current values.
+    ''' </summary>
+    Public Sub SaveSettings2()
+        If (ProjectInstances.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326103375)) Then
+            ProjectInstances.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326089509)
+        End If
+        VideoConfig.CurrentMode = ProjectInstances.MainForm.ModeComboBox.Text
+
+        Select Case VideoConfig.CurrentMode.ToUpper
+            Case StringDecryptor.LookupString(326091373)
+                VideoConfig.UseLowQuality()
+            Case StringDecryptor.LookupString(326091367)
+                VideoConfig.UseMediumQuality()
+            Case StringDecryptor.LookupString(326091665)
+                VideoConfig.UseHighQuality()
+        End Select
+
+        Dim ss_pubkey As String = _
+         StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089567), String.Empty)
+        Dim ss_abr As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089536), String.Empty)
+        Dim ss_acodec As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089584), String.Empty)
+        Dim ss_ext As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089570), String.Empty)
+        Dim ss_aBitrate As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326088849), String.Empty)
+        Dim ss_abr_show As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
+        Dim ss_vcodec_show As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
+        Dim ss_ext_show As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
+        Dim ss_vcodec As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
+
+        If ss_pubkey <> String.Empty Then
+            VideoConfig.Title = ss_pubkey
+        End If
+        If ss_abr_show <> String.Empty Then
+            VideoConfig.Format = ss_abr_show
+        End If
+        If ss_abr <> String.Empty Then
+            VideoConfig.OutputPath = ss_abr
+        End If
+        If ss_acodec <> String.Empty Then
+            VideoConfig.Source = ss_acodec
+        End If
+        If ss_ext <> String.Empty Then
+            VideoConfig.Destination = ss_ext
+        End If
+        If ss_vcodec_show <> String.Empty Then
+            VideoConfig.Container = ss_vcodec_show
+        End If
+        If ss_ext_show <> String.Empty Then
+            VideoConfig.Quality = ss_ext_show
+        End If
+        If ss_aBitrate <> String.Empty Then
+            ' Val reads only the leading number, so non-numeric text stores 0.
+            VideoConfig.MaxWidth = Val(ss_aBitrate)
+        End If
+        If ss_vcodec <> String.Empty Then
+            VideoConfig.BitRate = Val(ss_vcodec)
+        End If
+        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090431), ProjectInstances.MainForm.ModeComboBox.Text)
+
+    End Sub
+    ''' <summary>
+    ''' ShowDialog blocks until the links dialog closes, and that dialog fills
+    ''' Utilities.PrimaryTokens. Scanning then runs on a separate thread so the UI stays responsive.
+    ''' </summary>
+    Public Sub StartScan()
+        _downloadRequested = False
+        ProjectInstances.MainForm.LinksDialog.ShowDialog()
+        If (Utilities.PrimaryTokens Is Nothing) Then Exit Sub
+        If Utilities.PrimaryTokens.Length > 0 Then
+            If Utilities.IsInitialized = False Then
+                Utilities.PrimaryTokens = FilterLinks(Utilities.PrimaryTokens)
+
+                ' _pendingCount is reported once and then reset to 0.
+                If _pendingCount > 0 Then
+                    MsgBox(_pendingCount.ToString() & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue076 & StringDecryptor.LookupString(326089475) & Utilities.StatusMessage & StringDecryptor.LookupString(326088836) & IniSettings.ConfigValue089, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, StringDecryptor.LookupString(326103356))
+                    _pendingCount = 0
+                End If
+            End If
+            _scanThread = New System.Threading.Thread(AddressOf ScanUrls)
+            _scanThread.Name = StringDecryptor.LookupString(326088885)
+            _scanThread.Start()
+        End If
+    End Sub
+    ''' <summary>
+    ''' kind 1 adds a queue record and its node. Any other kind only records the URL in
+    ''' SecondaryTokens.
+    ''' </summary>
+    Private Sub AddEntry(ByVal kind As Integer, ByVal url As String, ByVal title As String, ByVal pageUrl As String)
+        ' Waits until any other AddEntry has finished. Setting IsLoaded then makes ProcessQueue
+        ' exit while RecordList is resized.
+        While VideoConfig.IsLoaded
+            System.Threading.Thread.Sleep(50)
+        End While
+
+        If kind = 1 Then
+            VideoConfig.IsLoaded = True
+            Dim lastIndex As Long = Utilities.RecordList.Length - 1
+
+            Utilities.NormalizeDataFolder()
+
+
+            Dim item As New ConversionSettings
+
+
+            Dim foldername As String = StringDecryptor.LookupString(326088921)
+            title = Utilities.FilterCharacters(title, foldername)
+
+            ' The title is cut to 255 characters before trimming, and a title that ends up empty
+            ' gets a default name.
+            If title.Length > 255 Then
+                title = title.Substring(0, 255)
+            End If
+            title = title.Trim()
+            If title.Length = 0 Then
+                title = StringDecryptor.LookupString(326088712)
+            End If
+
+            item.Initialize(pageUrl, title, Utilities.DataFolder + title + StringDecryptor.LookupString(326102144), url, False)
+
+            ' The new record fills the old last slot, and ReDim adds one more empty slot, so
+            ' RecordList always ends in an empty slot.
+            ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
+            Utilities.RecordList(lastIndex) = item
+            Utilities.RecordList(lastIndex).AutoStart = False
+            AddTreeNode(url, title, pageUrl, Utilities.RecordList(lastIndex))
+        Else
+            Dim newIndex As Long = Utilities.SecondaryTokens.Length
+            ReDim Preserve Utilities.SecondaryTokens(newIndex)
+            Utilities.SecondaryTokens(newIndex) = url
+            If _downloadRequested = True Then
+                MsgBox(IniSettings.ConfigValue070 + StringDecryptor.LookupString(326102360) + url)
+            End If
+
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' Error code 0 marks the record TrimEnd 2 so ProcessQueue checks its output. Any other code
+    ''' marks it failed (TrimEnd 6) and shows the status text for that code.
+    ''' </summary>
+    Private Sub UpdateStatus(ByVal key As String, ByVal status As String, ByVal errorCode As Integer)
+        While VideoConfig.IsLoaded
+            System.Threading.Thread.Sleep(50)
+        End While
+
+        If errorCode = 0 Then
+            Dim index As Integer
+            For index = 0 To Utilities.RecordList.Length - 1
+                If (Not Utilities.RecordList(index) Is Nothing AndAlso Utilities.RecordList(index).Codec = key) Then
+                    Utilities.RecordList(index).TrimEnd = 2
+                    Exit For
+                End If
+            Next
+        Else
+            Dim index As Integer
+            For index = 0 To Utilities.RecordList.Length - 1
+                If (Not Utilities.RecordList(index) Is Nothing AndAlso Utilities.RecordList(index).Codec = key) Then
+                    Utilities.RecordList(index).TrimEnd = 6
+                    Exit For
+                End If
+            Next
+            UpdateTreeNode(key, 4, Utilities.GetStatusText(errorCode), StringDecryptor.LookupString(326089797), Utilities.RecordList(index).Size, _blueColor, String.Empty, String.Empty)
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Byte counts are stored on the first record with this key. The node is updated only when the
+    ''' total exceeds 1000 bytes, so unknown or tiny sizes leave its text as it was.
+    ''' </summary>
+    Private Sub SetProgress(ByVal key As String, ByVal status As String, ByVal message As String, ByVal totalBytes As Double, ByVal receivedBytes As Double, ByVal sizeValue As Integer, ByVal speed As Double, ByVal elapsed As Integer, ByVal remaining As Integer)
+        For idx As Integer = 0 To Utilities.RecordList.Length - 1
+            If (Not Utilities.RecordList(idx) Is Nothing) AndAlso Utilities.RecordList(idx).Codec = key Then
+                Utilities.RecordList(idx).TrimStart = totalBytes
+                Utilities.RecordList(idx).Channels = receivedBytes
+                Utilities.RecordList(idx).Size = sizeValue
+                Exit For
+            End If
+        Next
+
+
+        If (totalBytes > 1000) Then
+            UpdateTreeNode(key, 0, FormatMegabytes(CType(receivedBytes, Long)) + StringDecryptor.LookupString(326093545) + FormatMegabytes(CType(totalBytes, Long)) + StringDecryptor.LookupString(326088708) + FormatCount(CType(speed, Long)) + StringDecryptor.LookupString(326089773), _
+                    FormatPercent(CType(totalBytes, Long), CType(receivedBytes, Long)), ComputePercent(CType(totalBytes, Long), CType(receivedBytes, Long)), _blueColor, Utilities.FormatDuration(CType(remaining, Long)), String.Empty)
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' Cancels each selected record and sets UseCustomPath, so the next ProcessQueue call removes
+    ''' its node.
+    ''' </summary>
+    Private Sub MarkSelected()
+        If TreeListControl1.Selection Is Nothing Then Exit Sub
+        If TreeListControl1.Selection.Count = 0 Then Exit Sub
+
+        Dim valNode As DevExpress.XtraTreeList.Nodes.TreeListNode
+        For selectedc As Integer = 0 To TreeListControl1.Selection.Count - 1
+            For i As Integer = 0 To Utilities.RecordList.Length - 1
+                If Not Utilities.RecordList(i) Is Nothing Then
+                    valNode = TreeListControl1.Selection.Item(selectedc)
+                    If Utilities.RecordList(i).Codec = valNode.Tag Then
+                        Utilities.RecordList(i).Cancel()
+                        Utilities.RecordList(i).Cleanup()
+                        Utilities.RecordList(i).UseCustomPath = True
+                    End If
+                End If
+            Next
+        Next
+    End Sub
+End Class

@@ -1,0 +1,736 @@
+Imports Interfaces
+Imports DevExpress.XtraTreeList.Nodes
+Imports DevExpress.XtraTreeList.Menu
+Imports DevExpress.XtraTreeList
+Imports System.IO
+Imports DevExpress.Utils.Menu
+Imports System.Net
+
+Partial Public NotInheritable Class DownloadControl
+    Inherits System.Windows.Forms.UserControl
+    Implements IHost
+
+    Private Sub LoadBlockList()
+        _blockedHosts.Add(StringDecryptor.LookupString(326088765))
+        _blockedHosts.Add(StringDecryptor.LookupString(326090053))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088747))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088793))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088791))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088771))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088820))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088807))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089109))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089092))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089136))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089135))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089180))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089162))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089210))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089192))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088984))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089393))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088982))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088965))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089012))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088995))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089035))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089082))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089057))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088336))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088322))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088371))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088366))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088411))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088392))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088442))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088429))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088208))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088193))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088241))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088239))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088286))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088265))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088312))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088307))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088289))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088607))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088588))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088635))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088619))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088615))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088648))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088645))
+        _blockedHosts.Add(StringDecryptor.LookupString(326090185))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088693))
+        _blockedHosts.Add(StringDecryptor.LookupString(326089997))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088676))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088471))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088453))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088500))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088481))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088542))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088513))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088561))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088557))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087826))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087810))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087857))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087852))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087898))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087881))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087930))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087912))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087910))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087702))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087810))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087683))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087733))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087768))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087755))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087807))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087777))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088095))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088075))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088126))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088111))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088157))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088140))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088186))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088161))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088500))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087967))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087936))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087987))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087968))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088031))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088010))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088057))
+        _blockedHosts.Add(StringDecryptor.LookupString(326088041))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087322))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087304))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087354))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087328))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087378))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087372))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087419))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087405))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087197))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087181))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087225))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087212))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087256))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087241))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087237))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087283))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087268))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087572))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087558))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087605))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087587))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087634))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087620))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087669))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087648))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087440))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087437))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087487))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087468))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087513))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087498))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087548))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087532))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086814))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086797))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086846))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086816))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086864))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086860))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086906))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086891))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086681))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086679))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086716))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086701))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086746))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086731))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086778))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086764))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087068))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087052))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087046))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087095))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087133))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087117))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087163))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087159))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086936))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086933))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086917))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086962))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086947))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086996))
+        _blockedHosts.Add(StringDecryptor.LookupString(326086979))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087025))
+        _blockedHosts.Add(StringDecryptor.LookupString(326087023))
+        _blockedHosts.Add(StringDecryptor.LookupString(326078109))
+        _blockedHosts.Add(StringDecryptor.LookupString(326078092))
+        _blockedHosts.Add(StringDecryptor.LookupString(326078139))
+        _blockedHosts.Add(StringDecryptor.LookupString(326078124))
+        _blockedHosts.Add(StringDecryptor.LookupString(326078172))
+        _blockedHosts.Add(StringDecryptor.LookupString(326078146))
+        _blockedHosts.Add(StringDecryptor.LookupString(326078184))
+    End Sub
+
+    Private Function IsBlockedUrl(ByVal url As String) As Boolean
+        On Error Resume Next
+
+        Dim blockedHost As String
+        IsBlockedUrl = False
+        If Not url Is Nothing Then
+            For Each blockedHost In _blockedHosts
+                If url.ToLower().Contains(blockedHost) Then
+                    IsBlockedUrl = True
+                    Exit For
+                End If
+            Next
+        End If
+    End Function
+
+    Private Function CheckRemoteActivation() As Boolean
+        Dim userName As String
+        Dim activated As Boolean = False
+        Dim reader As StreamReader
+        userName = StorageHelper.ReadIniString(StringDecryptor.LookupString(326094775), StringDecryptor.LookupString(326094808), String.Empty)
+        Dim serial As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326094775), StringDecryptor.LookupString(326094804), String.Empty)
+        Dim requestUrl As String = StringDecryptor.LookupString(326091878) & userName & StringDecryptor.LookupString(326092238) & serial
+        Dim answer As String
+        Dim request As WebRequest = WebRequest.Create(requestUrl)
+        Dim response As WebResponse = request.GetResponse()
+        reader = New StreamReader(response.GetResponseStream())
+        answer = reader.ReadLine()
+        If (answer = StringDecryptor.LookupString(326104204)) Then
+            activated = True
+            ProjectInstances.Forms.MainForm.RibbonControl.ApplicationCaption = StringDecryptor.LookupString(326091854)
+            ProjectInstances.Forms.MainForm.RegisterNavBarItem.Visible = False
+        End If
+        Return activated
+    End Function
+
+    Private Function FilterLinks(ByVal links As String()) As Object
+        Dim count As Integer = 0
+        Dim nodeCount As Integer
+        Dim storedLength As Integer = StorageHelper.ReadIniStringAlt(StringDecryptor.LookupString(326085783), StringDecryptor.LookupString(326085760), String.Empty).Length
+        nodeCount = CInt(StorageHelper.CountMatchingNodes())
+        Dim index As Integer = 0
+
+        Dim result As String()
+
+        While index <= (links.Length - 1)
+            Dim link As String = links(index)
+
+            If count + storedLength + nodeCount >= CDbl(Utilities.StatusMessage) Then
+                _pendingCount += 1
+            Else
+                If result Is Nothing Then
+                    ReDim result(0)
+                Else
+                    ReDim Preserve result(result.Length)
+                End If
+                result(result.Length - 1) = link
+            End If
+            count += 1
+            index += 1
+        End While
+        Return result
+    End Function
+
+    Private Sub HandleIdleEvent(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Public Sub StartDownload(ByVal url As String)
+        _downloadRequested = True
+        Dim position As Integer
+        Select Case url
+            Case String.Empty
+                MsgBox(IniSettings.ConfigValue068, MsgBoxStyle.Information, Application.ProductName)
+                Exit Sub
+            Case Else
+                If IsBlockedUrl(url) Then
+                    MsgBox(IniSettings.ConfigValue069, MsgBoxStyle.Information, StringDecryptor.LookupString(326104050))
+                    Exit Sub
+                End If
+                position = InStr(url.ToLower, StringDecryptor.LookupString(326077980))
+                If position > 0 Then
+                    Dim scriptFile As String = String.Empty
+
+                    If FindScriptFile(url, scriptFile) Then
+                        If CompileScript(scriptFile) Then
+                            Dim link As String = String.Empty
+                            Dim title As String = String.Empty
+                            If _script IsNot Nothing Then
+                                _script.getDownloadLink(url, link, title)
+                                VideoConfig.IsLoaded = True
+                                Dim item As ConversionSettings
+                                Dim lastIndex As Long = Utilities.RecordList.Length - 1
+                                Utilities.NormalizeDataFolder()
+                                item = New ConversionSettings
+                                Dim filterChars As String = StringDecryptor.LookupString(326077963)
+                                title = Utilities.FilterCharacters(title, filterChars)
+                                If title.Length > 255 Then title = title.Substring(0, 255)
+                                title.Trim()
+                                If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
+                                item.Initialize(link, title, Utilities.DataFolder & title & StringDecryptor.LookupString(326102144), url, False)
+                                ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
+                                Utilities.RecordList(lastIndex) = item
+                                Utilities.RecordList(lastIndex).AutoStart = False
+                                AddTreeNode(url, title, link, Utilities.RecordList(lastIndex))
+                                VideoConfig.IsLoaded = False
+                            End If
+                        End If
+                    Else
+                        Me.VideoDownloader.getVideoLinkAsync(url)
+                    End If
+                End If
+        End Select
+        Me.UrlButtonEdit.Enabled = True
+    End Sub
+
+    Private Sub OnInputCleared(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.UrlButtonEdit.Enabled = False
+        Me.UrlButtonEdit.Text = String.Empty
+    End Sub
+
+    Private Sub DisableOnKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Me.UrlButtonEdit.Enabled = False
+    End Sub
+
+
+    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MarkSelected()
+    End Sub
+
+    Private Sub OnCustomNodeCellEdit(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.GetCustomNodeCellEditEventArgs)
+        If e.Column.FieldName = StringDecryptor.LookupString(326083969) Then
+            Dim index As Integer = 0
+            While index <= Utilities.RecordList.Length - 1
+
+                If e.Node.Tag = Utilities.RecordList(index).Codec Then
+                    If Utilities.RecordList(index).TrimEnd = 1 Or Utilities.RecordList(index).TrimEnd = 6 Then
+                        e.RepositoryItem = Me.ButtonEditRepositoryItem
+                        Exit While
+                    End If
+                    If Utilities.RecordList(index).RetryCount = 1 Then
+                        e.RepositoryItem = Me.MarqueeRepositoryItem
+                        Exit While
+                    Else
+                        e.RepositoryItem = Me.ProgressRepositoryItem
+                        Exit While
+                    End If
+                End If
+                index += 1
+            End While
+        End If
+    End Sub
+
+    Private Sub RefreshSelectedItems()
+        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
+        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+
+        Dim selectionIndex As Integer = 0
+        While selectionIndex <= Me.DownloadTreeList.Selection.Count - 1
+
+            Dim index As Integer = 0
+            While index <= Utilities.RecordList.Length - 1
+                If Utilities.RecordList(index) IsNot Nothing Then
+                    If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(selectionIndex).Tag Then
+                        Utilities.RecordList(index).Reset()
+                        Utilities.RecordList(index).Start()
+                    End If
+                End If
+                index += 1
+            End While
+            selectionIndex += 1
+        End While
+    End Sub
+
+
+    Private Sub RefreshAllItems()
+        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
+        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+
+        Dim nodeIndex As Integer = 0
+        While nodeIndex <= Me.DownloadTreeList.Nodes.Count - 1
+
+            Dim index As Integer = 0
+            While index <= Utilities.RecordList.Length - 1
+                If Utilities.RecordList(index) IsNot Nothing Then
+                    If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Nodes(nodeIndex).Tag Then
+                        Utilities.RecordList(index).Reset()
+                        Utilities.RecordList(index).Start()
+                    End If
+                End If
+                index += 1
+            End While
+            nodeIndex += 1
+        End While
+    End Sub
+
+    Private Sub ShowContextMenu(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+
+
+        If e.Button = Windows.Forms.MouseButtons.Right Then
+
+            Dim node As TreeListNode = Nothing
+            node = Me.DownloadTreeList.Selection(0)
+
+            If node Is Nothing Then Exit Sub
+
+            Dim menu As New TreeListMenu(TryCast(sender, TreeList))
+            Dim startItem As DevExpress.Utils.Menu.DXMenuItem
+
+            startItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue150, AddressOf OnStartItemClick)
+            startItem.Tag = node
+            startItem.Image = ImageResources.Go()
+            menu.Items.Add(startItem)
+
+            Dim stopItem As DevExpress.Utils.Menu.DXMenuItem
+
+            stopItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue151, AddressOf OnStopItemClick)
+            stopItem.Tag = node
+            menu.Items.Add(stopItem)
+
+            Dim folderItem As DevExpress.Utils.Menu.DXMenuItem
+
+            folderItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue152, AddressOf OnOpenFolderClick)
+            folderItem.Tag = node
+            folderItem.Image = ImageResources.Folder()
+            menu.Items.Add(folderItem)
+
+
+            Dim detailsItem As DevExpress.Utils.Menu.DXMenuItem
+
+            detailsItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue153, AddressOf OnDetailsItemClick)
+            detailsItem.Tag = node
+            menu.Items.Add(detailsItem)
+
+
+            Dim deleteItem As DevExpress.Utils.Menu.DXMenuItem
+
+            deleteItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue154, AddressOf OnDeleteItemClick)
+            deleteItem.Tag = node
+            deleteItem.BeginGroup = True
+            deleteItem.Image = ImageResources.Delete()
+            menu.Items.Add(deleteItem)
+
+            If Me.DownloadTreeList.Selection.Count = 1 Then
+                Dim renameItem As DevExpress.Utils.Menu.DXMenuItem
+                renameItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue155, AddressOf OnRenameItemClick)
+                renameItem.Tag = node
+                renameItem.BeginGroup = True
+                renameItem.Image = ImageResources.Edit()
+                menu.Items.Add(renameItem)
+
+                Dim propertiesItem As DevExpress.Utils.Menu.DXMenuItem
+                propertiesItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue156, AddressOf OnPropertiesItemClick)
+                propertiesItem.Tag = node
+                propertiesItem.Image = ImageResources.Properties()
+                menu.Items.Add(propertiesItem)
+            End If
+
+            Dim groupItem As DevExpress.Utils.Menu.DXMenuItem
+            groupItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue157, AddressOf OnChangeGroupClick)
+            groupItem.Tag = node
+            groupItem.Image = ImageResources.Group()
+            menu.Items.Add(groupItem)
+
+
+            If Me.DownloadTreeList.Selection.Count = 1 Then
+                Dim index As Integer = 0
+                While index <= Utilities.RecordList.Length - 1
+                    If Utilities.RecordList(index) IsNot Nothing Then
+                        If Utilities.RecordList(index).Codec = node.Tag Then
+                            If Utilities.RecordList(index).TrimEnd > 2 And Not Utilities.RecordList(index).RetryCount = 1 Then
+                                Dim retryItem As DevExpress.Utils.Menu.DXMenuItem
+                                retryItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue158, AddressOf OnRetryItemClick)
+                                retryItem.Tag = node
+                                retryItem.Image = ImageResources.Refresh()
+                                retryItem.BeginGroup = True
+                                menu.Items.Add(retryItem)
+                            End If
+                        End If
+                    End If
+                    index += 1
+                End While
+            End If
+
+            Dim exportItem As DevExpress.Utils.Menu.DXMenuItem
+            exportItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue159, AddressOf OnExportClick)
+            exportItem.Tag = node
+            exportItem.Image = ImageResources.Clipboard()
+            exportItem.BeginGroup = True
+            menu.Items.Add(exportItem)
+
+
+            menu.Show(e.Location)
+        End If
+    End Sub
+
+
+    Private Sub OnChangeGroupClick(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            Dim index As Integer
+            Dim menuItem As DevExpress.Utils.Menu.DXMenuItem = TryCast(sender, DevExpress.Utils.Menu.DXMenuItem)
+            If menuItem Is Nothing Then Exit Sub
+            Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = TryCast(menuItem.Tag, DevExpress.XtraTreeList.Nodes.TreeListNode)
+            If node Is Nothing Then Exit Sub
+
+            ProjectInstances.Forms.MainForm.changeGroup(StringDecryptor.LookupString(326104584))
+            While index <= Utilities.RecordList.Length - 1
+                If Utilities.RecordList(index).Codec = node.Tag.ToString() Then
+                    VideoConfig.Playlist.SelectItem(Utilities.RecordList(index).OutputFolder)
+                    Exit Sub
+                End If
+                index += 1
+            End While
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub OnRetryItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            Dim index As Integer
+            Dim menuItem As DevExpress.Utils.Menu.DXMenuItem = TryCast(sender, DevExpress.Utils.Menu.DXMenuItem)
+            If menuItem Is Nothing Then Exit Sub
+            Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = TryCast(menuItem.Tag, DevExpress.XtraTreeList.Nodes.TreeListNode)
+            If node Is Nothing Then Exit Sub
+
+            While index <= Utilities.RecordList.Length - 1
+                If Utilities.RecordList(index).Codec = node.Tag.ToString() Then
+                    Utilities.RecordList(index).Retry()
+                    Exit Sub
+                End If
+                index += 1
+            End While
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs)
+
+        Try
+            If Not Utilities.IsInitialized Then
+                ProjectInstances.Forms.RegisterForm.Show()
+            Else
+                Me.SaveFileDialog1.Title = IniSettings.ConfigValue082
+                Me.SaveFileDialog1.Filter = StringDecryptor.LookupString(326094098)
+                Me.SaveFileDialog1.ShowDialog()
+                Dim fileName As String = Me.SaveFileDialog1.FileNames(0).ToString()
+                Dim writer As StreamWriter = Nothing
+                Try
+                    writer = New System.IO.StreamWriter(fileName, True)
+
+                Catch
+
+                    MessageBox.Show(IniSettings.ConfigValue083 & StringDecryptor.LookupString(326078075))
+                End Try
+
+                Try
+                    Dim i As Integer = 0
+                    While i <= Utilities.RecordList.Length - 1
+
+
+                        If Not Utilities.RecordList(i) Is Nothing Then
+
+                            If Utilities.RecordList(i).KeepVideo = False Then
+                                writer.Write(Utilities.RecordList(i).OutputFolder)
+                                writer.Write(StringDecryptor.LookupString(326102581))
+                            End If
+                        End If
+                        i += 1
+                    End While
+                Catch writeError As Exception
+                    MessageBox.Show(IniSettings.ConfigValue084)
+
+                End Try
+                writer.Close()
+            End If
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub MarkCompletedItems()
+        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
+        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+
+
+        Dim index As Integer = 0
+        While index <= Utilities.RecordList.Length - 1
+            If Not Utilities.RecordList(index) Is Nothing Then
+                If Utilities.RecordList(index).TrimEnd = 6 Or Utilities.RecordList(index).TrimEnd = 11 Then
+
+                    Dim nodeIndex As Integer = 0
+                    While nodeIndex <= Me.DownloadTreeList.Nodes.Count - 1
+                        If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Nodes(nodeIndex).Tag Then
+                            Utilities.RecordList(index).UseCustomPath = True
+                            Exit While
+                        End If
+                        nodeIndex += 1
+                    End While
+
+
+                End If
+            End If
+            index += 1
+        End While
+    End Sub
+
+
+    Private Sub ShowSelectedDetails()
+
+        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
+        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+
+        Dim index As Integer = 0
+        While index <= Utilities.RecordList.Length - 1
+
+            If Utilities.RecordList(index) IsNot Nothing Then
+                If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
+
+                    ProjectInstances.Forms.DetailsForm.DetailsMemoEdit.Text = Utilities.RecordList(index).GetDetails()
+                    ProjectInstances.Forms.DetailsForm.Show()
+                    Exit While
+                End If
+
+            End If
+            index += 1
+        End While
+    End Sub
+
+    Private Sub EditSelectedItem()
+        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
+        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+
+
+        Dim index As Integer = 0
+        While index <= Utilities.RecordList.Length - 1
+
+            If Utilities.RecordList(index) IsNot Nothing Then
+                If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
+
+                    ProjectInstances.Forms.EditForm.OutputFolderTextEdit.Text = Utilities.RecordList(index).OutputFolder
+                    ProjectInstances.Forms.EditForm.UrlTextEdit.Text = Utilities.RecordList(index).Url
+                    ProjectInstances.Forms.EditForm.ShowDialog()
+                End If
+
+            End If
+            index += 1
+        End While
+    End Sub
+
+    Private Sub OpenSelectedLink(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+
+        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
+        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+
+        Dim index As Integer = 0
+
+        While index <= Utilities.RecordList.Length - 1
+
+
+            If Not Utilities.RecordList(index) Is Nothing Then
+                If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
+
+
+                    If Utilities.RecordList(index).RetryCount = 2 Then
+
+                        Try
+                            Process.Start(Utilities.RecordList(index).Extension)
+                        Catch ex As Exception
+
+                        End Try
+                    End If
+                    Exit While
+                End If
+            End If
+
+            index += 1
+        End While
+
+
+    End Sub
+
+    Public Sub AddDownloadItem(ByVal fileName As String, ByVal url As String, ByVal sanitize As Boolean)
+        If Not Utilities.IsInitialized And StorageHelper.CheckLimitReached() Then
+            ProjectInstances.Forms.RegisterForm.Show()
+        Else
+            Dim index As Integer = 0
+            Dim item As ConversionSettings
+            Dim lastIndex As Long
+            While index <= Utilities.RecordList.Length - 1
+                If Utilities.RecordList(index) IsNot Nothing Then
+                    If Utilities.RecordList(index).OutputFolder = url Then
+                        Exit Sub
+                    End If
+                End If
+                index += 1
+            End While
+            VideoConfig.IsLoaded = True
+            lastIndex = Utilities.RecordList.Length - 1
+            Utilities.NormalizeDataFolder()
+            item = New ConversionSettings
+            If sanitize Then
+                Dim filterChars As String = StringDecryptor.LookupString(326088921)
+                fileName = Utilities.FilterCharacters(fileName, filterChars)
+                If fileName.Length > 255 Then fileName = fileName.Substring(0, 255)
+                fileName.Trim()
+                If fileName.Length = 0 Then fileName = StringDecryptor.LookupString(326088712)
+            End If
+            item.Initialize(String.Empty, fileName, Utilities.DataFolder & fileName & StringDecryptor.LookupString(326102144), url, True)
+            ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
+            Utilities.RecordList(lastIndex) = item
+            Utilities.RecordList(lastIndex).AutoStart = False
+            AddTreeNode(url, fileName, String.Empty, Utilities.RecordList(lastIndex))
+        End If
+    End Sub
+
+    Private Sub RenameItem(ByVal id As Integer, ByVal url As String, ByVal title As String, ByVal link As String)
+        Dim index As Integer = 0
+        While index <= Utilities.RecordList.Length - 1
+            If Utilities.RecordList(index) IsNot Nothing Then
+                If Utilities.RecordList(index).OutputFolder = url Then
+                    Dim filterChars As String = StringDecryptor.LookupString(326088921)
+                    title = Utilities.FilterCharacters(title, filterChars)
+                    If title.Length > 255 Then title = title.Substring(0, 255)
+                    title.Trim()
+                    If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
+                    If link.Length = 0 Then
+                        title = IniSettings.ConfigValue085
+                        Utilities.RecordList(index).FileName = title
+                        Utilities.RecordList(index).SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
+                        SetNodeValue(Utilities.RecordList(index).Codec, title)
+                        Utilities.RecordList(index).Quality = IniSettings.ConfigValue086
+                        Utilities.RecordList(index).Overwrite = True
+                        Utilities.RecordList(index).TrimEnd = 6
+                        Utilities.RecordList(index).Minimized = False
+                        Utilities.RecordList(index).ShowLog = False
+                        UpdateTreeNode(Utilities.RecordList(index).Codec, 4, Utilities.RecordList(index).Quality, StringDecryptor.LookupString(326089797), 0, _blueColor, String.Empty, String.Empty)
+                        Utilities.RecordList(index).TrimEnd = 11
+                        Exit While
+                    End If
+                    Utilities.RecordList(index).FileName = title
+                    Utilities.RecordList(index).SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
+                    SetNodeValue(Utilities.RecordList(index).Codec, title)
+                    Utilities.RecordList(index).Url = link
+                    Utilities.RecordList(index).Minimized = False
+                    Utilities.RecordList(index).ShowLog = False
+                    Exit While
+                End If
+            End If
+            index += 1
+        End While
+    End Sub
+End Class
