@@ -392,7 +392,7 @@ Partial Public NotInheritable Class DownloadControl
                 File.Delete(StorageHelper._basePath & StringDecryptor.LookupString(326090671))
             End If
 
-            ProjectInstances.cr.Network.DownloadFile(updateUrl, StorageHelper._basePath & StringDecryptor.LookupString(326090671))
+            My.Computer.Network.DownloadFile(updateUrl, StorageHelper._basePath & StringDecryptor.LookupString(326090671))
 
             Dim latestVersion As String
             Dim lineIndex As Integer
@@ -423,9 +423,9 @@ Partial Public NotInheritable Class DownloadControl
             ' This is a plain inequality test, so any version text other than the running one
             ' opens the dialog, older included.
             If latestVersion <> Application.ProductVersion Then
-                ProjectInstances.aqn.asl.Owner = ProjectInstances.aqn.asj
-                ProjectInstances.aqn.asl.ajy.Text = changeLog
-                ProjectInstances.aqn.asl.ShowDialog(Me)
+                My.Forms.UpdateDialog.Owner = My.Forms.MainForm
+                My.Forms.UpdateDialog.ChangeLogTextBox.Text = changeLog
+                My.Forms.UpdateDialog.ShowDialog(Me)
             End If
 
         Catch ex As Exception
@@ -511,14 +511,14 @@ Partial Public NotInheritable Class DownloadControl
         Dim videoKey As String
         Dim videoId As String
 
-        videoKey = FieldExtractor.wy(url, StringDecryptor.LookupString(326098621), StringDecryptor.LookupString(326098605))
-        videoId = FieldExtractor.wy(videoKey, StringDecryptor.LookupString(326098605), StringDecryptor.LookupString(326098652), 1, True)
+        videoKey = FieldExtractor.ReplaceText(url, StringDecryptor.LookupString(326098621), StringDecryptor.LookupString(326098605))
+        videoId = FieldExtractor.GetField(videoKey, StringDecryptor.LookupString(326098605), StringDecryptor.LookupString(326098652), 1, True)
 
         ' When no end marker follows the id, one is appended and the search is repeated, so an id
         ' at the end of the text is still found.
         If videoId = String.Empty Then
             videoKey = videoKey & StringDecryptor.LookupString(326105992)
-            videoId = FieldExtractor.wy(videoKey, StringDecryptor.LookupString(326098605), StringDecryptor.LookupString(326105992), 1, True)
+            videoId = FieldExtractor.GetField(videoKey, StringDecryptor.LookupString(326098605), StringDecryptor.LookupString(326105992), 1, True)
         End If
 
         requestUrl = StringDecryptor.LookupString(326090701) & videoId
@@ -530,33 +530,33 @@ Partial Public NotInheritable Class DownloadControl
         If position > 0 Then 'se pudo conectar
             fetched = Me.FetchPageContent(url, page)
             fileName = NormalizeFileName(page)
-            title = FieldExtractor.wy(page, StringDecryptor.LookupString(326090501), StringDecryptor.LookupString(326102928), 1, True)
-            title = FieldExtractor.wy(title, StringDecryptor.LookupString(326101540), String.Empty)
-            title = FieldExtractor.wy(title, StringDecryptor.LookupString(326101596), String.Empty)
+            title = FieldExtractor.GetField(page, StringDecryptor.LookupString(326090501), StringDecryptor.LookupString(326102928), 1, True)
+            title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326101540), String.Empty)
+            title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326101596), String.Empty)
             title = Trim(title)
         Else
             ' In this branch the file name comes from the probe page, not the video page.
             fileName = NormalizeFileName(page)
             page = Utilities.DownloadPage(url)
-            title = FieldExtractor.wy(page, StringDecryptor.LookupString(326090501), StringDecryptor.LookupString(326102928), 1, True)
-            title = FieldExtractor.wy(title, StringDecryptor.LookupString(326101540), String.Empty)
-            title = FieldExtractor.wy(title, StringDecryptor.LookupString(326101596), String.Empty)
-            title = FieldExtractor.wy(title, StringDecryptor.LookupString(326102352), StringDecryptor.LookupString(326102360))
-            title = FieldExtractor.wy(title)
+            title = FieldExtractor.GetField(page, StringDecryptor.LookupString(326090501), StringDecryptor.LookupString(326102928), 1, True)
+            title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326101540), String.Empty)
+            title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326101596), String.Empty)
+            title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326102352), StringDecryptor.LookupString(326102360))
+            title = FieldExtractor.HtmlToText(title)
             title = Trim(title)
         End If
 
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326090535), StringDecryptor.LookupString(326095463))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326090576), StringDecryptor.LookupString(326095578))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326090569), StringDecryptor.LookupString(326095474))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326090562), StringDecryptor.LookupString(326090621))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326090613), StringDecryptor.LookupString(326095437))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326090606), StringDecryptor.LookupString(326095756))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326090599), StringDecryptor.LookupString(326095604))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326089872), StringDecryptor.LookupString(326095793))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326089865), StringDecryptor.LookupString(326095845))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326089858), StringDecryptor.LookupString(326095063))
-        title = FieldExtractor.wy(title, StringDecryptor.LookupString(326102581), String.Empty)
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326090535), StringDecryptor.LookupString(326095463))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326090576), StringDecryptor.LookupString(326095578))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326090569), StringDecryptor.LookupString(326095474))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326090562), StringDecryptor.LookupString(326090621))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326090613), StringDecryptor.LookupString(326095437))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326090606), StringDecryptor.LookupString(326095756))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326090599), StringDecryptor.LookupString(326095604))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326089872), StringDecryptor.LookupString(326095793))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326089865), StringDecryptor.LookupString(326095845))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326089858), StringDecryptor.LookupString(326095063))
+        title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326102581), String.Empty)
         title = Utilities.ReplaceEncodedTokens(title)
 
         title = Utilities.StripReservedCharacters(title)
@@ -581,8 +581,8 @@ Partial Public NotInheritable Class DownloadControl
         Dim result As String
         Dim firstPart As String
 
-        fragment = FieldExtractor.wy(pageContent, StringDecryptor.LookupString(326089903), StringDecryptor.LookupString(326098652), 1, True)
-        fragment = FieldExtractor.wy(fragment)
+        fragment = FieldExtractor.GetField(pageContent, StringDecryptor.LookupString(326089903), StringDecryptor.LookupString(326098652), 1, True)
+        fragment = FieldExtractor.HtmlToText(fragment)
         lastIndex = 0
         parts = Split(fragment, StringDecryptor.LookupString(326089950))
         lastIndex = UBound(parts) - 1
@@ -591,26 +591,26 @@ Partial Public NotInheritable Class DownloadControl
             ' Adding a leading separator lets the same between-markers lookup find a field that
             ' starts the text.
             segment = StringDecryptor.LookupString(326105992) & parts(0)
-            firstPart = FieldExtractor.wy(segment, StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326102878), 1, True)
+            firstPart = FieldExtractor.GetField(segment, StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326102878), 1, True)
         Else
             segment = StringDecryptor.LookupString(326105992) & fragment
-            firstPart = FieldExtractor.wy(segment, StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326102878), 1, True)
+            firstPart = FieldExtractor.GetField(segment, StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326102878), 1, True)
         End If
 
-        fragment = FieldExtractor.wy(pageContent, StringDecryptor.LookupString(326089928), StringDecryptor.LookupString(326098652), 1, True)
+        fragment = FieldExtractor.GetField(pageContent, StringDecryptor.LookupString(326089928), StringDecryptor.LookupString(326098652), 1, True)
         parts = Split(fragment, StringDecryptor.LookupString(326089950))
 
         If UBound(parts) > 0 Then
-            parts(0) = FieldExtractor.wy(parts(0))
-            parts(0) = FieldExtractor.wy(parts(0), StringDecryptor.LookupString(326089979), StringDecryptor.LookupString(326105992))
+            parts(0) = FieldExtractor.HtmlToText(parts(0))
+            parts(0) = FieldExtractor.ReplaceText(parts(0), StringDecryptor.LookupString(326089979), StringDecryptor.LookupString(326105992))
             segment = StringDecryptor.LookupString(326105992) & parts(0) & StringDecryptor.LookupString(326105992)
         Else
-            fragment = FieldExtractor.wy(fragment)
-            fragment = FieldExtractor.wy(fragment, StringDecryptor.LookupString(326089979), StringDecryptor.LookupString(326105992))
+            fragment = FieldExtractor.HtmlToText(fragment)
+            fragment = FieldExtractor.ReplaceText(fragment, StringDecryptor.LookupString(326089979), StringDecryptor.LookupString(326105992))
             segment = StringDecryptor.LookupString(326105992) & fragment & StringDecryptor.LookupString(326105992)
         End If
         ' Both values are wrapped in separators so the lookup matches whole fields only.
-        result = FieldExtractor.wy(segment, StringDecryptor.LookupString(326105992) & firstPart & StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326105992), 1, True)
+        result = FieldExtractor.GetField(segment, StringDecryptor.LookupString(326105992) & firstPart & StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326105992), 1, True)
         Return result
 
     End Function

@@ -101,20 +101,20 @@ lnkdelete:
             ' off and its checkbox is locked. The checkbox is unlocked only when both counts are
             ' at most 1, and then it shows the stored value unchanged.
             If Utilities.StartIndex > 1 Then
-                ProjectInstances.MainForm.IsEnabledLabel.Enabled = False
-                ProjectInstances.MainForm.IsEnabledCheckBox.Enabled = False
+                My.Forms.MainForm.IsEnabledLabel.Enabled = False
+                My.Forms.MainForm.IsEnabledCheckBox.Enabled = False
                 VideoConfig.IsEnabled = False
-                ProjectInstances.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                My.Forms.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
             Else
                 If queuedCount > 1 Then
-                    ProjectInstances.MainForm.IsEnabledLabel.Enabled = False
-                    ProjectInstances.MainForm.IsEnabledCheckBox.Enabled = False
+                    My.Forms.MainForm.IsEnabledLabel.Enabled = False
+                    My.Forms.MainForm.IsEnabledCheckBox.Enabled = False
                     VideoConfig.IsEnabled = False
-                    ProjectInstances.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                    My.Forms.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
                 Else
-                    ProjectInstances.MainForm.IsEnabledLabel.Enabled = True
-                    ProjectInstances.MainForm.IsEnabledCheckBox.Enabled = True
-                    ProjectInstances.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                    My.Forms.MainForm.IsEnabledLabel.Enabled = True
+                    My.Forms.MainForm.IsEnabledCheckBox.Enabled = True
+                    My.Forms.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
                 End If
             End If
 
@@ -146,7 +146,7 @@ lnkdelete:
                 Exit Sub
             End If
 
-            ProjectInstances.MainForm.StatusPanel.SummaryItem.Caption = StringDecryptor.LookupString(326089781) & remainingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue079 & StringDecryptor.LookupString(326091072) & runningCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue080 & StringDecryptor.LookupString(326091072) & queuedCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue081 & StringDecryptor.LookupString(326089773)
+            My.Forms.MainForm.StatusPanel.SummaryItem.Caption = StringDecryptor.LookupString(326089781) & remainingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue079 & StringDecryptor.LookupString(326091072) & runningCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue080 & StringDecryptor.LookupString(326091072) & queuedCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue081 & StringDecryptor.LookupString(326089773)
 
 
             ' Only the first record that is waiting (TrimEnd 0 and not Overwrite) and is not
@@ -251,7 +251,7 @@ lnkdelete:
                                     ' Returning right away keeps it to one per call, and the
                                     ' counts are rebuilt on the next call.
                                     If (queuedCount < Utilities.StartIndex) Then
-                                        If (Utilities.RecordList(index).RetryCount = 0 And ProjectInstances.MainForm.LinksDialog.Visible = False) Then
+                                        If (Utilities.RecordList(index).RetryCount = 0 And My.Forms.MainForm.LinksDialog.Visible = False) Then
                                             Utilities.RecordList(index).RetryCount = 1
                                             Utilities.RecordList(index).BeginConversion()
                                             Exit Sub
@@ -448,7 +448,7 @@ ErrorHandler:
     ''' reach the script.
     ''' </summary>
     Public Function hoststrExtractString(ByRef source As String, ByRef beginMarker As String, ByRef endMarker As String, Optional ByRef position As Short = Nothing, Optional ByRef found As Boolean = Nothing) As String Implements IHost.strExtractString
-        Return FieldExtractor.ExtractString(source, beginMarker, endMarker, position, found)
+        Return FieldExtractor.GetField(source, beginMarker, endMarker, position, found)
     End Function
     Public Function hostGetWebDataSource(ByVal url As String) As String Implements IHost.GetWebDataSource
         Return Utilities.DownloadPage(url)
@@ -531,10 +531,10 @@ ErrorHandler:
     ''' that hold text in that mode's section. Empty keys keep the current values.
     ''' </summary>
     Public Sub SaveSettings2()
-        If (ProjectInstances.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326103375)) Then
-            ProjectInstances.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326089509)
+        If (My.Forms.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326103375)) Then
+            My.Forms.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326089509)
         End If
-        VideoConfig.CurrentMode = ProjectInstances.MainForm.ModeComboBox.Text
+        VideoConfig.CurrentMode = My.Forms.MainForm.ModeComboBox.Text
 
         Select Case VideoConfig.CurrentMode.ToUpper
             Case StringDecryptor.LookupString(326091373)
@@ -546,15 +546,15 @@ ErrorHandler:
         End Select
 
         Dim ss_pubkey As String = _
-         StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089567), String.Empty)
-        Dim ss_abr As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089536), String.Empty)
-        Dim ss_acodec As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089584), String.Empty)
-        Dim ss_ext As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089570), String.Empty)
-        Dim ss_aBitrate As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326088849), String.Empty)
-        Dim ss_abr_show As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
-        Dim ss_vcodec_show As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
-        Dim ss_ext_show As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
-        Dim ss_vcodec As String = StorageHelper.ReadIniString(ProjectInstances.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
+         StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089567), String.Empty)
+        Dim ss_abr As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089536), String.Empty)
+        Dim ss_acodec As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089584), String.Empty)
+        Dim ss_ext As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089570), String.Empty)
+        Dim ss_aBitrate As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326088849), String.Empty)
+        Dim ss_abr_show As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
+        Dim ss_vcodec_show As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
+        Dim ss_ext_show As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
+        Dim ss_vcodec As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
 
         If ss_pubkey <> String.Empty Then
             VideoConfig.Title = ss_pubkey
@@ -584,7 +584,7 @@ ErrorHandler:
         If ss_vcodec <> String.Empty Then
             VideoConfig.BitRate = Val(ss_vcodec)
         End If
-        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090431), ProjectInstances.MainForm.ModeComboBox.Text)
+        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090431), My.Forms.MainForm.ModeComboBox.Text)
 
     End Sub
     ''' <summary>
@@ -593,7 +593,7 @@ ErrorHandler:
     ''' </summary>
     Public Sub StartScan()
         _downloadRequested = False
-        ProjectInstances.MainForm.LinksDialog.ShowDialog()
+        My.Forms.MainForm.LinksDialog.ShowDialog()
         If (Utilities.PrimaryTokens Is Nothing) Then Exit Sub
         If Utilities.PrimaryTokens.Length > 0 Then
             If Utilities.IsInitialized = False Then

@@ -210,8 +210,8 @@ Partial Public NotInheritable Class DownloadControl
         answer = reader.ReadLine()
         If (answer = StringDecryptor.LookupString(326104204)) Then
             activated = True
-            ProjectInstances.Forms.MainForm.RibbonControl.ApplicationCaption = StringDecryptor.LookupString(326091854)
-            ProjectInstances.Forms.MainForm.RegisterNavBarItem.Visible = False
+            My.Forms.MainForm.RibbonControl.ApplicationCaption = StringDecryptor.LookupString(326091854)
+            My.Forms.MainForm.RegisterNavBarItem.Visible = False
         End If
         Return activated
     End Function
@@ -484,7 +484,7 @@ Partial Public NotInheritable Class DownloadControl
             Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = TryCast(menuItem.Tag, DevExpress.XtraTreeList.Nodes.TreeListNode)
             If node Is Nothing Then Exit Sub
 
-            ProjectInstances.Forms.MainForm.changeGroup(StringDecryptor.LookupString(326104584))
+            My.Forms.MainForm.changeGroup(StringDecryptor.LookupString(326104584))
             While index <= Utilities.RecordList.Length - 1
                 If Utilities.RecordList(index).Codec = node.Tag.ToString() Then
                     VideoConfig.Playlist.SelectItem(Utilities.RecordList(index).OutputFolder)
@@ -521,7 +521,7 @@ Partial Public NotInheritable Class DownloadControl
 
         Try
             If Not Utilities.IsInitialized Then
-                ProjectInstances.Forms.RegisterForm.Show()
+                My.Forms.Purchase.Show()
             Else
                 Me.SaveFileDialog1.Title = IniSettings.ConfigValue082
                 Me.SaveFileDialog1.Filter = StringDecryptor.LookupString(326094098)
@@ -600,8 +600,8 @@ Partial Public NotInheritable Class DownloadControl
             If Utilities.RecordList(index) IsNot Nothing Then
                 If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
 
-                    ProjectInstances.Forms.DetailsForm.DetailsMemoEdit.Text = Utilities.RecordList(index).GetDetails()
-                    ProjectInstances.Forms.DetailsForm.Show()
+                    My.Forms.DetailsForm.DetailsMemoEdit.Text = Utilities.RecordList(index).GetDetails()
+                    My.Forms.DetailsForm.Show()
                     Exit While
                 End If
 
@@ -621,9 +621,9 @@ Partial Public NotInheritable Class DownloadControl
             If Utilities.RecordList(index) IsNot Nothing Then
                 If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
 
-                    ProjectInstances.Forms.EditForm.OutputFolderTextEdit.Text = Utilities.RecordList(index).OutputFolder
-                    ProjectInstances.Forms.EditForm.UrlTextEdit.Text = Utilities.RecordList(index).Url
-                    ProjectInstances.Forms.EditForm.ShowDialog()
+                    My.Forms.EditForm.OutputFolderTextEdit.Text = Utilities.RecordList(index).OutputFolder
+                    My.Forms.EditForm.UrlTextEdit.Text = Utilities.RecordList(index).Url
+                    My.Forms.EditForm.ShowDialog()
                 End If
 
             End If
@@ -665,7 +665,7 @@ Partial Public NotInheritable Class DownloadControl
 
     Public Sub AddDownloadItem(ByVal fileName As String, ByVal url As String, ByVal sanitize As Boolean)
         If Not Utilities.IsInitialized And StorageHelper.CheckLimitReached() Then
-            ProjectInstances.Forms.RegisterForm.Show()
+            My.Forms.Purchase.Show()
         Else
             Dim index As Integer = 0
             Dim item As ConversionSettings

@@ -160,7 +160,7 @@ Partial Public NotInheritable Class DownloadControl
             ' Only a True result hides the preview navigation item and sets IsInitialized.
             ' Otherwise both keep their current values.
             If CheckRemoteActivation() Then
-                ProjectInstances.Forms.MainForm.PreviewNavItem.Visible = False
+                My.Forms.MainForm.PreviewNavItem.Visible = False
                 Utilities.IsInitialized = True
             End If
 

@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class ManualURL
     Dim TH As Threading.Thread
-    Dim main As main
+    Dim main As MainForm
 
     Private Sub CANCEL_ALL(sender As Object, e As EventArgs) Handles SkipButton.Click
         ' Holds one element that is Nothing, not an empty array, so the count seen downstream is

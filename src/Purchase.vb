@@ -54,9 +54,9 @@ Public Class Purchase
             StorageHelper.GetIniValue(StringDecryptor.LookupString(326094775), StringDecryptor.LookupString(326094804), key)
             btnRegister.Visible = False
             Utilities.IsInitialized = True
-            ProjectInstances.Forms.MainForm.RibbonControl1.ApplicationCaption = StringDecryptor.LookupString(326091854)
-            ProjectInstances.Forms.MainForm.NavBarGroup2.Visible = False
-            ProjectInstances.Forms.MainForm.showFirstPanel()
+            My.Forms.MainForm.RibbonControl.ApplicationCaption = StringDecryptor.LookupString(326091854)
+            My.Forms.MainForm.RegisterNavBarItem.Visible = False
+            My.Forms.MainForm.showFirstPanel()
             txtEmail.Enabled = False
             txtKey.Enabled = False
             BtnBuy.Enabled = False

@@ -24,7 +24,7 @@ Partial Public NotInheritable Class UnlockBanner
         ' The main form is asked for parameters only while the status message is empty, so later
         ' refreshes skip that call once it is set.
         If Utilities.StatusMessage = String.Empty Then
-            My.Forms.main.getParameters()
+            My.Forms.MainForm.getParameters()
         End If
 
         ' Parts are joined with single spaces, so an empty part still leaves its spaces in the

@@ -123,7 +123,7 @@ Friend Module Utilities
     End Function
 
     ''' <summary>
-    ''' Runs up to three extractions with FieldExtractor.wy and wraps the result in fixed pieces,
+    ''' Runs up to three extractions with FieldExtractor.ReplaceText and GetField and wraps the result in fixed pieces,
     ''' with the result appearing twice. Any exception yields an empty string.
     ''' </summary>
     Public Function BuildTaggedValue(ByVal value As Object) As String
@@ -144,12 +144,12 @@ Friend Module Utilities
             markerB = StringDecryptor.LookupString(326098621)
             markerA = StringDecryptor.LookupString(326098605)
 
-            text = FieldExtractor.wy(text, markerB, markerA)
+            text = FieldExtractor.ReplaceText(text, markerB, markerA)
             markerA = StringDecryptor.LookupString(326098605)
             markerB = StringDecryptor.LookupString(326098652)
             occurrence = 1
             matchOption = True
-            result = FieldExtractor.wy(text, markerA, markerB, occurrence, matchOption)
+            result = FieldExtractor.GetField(text, markerA, markerB, occurrence, matchOption)
             ' Before the retry, the marker used as the retry's end token is appended to the text,
             ' so that marker occurs at least once at the very end.
             If (result = String.Empty) Then
@@ -158,7 +158,7 @@ Friend Module Utilities
                 markerB = StringDecryptor.LookupString(326105992)
                 occurrence = 1
                 matchOption = True
-                result = FieldExtractor.wy(text, markerA, markerB, occurrence, matchOption)
+                result = FieldExtractor.GetField(text, markerA, markerB, occurrence, matchOption)
             End If
             BuildTaggedValue = StringDecryptor.LookupString(326098644) & result & StringDecryptor.LookupString(326098482) & result & StringDecryptor.LookupString(326098925)
 
@@ -169,8 +169,8 @@ Friend Module Utilities
     End Function
 
     ''' <summary>
-    ''' Fetches the page at value, extracts a field with FieldExtractor.wy, passes it through the
-    ''' one-argument overload, and wraps it in fixed text. DownloadPage returns an empty string
+    ''' Fetches the page at value, extracts a field with FieldExtractor.GetField, passes it through
+    ''' HtmlToText, and wraps it in fixed text. DownloadPage returns an empty string
     ''' instead of throwing on network errors, so a failed download still reaches the extraction
     ''' step. Only exceptions raised in this function produce the empty result.
     ''' </summary>
@@ -193,9 +193,9 @@ Friend Module Utilities
             endToken = StringDecryptor.LookupString(326102928)
             occurrence = 1
             matchOption = True
-            text = FieldExtractor.wy(text, startToken, endToken, occurrence, matchOption)
+            text = FieldExtractor.GetField(text, startToken, endToken, occurrence, matchOption)
 
-            text = FieldExtractor.wy(text)
+            text = FieldExtractor.HtmlToText(text)
 
             result = StringDecryptor.LookupString(326098135)
 
@@ -332,7 +332,7 @@ Friend Module Utilities
 
 
         Catch caughtError
-            frmMain.changeBarErrorText(caughtError.Message.ToString)
+            MainForm.changeBarErrorText(caughtError.Message.ToString)
             DownloadPage = String.Empty
         End Try
 
@@ -433,14 +433,14 @@ Friend Module Utilities
             firstReader = New StreamReader(responseStream, textEncoding, True)
             firstPage = firstReader.ReadToEnd().Trim()
 
-            token = FieldExtractor.wy(firstPage, StringDecryptor.LookupString(326098291), StringDecryptor.LookupString(326102928), 1, True)
+            token = FieldExtractor.GetField(firstPage, StringDecryptor.LookupString(326098291), StringDecryptor.LookupString(326102928), 1, True)
 
             ' Substring throws when the extracted token is shorter than eight characters,
             ' including when nothing was found. That ends the whole call with an empty result.
             token = token.Substring(0, 8)
 
             ' followUpUrl is a ByVal copy, so the caller's string is unchanged.
-            followUpUrl = FieldExtractor.wy(followUpUrl, StringDecryptor.LookupString(326097560), token)
+            followUpUrl = FieldExtractor.ReplaceText(followUpUrl, StringDecryptor.LookupString(326097560), token)
 
             ' Same implicit cast as for the first request. The proxy rules and response decoding
             ' below repeat those of the first request.
@@ -499,7 +499,7 @@ Friend Module Utilities
             DownloadPageWithCookies = secondPage
 
         Catch caughtError
-            frmMain.changeBarErrorText(caughtError.Message.ToString())
+            MainForm.changeBarErrorText(caughtError.Message.ToString())
             DownloadPageWithCookies = String.Empty
         End Try
 
@@ -726,10 +726,10 @@ Err_Handler:
                 ' At each position the 5-character window is tried before the 6-character one, so
                 ' a 5-character token that begins a 6-character token wins.
                 If LookupReplacement(Mid(text, index, 5)) <> String.Empty Then
-                    text = FieldExtractor.wy(text, Mid(text, index, 5), LookupReplacement(Mid(text, index, 5)))
+                    text = FieldExtractor.ReplaceText(text, Mid(text, index, 5), LookupReplacement(Mid(text, index, 5)))
                     Continue While
                 ElseIf LookupReplacement(Mid(text, index, 6)) <> String.Empty Then
-                    text = FieldExtractor.wy(text, Mid(text, index, 6), LookupReplacement(Mid(text, index, 6)))
+                    text = FieldExtractor.ReplaceText(text, Mid(text, index, 6), LookupReplacement(Mid(text, index, 6)))
                     Continue While
                 End If
 

@@ -222,7 +222,7 @@ Public NotInheritable Class VideoBrowserControl
             End If
         End If
 
-        My.Forms.mainForm.changeBarErrorText(String.Empty)
+        My.Forms.MainForm.changeBarErrorText(String.Empty)
 
         ' The stop flag is cleared even when the empty-query check below then returns without
         ' searching.
@@ -234,7 +234,7 @@ Public NotInheritable Class VideoBrowserControl
         End If
         Me.clearDetail()
         Me.VideoTree.Nodes.Clear()
-        My.Forms.mainForm.changestatusNbVideoText(String.Empty)
+        My.Forms.MainForm.changestatusNbVideoText(String.Empty)
         If downForm_ IsNot Nothing Then
             downForm_.initInterface()
         End If
@@ -380,7 +380,7 @@ Public NotInheritable Class VideoBrowserControl
 
         ' The count is refreshed after every result, so the status shows progress during the
         ' search.
-        My.Forms.mainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
+        My.Forms.MainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
 
     End Sub
 
@@ -429,7 +429,7 @@ Public NotInheritable Class VideoBrowserControl
 
     Private Sub Cancel1() Handles clsSearch.Finished
         Try
-            My.Forms.mainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
+            My.Forms.MainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
         Catch ex As Exception
         Finally
             ' The search button is re-enabled in Finally, so a failure while updating the count
@@ -448,7 +448,7 @@ Public NotInheritable Class VideoBrowserControl
             Return
         End If
 
-        My.Forms.mainForm.changestatusPageText(txt)
+        My.Forms.MainForm.changestatusPageText(txt)
 
     End Sub
 
@@ -466,12 +466,12 @@ Public NotInheritable Class VideoBrowserControl
             Return
         End If
         Me.SearchButton.Enabled = bEnable
-        My.Forms.mainForm.SimpleItemLock1.Visible = bEnable
-        My.Forms.mainForm.SimpleButton14.Visible = Not (bEnable)
+        My.Forms.MainForm.SimpleItemLock1.Visible = bEnable
+        My.Forms.MainForm.SimpleButton14.Visible = Not (bEnable)
 
-        My.Forms.mainForm.changestatusPageText(txt)
+        My.Forms.MainForm.changestatusPageText(txt)
         If Not bEnable Then
-            My.Forms.mainForm.changestatusNbVideoText(txt)
+            My.Forms.MainForm.changestatusNbVideoText(txt)
         End If
 
     End Sub
@@ -761,7 +761,7 @@ Public NotInheritable Class VideoBrowserControl
         End If
         ' Only the node stored in the menu Tag is removed. Other selected nodes stay.
         selectTn.TreeList.DeleteNode(selectTn)
-        My.Forms.mainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
+        My.Forms.MainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
     End Sub
 
     Private Sub player(ByVal sender As Object, ByVal e As EventArgs)
@@ -775,7 +775,7 @@ Public NotInheritable Class VideoBrowserControl
             If selectTn Is Nothing Then
                 Return
             End If
-            My.Forms.mainForm.changeGroup(StringDecryptor.LookupString(326104584))
+            My.Forms.MainForm.changeGroup(StringDecryptor.LookupString(326104584))
             VideoConfig.Playlist.AddToPlaylist(selectTn(7).ToString())
         Catch ex As Exception
         End Try
@@ -904,7 +904,7 @@ Public NotInheritable Class VideoBrowserControl
 
         Me.clearDetail()
         Me.VideoTree.Nodes.Clear()
-        My.Forms.mainForm.changestatusNbVideoText(String.Empty)
+        My.Forms.MainForm.changestatusNbVideoText(String.Empty)
         If downForm_ IsNot Nothing Then
             downForm_.initInterface()
         End If
@@ -968,7 +968,7 @@ Public NotInheritable Class VideoBrowserControl
 
     Private Sub PageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageButton.Click
         Try
-            My.Forms.mainForm.changeGroup(StringDecryptor.LookupString(326104584))
+            My.Forms.MainForm.changeGroup(StringDecryptor.LookupString(326104584))
             VideoConfig.Playlist.AddToPlaylist(CStr(Me.PreviewImage.Tag))
 
         Catch ex As Exception

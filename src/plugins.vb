@@ -13,10 +13,10 @@ Public Class plugins
         Do While Not line.EndOfStream
             Dim str = line.ReadLine
             If Mid(str, 1, 8).ToLower = EDU.AFFICHE Then
-                author = FieldExtractor.specialReadWrite(str, EDU.AFFI, String.Empty)
+                author = FieldExtractor.ReplaceText(str, EDU.AFFI, String.Empty)
             End If
             If Mid(str, 1, 9).ToLower = EDU.VERSIONE Then
-                version = FieldExtractor.specialReadWrite(str, EDU.VERSIONE, String.Empty)
+                version = FieldExtractor.ReplaceText(str, EDU.VERSIONE, String.Empty)
             End If
             tconvert += 1
         Loop
