@@ -98,7 +98,7 @@ Friend Module Utilities
         'find the start of the end token
         If (startFound) Then
             Dim searchStart As Long = contentStart
-            Dim searchEnd As Long = Len(source) - endToken.Length
+            Dim searchEnd As Long = Len(source) - endToken.Length + 1
             Dim j As Long
             For j = searchStart To searchEnd
                 If Mid(source, j, endToken.Length) = endToken Then
