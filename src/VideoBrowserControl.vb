@@ -397,6 +397,7 @@ Public NotInheritable Class VideoBrowserControl
 
             Me.VideoTree.Visible = False
             downForm_.Visible = True
+            downForm_.initInterface()
             If Me.VideoTree.Nodes.Count > 0 Then
                 For i As Integer = 0 To Me.VideoTree.Nodes.Count - 1
                     ' The argument order of AddSearchResult differs from the column order. Node
@@ -792,7 +793,7 @@ Public NotInheritable Class VideoBrowserControl
             Return
         End If
 
-        VideoConfig.Player.playVideo(selectTn(0).ToString(), selectTn(7).ToString(), True)
+        VideoConfig.Player.AddDownloadItem(selectTn(0).ToString(), selectTn(7).ToString(), True)
 
     End Sub
 
@@ -821,7 +822,7 @@ Public NotInheritable Class VideoBrowserControl
             If Me.VideoTree.Nodes.Count = 0 Then
                 Return
             End If
-            For iTmp = 0 To Me.VideoTree.Nodes.Count
+            For iTmp = 0 To Me.VideoTree.Nodes.Count - 1
                 selectTn = Me.VideoTree.Nodes(iTmp)
                 selectTn.Checked = False
             Next
@@ -831,7 +832,7 @@ Public NotInheritable Class VideoBrowserControl
     End Sub
 
     Private Sub DownloadButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DownloadButton.Click
-        VideoConfig.Player.playVideo(Me.DetailTitleLabel.Text, CStr(Me.PreviewImage.Tag), True)
+        VideoConfig.Player.AddDownloadItem(Me.DetailTitleLabel.Text, CStr(Me.PreviewImage.Tag), True)
     End Sub
 
     ''' <summary>
@@ -853,19 +854,19 @@ Public NotInheritable Class VideoBrowserControl
                 If Me.VideoTree.Nodes.Count = 0 Then
                     Return
                 End If
-                For iTmp = 0 To Me.VideoTree.Nodes.Count
+                For iTmp = 0 To Me.VideoTree.Nodes.Count - 1
                     selectTn = Me.VideoTree.Nodes(iTmp)
                     ' In the tree view, a node is taken if it is either checked or selected.
                     If selectTn.Checked Or selectTn.Selected Then
                         If Not Utilities.IsInitialized Then
                             If nbAdded + nbQueued + nbExisting < CDbl(Utilities.StatusMessage) Then
                                 nbAdded += 1
-                                VideoConfig.Player.playVideo(selectTn(0).ToString(), selectTn(7).ToString(), True)
+                                VideoConfig.Player.AddDownloadItem(selectTn(0).ToString(), selectTn(7).ToString(), True)
                             Else
                                 nbRefused += 1
                             End If
                         Else
-                            VideoConfig.Player.playVideo(selectTn(0).ToString(), selectTn(7).ToString(), True)
+                            VideoConfig.Player.AddDownloadItem(selectTn(0).ToString(), selectTn(7).ToString(), True)
                         End If
                     End If
                 Next
@@ -879,12 +880,12 @@ Public NotInheritable Class VideoBrowserControl
                     If Not Utilities.IsInitialized Then
                         If nbAdded + nbQueued + nbExisting < CDbl(Utilities.StatusMessage) Then
                             nbAdded += 1
-                            VideoConfig.Player.playVideo(title, id, True)
+                            VideoConfig.Player.AddDownloadItem(title, id, True)
                         Else
                             nbRefused += 1
                         End If
                     Else
-                        VideoConfig.Player.playVideo(title, id, True)
+                        VideoConfig.Player.AddDownloadItem(title, id, True)
                     End If
                 Next
             End If
