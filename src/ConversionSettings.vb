@@ -42,4 +42,180 @@ Public NotInheritable Class ConversionSettings
     Public Minimized As Boolean = False
 
     Private Delegate Sub LogLineHandler(ByVal text As String, ByVal level As String)
+
+    ''' <summary>
+    ''' Fills a new queue record. link is the media link, title the row's title, filePath the file
+    ''' the download is written to and pageUrl the video page. With lookup True the link is still
+    ''' unknown (Minimized): Start has link #2 look it up first. Codec gets a key no other record
+    ''' has, which also tags the record's row.
+    ''' </summary>
+    Public Sub Initialize(ByVal link As String, ByVal title As String, ByVal filePath As String, ByVal pageUrl As String, ByVal lookup As Boolean)
+        Url = link
+        FileName = title
+        Extension = filePath
+        OutputFolder = pageUrl
+        Minimized = lookup
+        Codec = Guid.NewGuid().ToString()
+        CreatedAt = Date.Now
+    End Sub
+
+    ''' <summary>
+    ''' Starts a waiting record. One without its link has link #2 look it up and waits (ShowLog)
+    ''' until RenameItem fills it in; otherwise link #1 downloads Url to Extension under the key
+    ''' Codec, and its events tell SetProgress and UpdateStatus how the download goes.
+    ''' </summary>
+    Public Sub Start()
+        If TrimEnd <> 0 Or ShowLog Then Exit Sub
+        If Minimized Then
+            ShowLog = True
+            VideoConfig.Player.DOWNLOADER2.getVideoLinkAsync(OutputFolder)
+            Exit Sub
+        End If
+        TrimEnd = 1
+        Overwrite = False
+        VideoConfig.Player.DOWNLOADER.download(Url, Extension, Codec)
+    End Sub
+
+    ''' <summary>
+    ''' Stops the record: a running download is cancelled (link #1 then reports it ended with an
+    ''' error, which marks it failed), and a waiting one is marked stopped so the queue skips it.
+    ''' </summary>
+    Public Sub Cancel()
+        If TrimEnd > 1 Then Exit Sub
+        Overwrite = True
+        If TrimEnd = 1 Then
+            VideoConfig.Player.DOWNLOADER.cancelDownload(Codec)
+        Else
+            TrimEnd = 6
+            VideoConfig.Player.UpdateTreeNode(Codec, 4, Utilities.GetStatusText(42), String.Empty, 0, Color.Empty, String.Empty, String.Empty)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Puts the record back to waiting, so Start or the queue begins it again: its conversion is
+    ''' stopped and its counts cleared, and a record with no link has it looked up again. A download
+    ''' that is still running (or still ending after Cancel) is left as it is.
+    ''' </summary>
+    Public Sub Reset()
+        If TrimEnd = 1 Then Exit Sub
+        Cleanup()
+        TrimEnd = 0
+        Overwrite = False
+        RetryCount = 0
+        IsLoaded = False
+        ShowLog = False
+        Minimized = String.IsNullOrEmpty(Url)
+        TrimStart = 0
+        Channels = 0
+        Size = 0
+        Quality = String.Empty
+        VideoConfig.Player.UpdateTreeNode(Codec, 3, IniSettings.ConfigValue065, String.Empty, 0, Color.Empty, String.Empty, String.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Tries a failed record again. After a conversion the file it converted is converted anew;
+    ''' otherwise the record goes back to waiting and is downloaded again.
+    ''' </summary>
+    Public Sub Retry()
+        If IsLoaded AndAlso IO.File.Exists(myConverter.SourceFile) Then
+            Extension = myConverter.SourceFile
+            IsLoaded = False
+            RetryCount = 0
+            Overwrite = False
+            TrimEnd = 2
+        Else
+            Reset()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Gives the record a new file path. A file still being written keeps its name until the
+    ''' queue moves it (Verbose, Notes); one the record has downloaded is moved now, keeping its
+    ''' extension.
+    ''' </summary>
+    Public Sub SetFilePath(ByVal path As String)
+        If TrimEnd = 1 Or RetryCount = 1 Then
+            Notes = path
+            Verbose = True
+        ElseIf TrimEnd >= 2 AndAlso Channels > 0 AndAlso IO.File.Exists(Extension) Then
+            path = IO.Path.ChangeExtension(path, IO.Path.GetExtension(Extension))
+            IO.File.Move(Extension, path)
+            Extension = path
+        Else
+            Extension = path
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Converts the downloaded file into a file of the chosen format, with the arguments that
+    ''' format's settings give. myConverter's events fill Priority (percent), Volume (stage) and
+    ''' Height (seconds left), and its end sets RetryCount 2, which ProcessQueue waits for.
+    ''' </summary>
+    Public Sub BeginConversion()
+        myConverter = New ConversionJob
+        myConverter.SourceFile = Extension
+        myConverter.TargetFile = Utilities.GetUniqueFileName(IO.Path.ChangeExtension(Extension, VideoConfig.GetCurrentExtension()))
+        myConverter.Format = VideoConfig.BuildArguments()
+        myConverter.Tag = Codec
+        myConverter.Start()
+    End Sub
+
+    Public ReadOnly Property Converter As ConversionJob
+        Get
+            Return myConverter
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Stops the record's conversion while it runs; the converter removes what it wrote.
+    ''' </summary>
+    Public Sub Cleanup()
+        If _isRunning Then myConverter.Cancel()
+    End Sub
+
+    Private Sub OnConversionStarted() Handles myConverter.Started
+        _isRunning = True
+    End Sub
+
+    Private Sub OnConversionProgress(ByVal percent As Integer, ByVal stage As Integer, ByVal current As Long, ByVal total As Long) Handles myConverter.ProgressUpdate
+        Priority = percent
+        Volume = stage
+        Height = total - current
+    End Sub
+
+    Private Sub OnConversionFinished() Handles myConverter.Finished
+        _lastLine = myConverter.LastLine
+        _isRunning = False
+        IsLoaded = True
+        RetryCount = 2
+    End Sub
+
+    ''' <summary>
+    ''' The record as text for the details window, one item a line: title, page, media link, file,
+    ''' state, bytes received of the total, and after a conversion the converter's exit code and
+    ''' last line.
+    ''' </summary>
+    Public Function GetDetails() As String
+        Dim state As String
+        Select Case TrimEnd
+            Case 0
+                state = IniSettings.ConfigValue065
+            Case 1
+                state = IniSettings.ConfigValue080
+            Case 2
+                state = If(RetryCount = 1, IniSettings.ConfigValue063, IniSettings.ConfigValue065)
+            Case 10
+                state = IniSettings.ConfigValue062
+            Case Else
+                state = IniSettings.ConfigValue066 & " " & Quality
+        End Select
+        Dim details As String = IniSettings.ConfigValue054 & ": " & FileName & vbCrLf &
+            IniSettings.ConfigValue104 & " " & OutputFolder & vbCrLf &
+            IniSettings.ConfigValue095 & " " & Url & vbCrLf &
+            IniSettings.ConfigValue058 & ": " & Extension & vbCrLf &
+            IniSettings.ConfigValue055 & ": " & state & vbCrLf &
+            IniSettings.ConfigValue056 & ": " & Channels.ToString() & " / " & TrimStart.ToString()
+        If IsLoaded Then details = details & vbCrLf & myConverter.ExitCode.ToString() & ": " & _lastLine
+        Return details
+    End Function
 End Class

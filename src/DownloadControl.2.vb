@@ -14,7 +14,6 @@ Imports DevExpress.XtraTreeList.Nodes
 Partial Public NotInheritable Class DownloadControl
     Inherits System.Windows.Forms.UserControl
 
-    Private _comboLabels As Hashtable
 
 #Region " Opciones "
 
@@ -26,7 +25,7 @@ Partial Public NotInheritable Class DownloadControl
             VideoConfig.CurrentMode = StringDecryptor.LookupString(326091373)
         End If
 
-        Me.txtDownload.Text = VideoConfig.CurrentMode
+        Me._formatCombo.Text = VideoConfig.CurrentMode
 
         Dim retryValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326093097), String.Empty)
 
@@ -92,18 +91,18 @@ Partial Public NotInheritable Class DownloadControl
         End If
 
         If Utilities.UseProxy Then
-            Me.txtDownload.isUsingProxy = 1
-            Me.txtSearch.isUsingProxy = 1
+            Me.DOWNLOADER.isUsingProxy = 1
+            Me.DOWNLOADER2.isUsingProxy = 1
         Else
-            Me.txtDownload.isUsingProxy = 0
-            Me.txtSearch.isUsingProxy = 0
+            Me.DOWNLOADER.isUsingProxy = 0
+            Me.DOWNLOADER2.isUsingProxy = 0
         End If
 
-        Me.txtDownload.proxyName = Utilities.ProxyAddress
-        Me.txtDownload.proxyUser = Utilities.ProxyCredentials
+        Me.DOWNLOADER.proxyName = Utilities.ProxyAddress
+        Me.DOWNLOADER.proxyUser = Utilities.ProxyCredentials
 
-        Me.txtSearch.proxyName = Utilities.ProxyAddress
-        Me.txtSearch.proxyUser = Utilities.ProxyCredentials
+        Me.DOWNLOADER2.proxyName = Utilities.ProxyAddress
+        Me.DOWNLOADER2.proxyUser = Utilities.ProxyCredentials
 
         ' User agent and referer are only overwritten when the file has a value, so otherwise the
         ' values already in VideoConfig stay.
@@ -144,7 +143,7 @@ Partial Public NotInheritable Class DownloadControl
 
         If Utilities.StartIndex > 1 Then
             StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), StringDecryptor.LookupString(326093092))
-        ElseIf Me.opt_audio_OpenFolder.CheckState = CheckState.Checked Then
+        ElseIf Me.OpenFolderOnFinish_chk.CheckState = CheckState.Checked Then
             StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), StringDecryptor.LookupString(326104204))
         Else
             StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), StringDecryptor.LookupString(326093092))
@@ -155,9 +154,9 @@ Partial Public NotInheritable Class DownloadControl
         ' The cancel and wait come after ClearAll, and the unload only happens once canEnd is
         ' True. DoEvents keeps the UI pumping during the wait, so other event handlers can run
         ' before this method finishes.
-        If Me.txtDownload.isDownloading = True Then
-            Me.txtDownload.cancelALL()
-            Do While Me.txtDownload.canEnd = False
+        If Me.DOWNLOADER.isDownloading = True Then
+            Me.DOWNLOADER.cancelALL()
+            Do While Me.DOWNLOADER.canEnd = False
                 Application.DoEvents()
             Loop
         End If
@@ -169,7 +168,22 @@ Partial Public NotInheritable Class DownloadControl
 
 #Region " MultiIdioma "
 
-    Private Sub NoOpHandler()
+    ''' <summary>
+    ''' The language menu's items, one for each language file in the language folder, named as the
+    ''' file without the suffix that OnMenuItemClicked and the start add back. The main window
+    ''' shows them in its menu.
+    ''' </summary>
+    Public ReadOnly LanguageMenuItems As New List(Of ToolStripMenuItem)
+
+    Private Sub BuildLanguageMenu()
+        Dim suffix As String = StringDecryptor.LookupString(326104938)
+        If Not Directory.Exists(IniSettings.LanguageFolder()) Then Exit Sub
+        For Each languageFile As String In Directory.GetFiles(IniSettings.LanguageFolder(), "*" & suffix)
+            Dim name As String = Path.GetFileName(languageFile)
+            Dim item As New ToolStripMenuItem(name.Substring(0, name.Length - suffix.Length))
+            AddHandler item.Click, AddressOf OnMenuItemClicked
+            LanguageMenuItems.Add(item)
+        Next
     End Sub
 
     Private Sub OnMenuItemClicked(ByVal sender As Object, ByVal e As EventArgs)
@@ -181,17 +195,17 @@ Partial Public NotInheritable Class DownloadControl
 
     Public Sub ApplyLocalizedText()
 
-        Me.txtSearch.Text = IniSettings.ConfigValue071
-        Me.txtSearch.Columns(0).Caption = IniSettings.ConfigValue054
-        Me.txtSearch.Columns(1).Caption = IniSettings.ConfigValue055
-        Me.txtSearch.Columns(2).Caption = IniSettings.ConfigValue056
-        Me.txtSearch.Columns(3).Caption = IniSettings.ConfigValue078
+        Me.TreeList1.Text = IniSettings.ConfigValue071
+        Me.TreeList1.Columns(0).Caption = IniSettings.ConfigValue054
+        Me.TreeList1.Columns(1).Caption = IniSettings.ConfigValue055
+        Me.TreeList1.Columns(2).Caption = IniSettings.ConfigValue056
+        Me.TreeList1.Columns(3).Caption = IniSettings.ConfigValue078
 
-        Me.txtDownload.Text = IniSettings.ConfigValue057
-        Me.txtFolder.Text = IniSettings.ConfigValue058
-        Me.opt_audio_OpenFolder.Text = IniSettings.ConfigValue059
+        Me.Label3.Text = IniSettings.ConfigValue057
+        Me.Label4.Text = IniSettings.ConfigValue058
+        Me.OpenFolderOnFinish_chk.Text = IniSettings.ConfigValue059
 
-        Me.btn_Download.Text = IniSettings.ConfigValue087
+        Me.bt_FetchLink.Text = IniSettings.ConfigValue087
 
     End Sub
 
@@ -199,11 +213,49 @@ Partial Public NotInheritable Class DownloadControl
 
 #Region " Download CBO "
 
+    ''' <summary>
+    ''' The format combo: a combo box that keeps an image for each item, which DrawComboItem and
+    ''' MeasureComboItem draw beside the item's label.
+    ''' </summary>
+    Public NotInheritable Class ImageComboBox
+        Inherits ComboBox
+
+        Private ReadOnly _images As New ImageList With {.ImageSize = New Size(32, 32), .ColorDepth = ColorDepth.Depth32Bit}
+
+        Public ReadOnly Property Images As ImageList.ImageCollection
+            Get
+                Return _images.Images
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' DrawComboItem sets the item height while it draws. Only a new height is passed on, since
+        ''' Mono's combo box repaints on every set, which would draw the item again.
+        ''' </summary>
+        Public Shadows Property ItemHeight As Integer
+            Get
+                Return MyBase.ItemHeight
+            End Get
+            Set(ByVal value As Integer)
+                If value <> MyBase.ItemHeight Then MyBase.ItemHeight = value
+            End Set
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' The settings dialog calls this after it changed the audio settings: the chosen format's
+    ''' settings are applied again and its line in the combo is redrawn.
+    ''' </summary>
+    Public Sub refreshAll()
+        SaveSettings2()
+        Me._formatCombo.Invalidate()
+    End Sub
+
     Private Sub InitializeComboBox()
 
-        Me.txtDownload.DropDownStyle = ComboBoxStyle.DropDownList
+        Me._formatCombo.DropDownStyle = ComboBoxStyle.DropDownList
 
-        With Me.txtDownload.Images
+        With Me._formatCombo.Images
             .Add(SystemIcons.Application)
             ' Hashtable.Add throws on a duplicate key, so this method can only run once per
             ' _comboLabels instance, and _comboLabels must already exist. Labels are keyed 0 to 2,
@@ -217,21 +269,21 @@ Partial Public NotInheritable Class DownloadControl
             .Add(SystemIcons.Information)
         End With
 
-        Me.txtDownload.MaxDropDownItems = 3
-        Me.txtDownload.Items.Clear()
+        Me._formatCombo.MaxDropDownItems = 3
+        Me._formatCombo.Items.Clear()
 
-        Me.txtDownload.Text = String.Empty
+        Me._formatCombo.Text = String.Empty
         Dim index As Integer
         For index = 0 To 2
             ' Line breaks are removed only for the list entry text. Drawing and measuring use the
             ' stored label as it is.
             Dim label As String = Join(Split(_comboLabels(index), Environment.NewLine), String.Empty)
-            Me.txtDownload.Items.Add(label)
+            Me._formatCombo.Items.Add(label)
         Next
 
         ' In DropDownList style, setting Text selects the item with matching text, so CurrentMode
         ' must equal one of the three labels to show a selection.
-        Me.txtDownload.Text = VideoConfig.CurrentMode
+        Me._formatCombo.Text = VideoConfig.CurrentMode
     End Sub
 
     Private Sub DrawComboItem(ByVal sender As Object, ByVal e As DrawItemEventArgs)
@@ -262,20 +314,20 @@ Partial Public NotInheritable Class DownloadControl
                 brGray = New SolidBrush(Color.Gray)
                 BoldFont = New Font(StringDecryptor.LookupString(326103651), 10, FontStyle.Bold)
                 NormalFont = New Font(StringDecryptor.LookupString(326103651), 8)
-                itemImage = Me.txtDownload.Images(e.Index)
+                itemImage = Me._formatCombo.Images(e.Index)
 
-                If txtDownload.DrawMode = DrawMode.OwnerDrawVariable Then
+                If _formatCombo.DrawMode = DrawMode.OwnerDrawVariable Then
                     ' The height is the larger of image and text height plus 5%. For example, 32
                     ' and 15 give 33.6, which CInt turns into 34.
-                    measuredHeight = Math.Max(itemImage.Height, e.Graphics.MeasureString(itemText, Me.txtDownload.Font).Height) * 1.05
-                    Me.txtDownload.ItemHeight = CInt(measuredHeight)
+                    measuredHeight = Math.Max(itemImage.Height, e.Graphics.MeasureString(itemText, Me._formatCombo.Font).Height) * 1.05
+                    Me._formatCombo.ItemHeight = CInt(measuredHeight)
                 End If
 
                 isSelected = IsItemSelected(e.State)
 
                 gfx.FillRectangle(brTr, e.Bounds)
 
-                Dim img As Image = Me.txtDownload.Images(e.Index)
+                Dim img As Image = Me._formatCombo.Images(e.Index)
                 gfx.DrawImage(img, 5, e.Bounds.Top + (e.Bounds.Height - img.Height) \ 2)
                 gfx.DrawString(itemText, BoldFont, brBlack, e.Bounds.Left + img.Width + 5, e.Bounds.Top + 3)
 
@@ -321,21 +373,21 @@ Partial Public NotInheritable Class DownloadControl
             If Not e.Index < 0 Then
                 Dim itemText As String = _comboLabels(e.Index)
                 Dim unsplit As String = Join(Split(itemText, Environment.NewLine), String.Empty)
-                Dim itemImage As Image = txtDownload.Images(e.Index)
+                Dim itemImage As Image = _formatCombo.Images(e.Index)
 
                 ' Uses the same height rule as drawing, so measured and painted rows stay the same
                 ' size.
-                Dim measuredHeight As Single = Math.Max(itemImage.Height, e.Graphics.MeasureString(itemText, Me.txtDownload.Font).Height) * 1.05
+                Dim measuredHeight As Single = Math.Max(itemImage.Height, e.Graphics.MeasureString(itemText, Me._formatCombo.Font).Height) * 1.05
 
                 e.ItemHeight = CInt(measuredHeight)
 
-                If Me.txtDownload.DropDownStyle = ComboBoxStyle.DropDownList Then
-                    Me.txtDownload.ItemHeight = CInt(measuredHeight)
+                If Me._formatCombo.DropDownStyle = ComboBoxStyle.DropDownList Then
+                    Me._formatCombo.ItemHeight = CInt(measuredHeight)
                 Else
-                    Me.txtDownload.ItemHeight = CInt(e.Graphics.MeasureString(unsplit, Me.txtDownload.Font).Height * 1.05)
+                    Me._formatCombo.ItemHeight = CInt(e.Graphics.MeasureString(unsplit, Me._formatCombo.Font).Height * 1.05)
                 End If
 
-                e.ItemWidth = Me.txtDownload.Width
+                e.ItemWidth = Me._formatCombo.Width
 
             End If
         Catch ex As Exception
@@ -455,7 +507,7 @@ Partial Public NotInheritable Class DownloadControl
         targetPath = Utilities.GetUniqueFileName(targetPath)
 
         Dim item As New ConversionSettings
-        item.fc(url, title, targetPath, extra, False)
+        item.Initialize(url, title, targetPath, extra, False)
         Utilities.RecordList(count) = item
 
     End Sub
@@ -615,6 +667,9 @@ Partial Public NotInheritable Class DownloadControl
 
     End Function
 
+    Private Delegate Sub AddNodeHandler(ByVal url As String, ByVal title As String, ByVal extra As String, ByRef item As ConversionSettings)
+    Private Delegate Sub UpdateNodeHandler(ByVal key As String, ByVal imageIndex As Integer, ByVal status As String, ByVal info As String, ByVal bytes As Long, ByVal rowColor As Color, ByVal progress As String, ByVal newTitle As String)
+
     Private Sub AddTreeNode(ByVal url As String, ByVal title As String, ByVal extra As String, ByRef item As ConversionSettings)
 
         Try
@@ -630,12 +685,12 @@ Partial Public NotInheritable Class DownloadControl
                     Exit Sub
                 End If
 
-                Me.txtSearch.BeginUnboundLoad()
+                Me.TreeList1.BeginUnboundLoad()
 
                 parentNode = Nothing
 
                 Try
-                    With Me.txtSearch
+                    With Me.TreeList1
                         ' A Nothing parent adds the node at root level. The four values fill the
                         ' name, status, size and progress columns in that order.
                         node = .AppendNode(New Object() {item.FileName, String.Empty, 0, String.Empty}, parentNode)
@@ -650,7 +705,7 @@ Partial Public NotInheritable Class DownloadControl
 
                 ' EndUnboundLoad must always follow BeginUnboundLoad, which is why node errors are
                 ' caught inside.
-                Me.txtSearch.EndUnboundLoad()
+                Me.TreeList1.EndUnboundLoad()
 
             Catch ex As Exception
             End Try
@@ -695,27 +750,26 @@ Partial Public NotInheritable Class DownloadControl
     Public Sub UpdateTreeNode(ByVal key As String, ByVal imageIndex As Integer, ByVal status As String, ByVal info As String, ByVal bytes As Long, ByVal rowColor As Color, ByVal progress As String, ByVal newTitle As String)
         If Me.InvokeRequired Then
 
-            ' Off the UI thread the call is marshalled to adw with seven arguments, so newTitle is
-            ' not passed along on that path.
-            Me.Invoke(New UpdateNodeHandler(AddressOf adw), key, imageIndex, status, info, bytes, rowColor, progress)
+            ' Off the UI thread the call is marshalled to the UI thread with all its arguments.
+            Me.Invoke(New UpdateNodeHandler(AddressOf UpdateTreeNode), key, imageIndex, status, info, bytes, rowColor, progress, newTitle)
 
         Else
 
             Dim nodeIndex As Integer
-            For nodeIndex = 0 To Me.txtSearch.Nodes.Count - 1
+            For nodeIndex = 0 To Me.TreeList1.Nodes.Count - 1
                 ' Only top-level nodes are searched, and the first node with a matching Tag is
                 ' updated.
-                If Me.txtSearch.Nodes(nodeIndex).Tag = key Then
+                If Me.TreeList1.Nodes(nodeIndex).Tag = key Then
 
-                    Me.txtSearch.Nodes(nodeIndex).ImageIndex = imageIndex
-                    Me.txtSearch.Nodes(nodeIndex).SelectImageIndex = imageIndex
-                    Me.txtSearch.Nodes(nodeIndex).Item(1) = status
-                    Me.txtSearch.Nodes(nodeIndex).Item(2) = bytes
-                    Me.txtSearch.Nodes(nodeIndex).Item(3) = progress
+                    Me.TreeList1.Nodes(nodeIndex).ImageIndex = imageIndex
+                    Me.TreeList1.Nodes(nodeIndex).SelectImageIndex = imageIndex
+                    Me.TreeList1.Nodes(nodeIndex).Item(1) = status
+                    Me.TreeList1.Nodes(nodeIndex).Item(2) = bytes
+                    Me.TreeList1.Nodes(nodeIndex).Item(3) = progress
 
                     ' An empty newTitle keeps the current title. newTitle must not be Nothing,
                     ' because Length is read on it.
-                    If newTitle.Length > 0 Then Me.txtSearch.Nodes(nodeIndex).Item(0) = newTitle
+                    If newTitle.Length > 0 Then Me.TreeList1.Nodes(nodeIndex).Item(0) = newTitle
 
                     Exit For
                 End If

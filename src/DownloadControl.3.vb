@@ -16,6 +16,8 @@ Partial Public NotInheritable Class DownloadControl
 
 
 #Region " Events "
+    Private Delegate Sub SetValueDelegate(ByVal key As String, ByVal value As String)
+
     ''' <summary>
     ''' Safe to call from any thread, because a worker-thread call is re-sent through Invoke to the
     ''' UI thread. Only the first node whose Tag equals key has its column 0 set. An unknown key
@@ -26,9 +28,9 @@ Partial Public NotInheritable Class DownloadControl
             Dim callback As New SetValueDelegate(AddressOf SetNodeValue)
             Me.Invoke(callback, New Object() {key, value})
         Else
-            For index As Integer = 0 To TreeListControl1.Nodes.Count - 1
-                If (TreeListControl1.Nodes.Item(index).Tag = key) Then
-                    TreeListControl1.Nodes.Item(index).Item(0) = value
+            For index As Integer = 0 To TreeList1.Nodes.Count - 1
+                If (TreeList1.Nodes.Item(index).Tag = key) Then
+                    TreeList1.Nodes.Item(index).Item(0) = value
                     Exit For
                 End If
             Next
@@ -67,10 +69,10 @@ lnkdelete:
                 ' record's node from the list.
                 If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).UseCustomPath = True And Utilities.RecordList(index).KeepVideo = False)) Then
 
-                    For nodeIndex As Integer = 0 To TreeListControl1.Nodes.Count - 1
-                        If (Utilities.RecordList(index).Codec = TreeListControl1.Nodes.Item(nodeIndex).Tag) Then
-                            node = TreeListControl1.Nodes.Item(nodeIndex)
-                            TreeListControl1.DeleteNode(node)
+                    For nodeIndex As Integer = 0 To TreeList1.Nodes.Count - 1
+                        If (Utilities.RecordList(index).Codec = TreeList1.Nodes.Item(nodeIndex).Tag) Then
+                            node = TreeList1.Nodes.Item(nodeIndex)
+                            TreeList1.DeleteNode(node)
                             Utilities.RecordList(index).KeepVideo = True
                             GoTo lnkdelete
                         End If
@@ -193,12 +195,12 @@ lnkdelete:
                         fileSize = 0
                         rowIndex = 0
 
-                        For nodeIndex As Integer = 0 To TreeListControl1.Nodes.Count - 1
+                        For nodeIndex As Integer = 0 To TreeList1.Nodes.Count - 1
                             If VideoConfig.IsLoaded Then
                                 Exit Sub
                             End If
 
-                            If (Utilities.RecordList(index).Codec = TreeListControl1.Nodes.Item(nodeIndex).Tag) Then
+                            If (Utilities.RecordList(index).Codec = TreeList1.Nodes.Item(nodeIndex).Tag) Then
                                 ' UpdateStatus sets TrimEnd 2 when a download ends with error code
                                 ' 0.
                                 If (Utilities.RecordList(index).TrimEnd = 2) Then
@@ -286,6 +288,42 @@ lnkdelete:
 #End Region
 #Region " Functions "
     ''' <summary>
+    ''' A download has completed: it counts against the daily limit of the unregistered program
+    ''' (the second store, one character a download), and the output folder is opened when the
+    ''' option asks for it.
+    ''' </summary>
+    Private Sub NotifyCompleted()
+        Dim done As String = StorageHelper.ReadIniStringAlt(StringDecryptor.LookupString(326085783), StringDecryptor.LookupString(326085760), String.Empty)
+        StorageHelper.GetIniValueAlt(StringDecryptor.LookupString(326085783), StringDecryptor.LookupString(326085760), done & "1")
+        If VideoConfig.IsEnabled Then
+            StorageHelper.RunShellCommand(Utilities.DataFolder, String.Empty, String.Empty)
+        End If
+    End Sub
+    ''' <summary>
+    ''' Locks the URL box and "Get audio" while ScanUrls adds the links of the links dialog. It is
+    ''' called from the scan thread, so the call is passed to the UI thread.
+    ''' </summary>
+    Private Sub SetControlsEnabled(ByVal enabled As Boolean)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Boolean)(AddressOf SetControlsEnabled), enabled)
+        Else
+            TextBox2.Enabled = enabled
+            bt_FetchLink.Enabled = enabled
+        End If
+    End Sub
+    ''' <summary>
+    ''' The site's name in an address: the label of the host before its last one, so
+    ''' "http://www.example.com/watch" gives "example". Text that is no address gives an empty
+    ''' string.
+    ''' </summary>
+    Private Function ExtractSiteName(ByVal url As String) As String
+        Dim address As Uri = Nothing
+        If Not Uri.TryCreate(url, UriKind.Absolute, address) Then Return String.Empty
+        Dim labels As String() = address.Host.Split("."c)
+        If labels.Length < 2 Then Return address.Host
+        Return labels(labels.Length - 2)
+    End Function
+    ''' <summary>
     ''' Non-positive inputs return a fixed text instead of dividing by zero. For example, total
     ''' 3,000,000 and done 1,000,000 gives 33.33 followed by the suffix.
     ''' </summary>
@@ -330,7 +368,7 @@ lnkdelete:
         Return result
     End Function
     ''' <summary>
-    ''' Clipboard text is copied into TextBox1 only when its first 4 or first 3 characters,
+    ''' Clipboard text is copied into TextBox2 only when its first 4 or first 3 characters,
     ''' lowercased, equal the expected prefixes. Any clipboard error jumps to the handler and is
     ''' ignored.
     ''' </summary>
@@ -341,7 +379,7 @@ lnkdelete:
         If data.GetDataPresent(DataFormats.Text) Then
             Dim text As String = CStr(data.GetData(DataFormats.Text))
             If LCase(Mid(text, 1, 4)) = StringDecryptor.LookupString(326089829) Or LCase(Mid(text, 1, 3)) = StringDecryptor.LookupString(326090128) Then
-                TextBox1.Text = text
+                TextBox2.Text = text
             End If
 
         End If
@@ -362,7 +400,7 @@ ErrorHandler:
         Next
         ' Both arrays are reset to one empty slot, not zero length. AddEntry depends on RecordList
         ' always ending in an empty slot.
-        Me._downloadItems = New DownloadItem(0) {}
+        Me._downloadItems = New TransferCallbacks(0) {}
 
         For idx As Integer = 0 To Utilities.RecordList.Length - 1
             If (Not Utilities.RecordList(idx) Is Nothing) Then
@@ -371,7 +409,7 @@ ErrorHandler:
         Next
 
         Utilities.RecordList = New ConversionSettings(0) {}
-        TreeListControl1.Nodes.Clear()
+        TreeList1.Nodes.Clear()
 
         VideoConfig.History.Clear()
     End Sub
@@ -531,10 +569,10 @@ ErrorHandler:
     ''' that hold text in that mode's section. Empty keys keep the current values.
     ''' </summary>
     Public Sub SaveSettings2()
-        If (My.Forms.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326103375)) Then
-            My.Forms.MainForm.ModeComboBox.Text = StringDecryptor.LookupString(326089509)
+        If (Me._formatCombo.Text = StringDecryptor.LookupString(326103375)) Then
+            Me._formatCombo.Text = StringDecryptor.LookupString(326089509)
         End If
-        VideoConfig.CurrentMode = My.Forms.MainForm.ModeComboBox.Text
+        VideoConfig.CurrentMode = Me._formatCombo.Text
 
         Select Case VideoConfig.CurrentMode.ToUpper
             Case StringDecryptor.LookupString(326091373)
@@ -546,15 +584,15 @@ ErrorHandler:
         End Select
 
         Dim ss_pubkey As String = _
-         StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089567), String.Empty)
-        Dim ss_abr As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089536), String.Empty)
-        Dim ss_acodec As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089584), String.Empty)
-        Dim ss_ext As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089570), String.Empty)
-        Dim ss_aBitrate As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326088849), String.Empty)
-        Dim ss_abr_show As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
-        Dim ss_vcodec_show As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
-        Dim ss_ext_show As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
-        Dim ss_vcodec As String = StorageHelper.ReadIniString(My.Forms.MainForm.ModeComboBox.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
+         StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089567), String.Empty)
+        Dim ss_abr As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089536), String.Empty)
+        Dim ss_acodec As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089584), String.Empty)
+        Dim ss_ext As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089570), String.Empty)
+        Dim ss_aBitrate As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326088849), String.Empty)
+        Dim ss_abr_show As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
+        Dim ss_vcodec_show As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
+        Dim ss_ext_show As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
+        Dim ss_vcodec As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
 
         If ss_pubkey <> String.Empty Then
             VideoConfig.Title = ss_pubkey
@@ -584,7 +622,7 @@ ErrorHandler:
         If ss_vcodec <> String.Empty Then
             VideoConfig.BitRate = Val(ss_vcodec)
         End If
-        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090431), My.Forms.MainForm.ModeComboBox.Text)
+        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090431), Me._formatCombo.Text)
 
     End Sub
     ''' <summary>
@@ -688,6 +726,8 @@ ErrorHandler:
                     Exit For
                 End If
             Next
+            ' A download cancelled by ClearAll ends after its record is gone.
+            If index = Utilities.RecordList.Length Then Exit Sub
             UpdateTreeNode(key, 4, Utilities.GetStatusText(errorCode), StringDecryptor.LookupString(326089797), Utilities.RecordList(index).Size, _blueColor, String.Empty, String.Empty)
 
         End If
@@ -719,14 +759,14 @@ ErrorHandler:
     ''' its node.
     ''' </summary>
     Private Sub MarkSelected()
-        If TreeListControl1.Selection Is Nothing Then Exit Sub
-        If TreeListControl1.Selection.Count = 0 Then Exit Sub
+        If TreeList1.Selection Is Nothing Then Exit Sub
+        If TreeList1.Selection.Count = 0 Then Exit Sub
 
         Dim valNode As DevExpress.XtraTreeList.Nodes.TreeListNode
-        For selectedc As Integer = 0 To TreeListControl1.Selection.Count - 1
+        For selectedc As Integer = 0 To TreeList1.Selection.Count - 1
             For i As Integer = 0 To Utilities.RecordList.Length - 1
                 If Not Utilities.RecordList(i) Is Nothing Then
-                    valNode = TreeListControl1.Selection.Item(selectedc)
+                    valNode = TreeList1.Selection.Item(selectedc)
                     If Utilities.RecordList(i).Codec = valNode.Tag Then
                         Utilities.RecordList(i).Cancel()
                         Utilities.RecordList(i).Cleanup()

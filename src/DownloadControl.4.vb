@@ -204,10 +204,15 @@ Partial Public NotInheritable Class DownloadControl
         Dim serial As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326094775), StringDecryptor.LookupString(326094804), String.Empty)
         Dim requestUrl As String = StringDecryptor.LookupString(326091878) & userName & StringDecryptor.LookupString(326092238) & serial
         Dim answer As String
-        Dim request As WebRequest = WebRequest.Create(requestUrl)
-        Dim response As WebResponse = request.GetResponse()
-        reader = New StreamReader(response.GetResponseStream())
-        answer = reader.ReadLine()
+        ' A licence server that cannot be reached counts as a refusal.
+        Try
+            Dim request As WebRequest = WebRequest.Create(requestUrl)
+            Dim response As WebResponse = request.GetResponse()
+            reader = New StreamReader(response.GetResponseStream())
+            answer = reader.ReadLine()
+        Catch ex As Exception
+            Return False
+        End Try
         If (answer = StringDecryptor.LookupString(326104204)) Then
             activated = True
             My.Forms.MainForm.RibbonControl.ApplicationCaption = StringDecryptor.LookupString(326091854)
@@ -288,20 +293,20 @@ Partial Public NotInheritable Class DownloadControl
                             End If
                         End If
                     Else
-                        Me.VideoDownloader.getVideoLinkAsync(url)
+                        Me.DOWNLOADER2.getVideoLinkAsync(url)
                     End If
                 End If
         End Select
-        Me.UrlButtonEdit.Enabled = True
+        Me.TextBox2.Enabled = True
     End Sub
 
     Private Sub OnInputCleared(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.UrlButtonEdit.Enabled = False
-        Me.UrlButtonEdit.Text = String.Empty
+        Me.TextBox2.Enabled = False
+        Me.TextBox2.Text = String.Empty
     End Sub
 
     Private Sub DisableOnKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
-        Me.UrlButtonEdit.Enabled = False
+        Me.TextBox2.Enabled = False
     End Sub
 
 
@@ -316,14 +321,14 @@ Partial Public NotInheritable Class DownloadControl
 
                 If e.Node.Tag = Utilities.RecordList(index).Codec Then
                     If Utilities.RecordList(index).TrimEnd = 1 Or Utilities.RecordList(index).TrimEnd = 6 Then
-                        e.RepositoryItem = Me.ButtonEditRepositoryItem
+                        e.RepositoryItem = Me.RepositoryItemProgressBar1
                         Exit While
                     End If
                     If Utilities.RecordList(index).RetryCount = 1 Then
-                        e.RepositoryItem = Me.MarqueeRepositoryItem
+                        e.RepositoryItem = Me.RepositoryItemProgressBar2
                         Exit While
                     Else
-                        e.RepositoryItem = Me.ProgressRepositoryItem
+                        e.RepositoryItem = Me.RepositoryItemProgressBar3
                         Exit While
                     End If
                 End If
@@ -333,16 +338,16 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
     Private Sub RefreshSelectedItems()
-        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
-        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+        If Me.TreeList1.Selection Is Nothing Then Exit Sub
+        If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
         Dim selectionIndex As Integer = 0
-        While selectionIndex <= Me.DownloadTreeList.Selection.Count - 1
+        While selectionIndex <= Me.TreeList1.Selection.Count - 1
 
             Dim index As Integer = 0
             While index <= Utilities.RecordList.Length - 1
                 If Utilities.RecordList(index) IsNot Nothing Then
-                    If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(selectionIndex).Tag Then
+                    If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(selectionIndex).Tag Then
                         Utilities.RecordList(index).Reset()
                         Utilities.RecordList(index).Start()
                     End If
@@ -355,16 +360,16 @@ Partial Public NotInheritable Class DownloadControl
 
 
     Private Sub RefreshAllItems()
-        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
-        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+        If Me.TreeList1.Selection Is Nothing Then Exit Sub
+        If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
         Dim nodeIndex As Integer = 0
-        While nodeIndex <= Me.DownloadTreeList.Nodes.Count - 1
+        While nodeIndex <= Me.TreeList1.Nodes.Count - 1
 
             Dim index As Integer = 0
             While index <= Utilities.RecordList.Length - 1
                 If Utilities.RecordList(index) IsNot Nothing Then
-                    If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Nodes(nodeIndex).Tag Then
+                    If Utilities.RecordList(index).Codec = Me.TreeList1.Nodes(nodeIndex).Tag Then
                         Utilities.RecordList(index).Reset()
                         Utilities.RecordList(index).Start()
                     End If
@@ -381,7 +386,7 @@ Partial Public NotInheritable Class DownloadControl
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
             Dim node As TreeListNode = Nothing
-            node = Me.DownloadTreeList.Selection(0)
+            node = Me.TreeList1.Selection(0)
 
             If node Is Nothing Then Exit Sub
 
@@ -422,7 +427,7 @@ Partial Public NotInheritable Class DownloadControl
             deleteItem.Image = ImageResources.Delete()
             menu.Items.Add(deleteItem)
 
-            If Me.DownloadTreeList.Selection.Count = 1 Then
+            If Me.TreeList1.Selection.Count = 1 Then
                 Dim renameItem As DevExpress.Utils.Menu.DXMenuItem
                 renameItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue155, AddressOf OnRenameItemClick)
                 renameItem.Tag = node
@@ -444,7 +449,7 @@ Partial Public NotInheritable Class DownloadControl
             menu.Items.Add(groupItem)
 
 
-            If Me.DownloadTreeList.Selection.Count = 1 Then
+            If Me.TreeList1.Selection.Count = 1 Then
                 Dim index As Integer = 0
                 While index <= Utilities.RecordList.Length - 1
                     If Utilities.RecordList(index) IsNot Nothing Then
@@ -563,8 +568,8 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
     Private Sub MarkCompletedItems()
-        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
-        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+        If Me.TreeList1.Selection Is Nothing Then Exit Sub
+        If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
 
         Dim index As Integer = 0
@@ -573,8 +578,8 @@ Partial Public NotInheritable Class DownloadControl
                 If Utilities.RecordList(index).TrimEnd = 6 Or Utilities.RecordList(index).TrimEnd = 11 Then
 
                     Dim nodeIndex As Integer = 0
-                    While nodeIndex <= Me.DownloadTreeList.Nodes.Count - 1
-                        If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Nodes(nodeIndex).Tag Then
+                    While nodeIndex <= Me.TreeList1.Nodes.Count - 1
+                        If Utilities.RecordList(index).Codec = Me.TreeList1.Nodes(nodeIndex).Tag Then
                             Utilities.RecordList(index).UseCustomPath = True
                             Exit While
                         End If
@@ -591,14 +596,14 @@ Partial Public NotInheritable Class DownloadControl
 
     Private Sub ShowSelectedDetails()
 
-        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
-        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+        If Me.TreeList1.Selection Is Nothing Then Exit Sub
+        If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
         Dim index As Integer = 0
         While index <= Utilities.RecordList.Length - 1
 
             If Utilities.RecordList(index) IsNot Nothing Then
-                If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
+                If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(0).Tag Then
 
                     My.Forms.DetailsForm.DetailsMemoEdit.Text = Utilities.RecordList(index).GetDetails()
                     My.Forms.DetailsForm.Show()
@@ -611,15 +616,15 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
     Private Sub EditSelectedItem()
-        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
-        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+        If Me.TreeList1.Selection Is Nothing Then Exit Sub
+        If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
 
         Dim index As Integer = 0
         While index <= Utilities.RecordList.Length - 1
 
             If Utilities.RecordList(index) IsNot Nothing Then
-                If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
+                If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(0).Tag Then
 
                     My.Forms.EditForm.OutputFolderTextEdit.Text = Utilities.RecordList(index).OutputFolder
                     My.Forms.EditForm.UrlTextEdit.Text = Utilities.RecordList(index).Url
@@ -633,8 +638,8 @@ Partial Public NotInheritable Class DownloadControl
 
     Private Sub OpenSelectedLink(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
-        If Me.DownloadTreeList.Selection Is Nothing Then Exit Sub
-        If Me.DownloadTreeList.Selection.Count = 0 Then Exit Sub
+        If Me.TreeList1.Selection Is Nothing Then Exit Sub
+        If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
         Dim index As Integer = 0
 
@@ -642,7 +647,7 @@ Partial Public NotInheritable Class DownloadControl
 
 
             If Not Utilities.RecordList(index) Is Nothing Then
-                If Utilities.RecordList(index).Codec = Me.DownloadTreeList.Selection(0).Tag Then
+                If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(0).Tag Then
 
 
                     If Utilities.RecordList(index).RetryCount = 2 Then
@@ -733,4 +738,150 @@ Partial Public NotInheritable Class DownloadControl
             index += 1
         End While
     End Sub
+
+#Region " Wiring "
+
+    ''' <summary>
+    ''' Joins the panel's controls, its timers and the two links to their handlers. Link #1
+    ''' downloads and reports progress and the end of each download; link #2 looks up the media
+    ''' link of a page.
+    ''' </summary>
+    Private Sub WireEvents()
+        AddHandler ConvertionQueueTimer.Tick, AddressOf ProcessQueue
+        AddHandler ConvertionTimerCheck.Tick, AddressOf PasteUrl
+        AddHandler bt_FetchLink.Click, AddressOf OnGetAudioClick
+        AddHandler TextBox2.KeyDown, AddressOf OnUrlKeyDown
+        AddHandler bt_SelectFolder.Click, AddressOf OnSelectFolderClick
+        AddHandler bt_TestOutDir.Click, AddressOf OnOpenOutputFolderClick
+        AddHandler _formatCombo.DrawItem, AddressOf DrawComboItem
+        AddHandler _formatCombo.MeasureItem, AddressOf MeasureComboItem
+        AddHandler _formatCombo.SelectionChangeCommitted, AddressOf SaveSettings2
+        AddHandler TreeList1.MouseUp, AddressOf ShowContextMenu
+        AddHandler TreeList1.MouseDoubleClick, AddressOf OpenSelectedLink
+        AddHandler TreeList1.CustomNodeCellEdit, AddressOf OnCustomNodeCellEdit
+        AddHandler DOWNLOADER.progress, AddressOf SetProgress
+        AddHandler DOWNLOADER.finished, AddressOf UpdateStatus
+        AddHandler DOWNLOADER2.linkFound, AddressOf OnLinkFound
+    End Sub
+
+    ''' <summary>
+    ''' Link #2 reports each page it looked up. A page already in the list is a record waiting for
+    ''' its link, which RenameItem fills in; any other page is a new row (AddEntry). A page with no
+    ''' link also goes to the error log.
+    ''' </summary>
+    Private Sub OnLinkFound(ByVal kind As Integer, ByVal pageUrl As String, ByVal title As String, ByVal link As String)
+        If IsUrlQueued(pageUrl) Then
+            RenameItem(kind, pageUrl, title, link)
+            If kind = 1 Then Exit Sub
+        End If
+        AddEntry(kind, pageUrl, title, link)
+    End Sub
+
+    ''' <summary>
+    ''' "Get audio" takes the address in the URL box, which is emptied and locked until
+    ''' StartDownload is done with it (also when StartDownload turns it down with a message).
+    ''' </summary>
+    Private Sub OnGetAudioClick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim url As String = Me.TextBox2.Text.Trim()
+        OnInputCleared(sender, e)
+        StartDownload(url)
+        Me.TextBox2.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Enter in the URL box starts the address typed, with the box locked meanwhile.
+    ''' </summary>
+    Private Sub OnUrlKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        If e.KeyCode <> Keys.Enter Then Exit Sub
+        DisableOnKeyDown(sender, e)
+        StartDownload(Me.TextBox2.Text.Trim())
+        Me.TextBox2.Enabled = True
+    End Sub
+
+    Private Sub OnSelectFolderClick(ByVal sender As Object, ByVal e As EventArgs)
+        Me.FolderBrowserDialog1.SelectedPath = Utilities.DataFolder
+        If Me.FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Utilities.DataFolder = Me.FolderBrowserDialog1.SelectedPath
+        Utilities.NormalizeDataFolder()
+        Me.OutLoc_txt.Text = Utilities.DataFolder
+    End Sub
+
+    Private Sub OnOpenOutputFolderClick(ByVal sender As Object, ByVal e As EventArgs)
+        StorageHelper.RunShellCommand(Utilities.DataFolder, String.Empty, String.Empty)
+    End Sub
+
+#End Region
+
+#Region " Download list menu "
+
+    ''' <summary>
+    ''' The record of the row a menu item was made for, or Nothing.
+    ''' </summary>
+    Private Function GetMenuRecord(ByVal sender As Object) As ConversionSettings
+        Dim menuItem As DevExpress.Utils.Menu.DXMenuItem = TryCast(sender, DevExpress.Utils.Menu.DXMenuItem)
+        If menuItem Is Nothing Then Return Nothing
+        Dim node As TreeListNode = TryCast(menuItem.Tag, TreeListNode)
+        If node Is Nothing Then Return Nothing
+        For index As Integer = 0 To Utilities.RecordList.Length - 1
+            If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = node.Tag Then
+                Return Utilities.RecordList(index)
+            End If
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub OnStartItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        RefreshSelectedItems()
+    End Sub
+
+    ''' <summary>
+    ''' Stops the selected rows: a running download is cancelled and a waiting one is not started.
+    ''' </summary>
+    Private Sub OnStopItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        For selectionIndex As Integer = 0 To Me.TreeList1.Selection.Count - 1
+            For index As Integer = 0 To Utilities.RecordList.Length - 1
+                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = Me.TreeList1.Selection(selectionIndex).Tag Then
+                    Utilities.RecordList(index).Cancel()
+                End If
+            Next
+        Next
+    End Sub
+
+    Private Sub OnOpenFolderClick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim record As ConversionSettings = GetMenuRecord(sender)
+        If record Is Nothing Then Exit Sub
+        StorageHelper.RunShellCommand(Path.GetDirectoryName(record.Extension), String.Empty, String.Empty)
+    End Sub
+
+    Private Sub OnDetailsItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        ShowSelectedDetails()
+    End Sub
+
+    Private Sub OnDeleteItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        OnRefreshClick(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Asks for a new title, which names the row and the record's file like a title found by
+    ''' link #2 (RenameItem).
+    ''' </summary>
+    Private Sub OnRenameItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim record As ConversionSettings = GetMenuRecord(sender)
+        If record Is Nothing Then Exit Sub
+        Dim title As String = InputBox(IniSettings.ConfigValue155, IniSettings.ConfigValue155, record.FileName)
+        If title.Length = 0 Then Exit Sub
+        title = Utilities.FilterCharacters(title, StringDecryptor.LookupString(326088921))
+        If title.Length > 255 Then title = title.Substring(0, 255)
+        title = title.Trim()
+        If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
+        record.FileName = title
+        record.SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
+        SetNodeValue(record.Codec, title)
+    End Sub
+
+    Private Sub OnPropertiesItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        EditSelectedItem()
+    End Sub
+
+#End Region
 End Class

@@ -15,7 +15,7 @@ Partial Public NotInheritable Class DownloadControl
         Me.TableLayoutPanel6 = New System.Windows.Forms.TableLayoutPanel
         Me.TableLayoutPanel8 = New System.Windows.Forms.TableLayoutPanel
         Me.Label3 = New System.Windows.Forms.Label
-        Me.Kbps_cmb = New System.Windows.Forms.ComboBox
+        Me._formatCombo = New ImageComboBox
         Me.SmpConvertButton = New DevExpress.XtraEditors.SimpleButton
         Me.TableLayoutPanel9 = New System.Windows.Forms.TableLayoutPanel
         Me.Label4 = New System.Windows.Forms.Label
@@ -78,7 +78,7 @@ Partial Public NotInheritable Class DownloadControl
         Me.TableLayoutPanel1.ColumnCount = 1
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel4, 0, 2)
-        Me.TableLayoutPanel1.Controls.Add(Me.TreeList1, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.TreeList1, 0, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2, 0, 0)
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
@@ -152,7 +152,7 @@ Partial Public NotInheritable Class DownloadControl
         Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 110.0!))
         Me.TableLayoutPanel8.Controls.Add(Me.Label3, 0, 0)
-        Me.TableLayoutPanel8.Controls.Add(Me.Kbps_cmb, 1, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me._formatCombo, 1, 0)
         Me.TableLayoutPanel8.Controls.Add(Me.SmpConvertButton, 2, 0)
         Me.TableLayoutPanel8.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel8.Location = New System.Drawing.Point(0, 10)
@@ -172,17 +172,17 @@ Partial Public NotInheritable Class DownloadControl
         Me.Label3.TabIndex = 6
         Me.Label3.Text = "Convert quality"
         'Kbps_cmb
-        Me.Kbps_cmb.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Kbps_cmb.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Kbps_cmb.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawVariable
-        Me.Kbps_cmb.DropDownStyle = System.Windows.Forms.ComboBoxStyle.Simple
-        Me.Kbps_cmb.IntegralHeight = False
-        Me.Kbps_cmb.Location = New System.Drawing.Point(109, 3)
-        Me.Kbps_cmb.Margin = New System.Windows.Forms.Padding(0, 3, 3, 3)
-        Me.Kbps_cmb.MaxDropDownItems = 100
-        Me.Kbps_cmb.Name = "Kbps_cmb"
-        Me.Kbps_cmb.Size = New System.Drawing.Size(232, 44)
-        Me.Kbps_cmb.TabIndex = 5
+        Me._formatCombo.Cursor = System.Windows.Forms.Cursors.Hand
+        Me._formatCombo.Dock = System.Windows.Forms.DockStyle.Fill
+        Me._formatCombo.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawVariable
+        Me._formatCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.Simple
+        Me._formatCombo.IntegralHeight = False
+        Me._formatCombo.Location = New System.Drawing.Point(109, 3)
+        Me._formatCombo.Margin = New System.Windows.Forms.Padding(0, 3, 3, 3)
+        Me._formatCombo.MaxDropDownItems = 100
+        Me._formatCombo.Name = "Kbps_cmb"
+        Me._formatCombo.Size = New System.Drawing.Size(232, 44)
+        Me._formatCombo.TabIndex = 5
         'SmpConvertButton
         Me.SmpConvertButton.Appearance.Options.UseTextOptions = True
         Me.SmpConvertButton.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center

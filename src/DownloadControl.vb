@@ -6,62 +6,62 @@ Partial Public NotInheritable Class DownloadControl
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
-    Friend WithEvents _mainLayout As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _secondLayout As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _urlTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _urlLabel As System.Windows.Forms.Label
-    Friend WithEvents _folderBrowser As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents _clipboardTimer As System.Windows.Forms.Timer
-    Friend WithEvents _imageList As System.Windows.Forms.ImageList
-    Friend WithEvents _toolTip As System.Windows.Forms.ToolTip
-    Friend WithEvents _actionTimer As System.Windows.Forms.Timer
-    Friend WithEvents _statusImages As System.Windows.Forms.ImageList
-    Friend WithEvents _contextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _cancelMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _cancelAllMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _separatorFour As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents _removeErrorsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _separatorOne As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents _showLogMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _separatorTwo As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents _informationMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _downloadTree As DevExpress.XtraTreeList.TreeList
-    Friend WithEvents _fileNameColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
-    Friend WithEvents _statusColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
-    Friend WithEvents _progressColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
-    Friend WithEvents _remainingColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
-    Friend WithEvents _convertProgressBar As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
-    Friend WithEvents _downloadProgressBar As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
-    Friend WithEvents _doneProgressBar As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
-    Friend WithEvents _asyncLinkTimer As System.Windows.Forms.Timer
-    Friend WithEvents _saveFileDialog As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents _layoutPanelFive As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _layoutPanelSeven As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _layoutPanelSix As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _layoutPanelThree As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _formatLabel As System.Windows.Forms.Label
-    Friend WithEvents _formatCombo As System.Windows.Forms.ComboBox
-    Friend WithEvents _layoutPanelFour As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _pathLabel As System.Windows.Forms.Label
-    Friend WithEvents _pathTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _convertLayout As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _previewCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _timeLeftLabel As System.Windows.Forms.Label
-    Friend WithEvents _logoBox As System.Windows.Forms.PictureBox
-    Friend WithEvents _layoutPanelEight As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _autoCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
-    Friend WithEvents _previewCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents _startButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents _stopButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents _browseButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents _pasteButton As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents _downloader As videoDownloaderLib.link
-    Friend WithEvents _asyncDownloader As videoDownloaderLib.link
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents ConvertionTimerCheck As System.Windows.Forms.Timer
+    Friend WithEvents ConvertButtonImageList As System.Windows.Forms.ImageList
+    Friend WithEvents MultiPlatformToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ConvertionQueueTimer As System.Windows.Forms.Timer
+    Friend WithEvents TreeListImagesList As System.Windows.Forms.ImageList
+    Friend WithEvents LinksMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents LinksMenu_Item1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LinksMenu_Item2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LinksMenu_Item3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LinksMenu_Item4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LinksMenu_Item5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LinksMenu_Item6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LinksMenu_Item7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LinksMenu_Item8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeList1 As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents TreeListColumn1 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents TreeListColumn2 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents TreeListColumn4 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents TreeListColumn5 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents RepositoryItemProgressBar1 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Friend WithEvents RepositoryItemProgressBar2 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Friend WithEvents RepositoryItemProgressBar3 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Friend WithEvents LoadingAnimtationTimer As System.Windows.Forms.Timer
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel11 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents _formatCombo As ImageComboBox
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents OutLoc_txt As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents fDownload_chk As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents OpenFolderOnFinish_chk As System.Windows.Forms.CheckBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents fDownload_chk2 As System.Windows.Forms.CheckBox
+    Friend WithEvents bt_FetchLink As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SmpConvertButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents bt_SelectFolder As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents bt_TestOutDir As DevExpress.XtraEditors.SimpleButton
+    Public WithEvents DOWNLOADER As videoDownloaderLib.link
+    Public WithEvents DOWNLOADER2 As videoDownloaderLib.link
 
     Dim _isBusy As Boolean
 
-    Dim _downloadItems() As DownloadItem
+    Dim _downloadItems() As TransferCallbacks
 
     Dim _workerThread As Threading.Thread
     Dim _workerRunning As Boolean
@@ -99,7 +99,7 @@ Partial Public NotInheritable Class DownloadControl
 
             StorageHelper.EnsureAppDataFolder()
 
-            Call NoOpHandler()
+            Call BuildLanguageMenu()
 
             Dim _onStartup As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104927), StringDecryptor.LookupString(326104908), String.Empty)
 
@@ -127,13 +127,16 @@ Partial Public NotInheritable Class DownloadControl
             Utilities.InitializeDataFolder()
 
             ' The path box shows the data folder, so InitializeDataFolder must run first.
-            _pathTextBox.Text = Utilities.DataFolder
+            OutLoc_txt.Text = Utilities.DataFolder
 
-            Me._downloader = New videoDownloaderLib.link
+            Me.DOWNLOADER = New videoDownloaderLib.link
 
-            _downloader.setLicenceKey(0, 0, 0, 0)
-            Me._asyncDownloader = New videoDownloaderLib.link
-            _asyncDownloader.setLicenceKey(0, 0, 0, 0)
+            DOWNLOADER.setLicenceKey(0, 0, 0, 0)
+            Me.DOWNLOADER2 = New videoDownloaderLib.link
+            DOWNLOADER2.setLicenceKey(0, 0, 0, 0)
+
+            WireEvents()
+            LoadBlockList()
 
             ' ReDim with an upper bound of 0 leaves each array with one slot, index 0, rather than
             ' empty.
@@ -168,12 +171,12 @@ Partial Public NotInheritable Class DownloadControl
 
             InitializeComboBox()
 
-            Me._downloadTree.Update()
+            Me.TreeList1.Update()
 
             ' The player is given the tree's window handle, so it draws inside the tree control's
             ' area. blankScreen then clears that area.
             VideoConfig.CurrentVideo = New VideoShowerLib.videoClass
-            VideoConfig.CurrentVideo.initSDL(CInt(Me._downloadTree.Handle))
+            VideoConfig.CurrentVideo.initSDL(CInt(Me.TreeList1.Handle))
             VideoConfig.CurrentVideo.blankScreen()
 
 

@@ -23,6 +23,7 @@ Partial Class MainForm
         Me.DownloadNavItem = New DevExpress.XtraBars.BarButtonItem
         Me.SimpleItemLock1 = New DevExpress.XtraBars.BarButtonItem
         Me.SimpleButton14 = New DevExpress.XtraBars.BarButtonItem
+        Me.QueueCheckedItem = New DevExpress.XtraBars.BarButtonItem
         Me.PlaylistNavItem = New DevExpress.XtraBars.BarButtonItem
         Me.PreviewNavItem = New DevExpress.XtraBars.BarButtonItem
         Me.RegisterNavBarItem = New DevExpress.XtraBars.BarButtonItem
@@ -47,12 +48,13 @@ Partial Class MainForm
         'RibbonControl
         '
         Me.RibbonControl.ApplicationCaption = "YoutubeToMp3"
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SimpleItemLock1, Me.SimpleButton14, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.FaqItem, Me.AboutItem})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SimpleItemLock1, Me.SimpleButton14, Me.QueueCheckedItem, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.FaqItem, Me.AboutItem})
         Me.RibbonControl.Name = "RibbonControl"
         Me.DownloadNavItem.Caption = "Download"
         Me.SimpleItemLock1.Caption = "Search"
         Me.SimpleButton14.Caption = "Stop search"
         Me.SimpleButton14.Visible = False
+        Me.QueueCheckedItem.Caption = "Download checked"
         Me.PlaylistNavItem.Caption = "Playlist"
         Me.PreviewNavItem.Caption = "Unlock"
         Me.RegisterNavBarItem.Caption = "Register"
@@ -111,6 +113,7 @@ Partial Class MainForm
     Friend WithEvents DownloadNavItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents SimpleItemLock1 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents SimpleButton14 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents QueueCheckedItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents PlaylistNavItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents PreviewNavItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RegisterNavBarItem As DevExpress.XtraBars.BarButtonItem

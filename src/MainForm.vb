@@ -107,6 +107,10 @@ Public Class MainForm
         VideoConfig.Options.CancelSearch()
     End Sub
 
+    Private Sub QueueCheckedItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles QueueCheckedItem.ItemClick
+        VideoConfig.Options.AddCheckedToPlaylist()
+    End Sub
+
     Private Sub PlaylistNavItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistNavItem.ItemClick
         ShowPanel(VideoConfig.Playlist)
     End Sub

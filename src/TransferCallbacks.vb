@@ -13,4 +13,15 @@ Public NotInheritable Class TransferCallbacks
     Public Delegate Sub TotalHandler(ByVal value As Long)
     Public Delegate Sub CompleteHandler()
     Public Delegate Sub ErrorHandler(ByVal ex As System.Exception)
+
+    ''' <summary>
+    ''' Drops the handlers, so a transfer that still reports after ClearAll reaches no one.
+    ''' </summary>
+    Public Sub Dispose()
+        _onProgress = Nothing
+        _onTotal = Nothing
+        _onComplete = Nothing
+        _onError = Nothing
+        _busy = False
+    End Sub
 End Class

@@ -1,0 +1,106 @@
+''' <summary>
+''' The download list's context-menu commands, its record's details and the language menu.
+''' </summary>
+Public Class DownloadMenuTests
+
+    Private Shared Function Queued(ByVal download As DownloadPanel, ByVal name As String) As ConversionSettings
+        download.Panel.TextBox2.Text = download.Page(name)
+        download.Panel.bt_FetchLink.PerformClick()
+        DownloadPanel.WaitFor(Function() download.Records().Any(Function(record) record.OutputFolder = download.Page(name) And record.TrimEnd = 1 And record.Channels > 0))
+        Return download.Records().Single(Function(record) record.OutputFolder = download.Page(name))
+    End Function
+
+    <Fact>
+    Public Sub StopCancelsTheRunningDownloadAndRetryFetchesItAgain()
+        Using download As New DownloadPanel
+            Dim record As ConversionSettings = Queued(download, "stopped")
+            download.MenuCommand("OnStopItemClick")
+            DownloadPanel.WaitFor(Function() record.TrimEnd = 6 AndAlso download.Panel.TreeList1.Nodes(0)(1) = Utilities.GetStatusText(42))
+            download.MenuCommand("OnRetryItemClick")
+            DownloadPanel.WaitFor(Function() record.TrimEnd >= 2 And record.TrimEnd <> 6)
+            Assert.Equal(DownloadPanel.Wave().Length, record.Channels)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheSelectedRows()
+        Using download As New DownloadPanel
+            download.Panel.AddDownloadItem("one", download.Page("one"), True)
+            download.Panel.AddDownloadItem("two", download.Page("two"), True)
+            download.Panel.TreeList1.Nodes(1).Selected = True
+            download.MenuCommand("OnDeleteItemClick")
+            DownloadPanel.WaitFor(Function() download.Panel.TreeList1.Nodes.Count = 0)
+            Assert.All(download.Records(), Sub(record) Assert.True(record.KeepVideo And record.Overwrite))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RenameNamesTheRowAndMovesTheFinishedFile()
+        Using download As New DownloadPanel
+            download.Panel.AddDownloadItem("old", download.Page("old"), True)
+            Dim record As ConversionSettings = download.Records()(0)
+            record.Extension = download.Folder & "old.wav"
+            File.WriteAllBytes(record.Extension, New Byte(1999) {})
+            record.TrimEnd = 10
+            record.Channels = 2000
+            Dim timer As New Timer With {.Interval = 300}
+            AddHandler timer.Tick, Sub()
+                                       timer.Stop()
+                                       Dim box As Form = Application.OpenForms.Cast(Of Form)().Last()
+                                       box.Controls.OfType(Of TextBox)().Single().Text = "8923"
+                                       box.AcceptButton.PerformClick()
+                                   End Sub
+            timer.Start()
+            download.MenuCommand("OnRenameItemClick")
+            Assert.Equal("8923", record.FileName)
+            Assert.Equal("8923", download.Panel.TreeList1.Nodes(0)(0))
+            Assert.Equal(Utilities.DataFolder & "8923" & StringDecryptor.LookupString(326102144) & ".wav", record.Extension)
+            Assert.Equal(2000, New FileInfo(record.Extension).Length)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DetailsShowTheRecordsAddressesFileStateAndSizes()
+        Using download As New DownloadPanel
+            Dim record As ConversionSettings = Queued(download, "details")
+            download.MenuCommand("OnDetailsItemClick")
+            Dim details As String = YoutubeToMp3.My.MyProject.Forms.DetailsForm.DetailsMemoEdit.Text
+            Assert.True(YoutubeToMp3.My.MyProject.Forms.DetailsForm.Visible)
+            For Each part As String In {download.Page("details"), record.Url, record.Extension, IniSettings.ConfigValue080, record.Channels & " / " & DownloadPanel.Wave().Length}
+                Assert.Contains(part, details)
+            Next
+            YoutubeToMp3.My.MyProject.Forms.DetailsForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportIsForRegisteredCopiesOnlyAndOpensRegister()
+        Using download As New DownloadPanel
+            download.Panel.AddDownloadItem("export", download.Page("export"), True)
+            download.MenuCommand("OnExportClick")
+            Assert.True(YoutubeToMp3.My.MyProject.Forms.Purchase.Visible)
+            YoutubeToMp3.My.MyProject.Forms.Purchase.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheChosenLanguageIsLoadedAgainWhenThePanelStarts()
+        Dim languageFile As String = IniSettings.LanguageFolder() & "Test" & StringDecryptor.LookupString(326104938)
+        Directory.CreateDirectory(IniSettings.LanguageFolder())
+        File.WriteAllText(languageFile, "ConfigValue054=Titel" & vbCrLf)
+        Try
+            Using download As New DownloadPanel
+                download.Panel.LanguageMenuItems.Single(Function(item) item.Text = "Test").PerformClick()
+                Assert.Equal("Titel", download.Panel.TreeList1.Columns(0).Caption)
+                IniSettings.LoadConfiguration(IniSettings.DefaultLanguageFile)
+                Using restarted As New DownloadControl
+                    Assert.Equal("Titel", restarted.TreeList1.Columns(0).Caption)
+                End Using
+            End Using
+        Finally
+            File.Delete(languageFile)
+            IniSettings.LoadConfiguration(IniSettings.DefaultLanguageFile)
+        End Try
+    End Sub
+
+End Class
