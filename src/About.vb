@@ -13,7 +13,7 @@ Public Class About
 
     Private Sub ContactUs1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
-            Process.Start("info@sampleapps.example")
+            StorageHelper.RunShellCommand("info@sampleapps.example", String.Empty, String.Empty)
         Catch ex As Exception
 
         End Try
@@ -67,7 +67,7 @@ Public Class About
         isFullSetting = StorageHelper.ReadIniString("Registration", "isFull", "")
     End Sub
 
-    Private Sub About_Paint(sender As System.Object, e As PaintEventArgs)
+    Private Sub About_Paint(sender As System.Object, e As PaintEventArgs) Handles MyBase.Paint
     End Sub
 
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
@@ -78,7 +78,7 @@ Public Class About
 
     Private Sub Website_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         Try
-            Process.Start("www.sampleapps.example")
+            StorageHelper.RunShellCommand("www.sampleapps.example", String.Empty, String.Empty)
         Catch ex As Exception
 
         End Try
@@ -86,7 +86,7 @@ Public Class About
 
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         Try
-            Process.Start(LinkLabel5.Text)
+            StorageHelper.RunShellCommand(LinkLabel5.Text, String.Empty, String.Empty)
         Catch ex As Exception
 
         End Try
@@ -94,7 +94,7 @@ Public Class About
 
     Private Sub LinkLabel6_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
-            Process.Start(StringDecryptor.LookupString(326094831))
+            StorageHelper.RunShellCommand(StringDecryptor.LookupString(326094831), String.Empty, String.Empty)
         Catch ex As Exception
 
         End Try
@@ -105,15 +105,14 @@ Public Class About
     End Sub
 
     ''' <summary>
-    ''' Both branches close the dialog after starting the page. Without a Try here, a throwing
-    ''' Process.Start skips Close and the exception leaves this handler.
+    ''' Both branches close the dialog after starting the page.
     ''' </summary>
     Private Sub gotoFullBuyProgram()
         If isFullSetting = StringDecryptor.LookupString(326104414) Then
-            Process.Start(StringDecryptor.LookupString(326104397))
+            StorageHelper.RunShellCommand(StringDecryptor.LookupString(326104397), String.Empty, String.Empty)
             Me.Close()
         Else
-            Process.Start(StringDecryptor.LookupString(326103734))
+            StorageHelper.RunShellCommand(StringDecryptor.LookupString(326103734), String.Empty, String.Empty)
             Me.Close()
         End If
 
@@ -148,7 +147,7 @@ Public Class About
         gotoFullBuyProgram()
     End Sub
 
-    Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.Click
 
     End Sub
 End Class

@@ -42,11 +42,11 @@ Friend Module IniSettings
     ''' <summary>
     ''' The language file shipped with the program, loaded before the one asked for.
     ''' </summary>
-    Public Const DefaultLanguageFile As String = "English.lng"
+    Public ReadOnly DefaultLanguageFile As String = "English" & StringDecryptor.LookupString(326104938)
 
     ''' <summary>
     ''' The folder of the language files (Languages under the program folder), ending with the
-    ''' separator. The language menu lists its *.lng files.
+    ''' separator. The language menu lists its files that end with the language suffix.
     ''' </summary>
     Public Function LanguageFolder() As String
         Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Languages") & Path.DirectorySeparatorChar

@@ -34,6 +34,8 @@ Partial Class MainForm
         Me.ErrorLogItem = New DevExpress.XtraBars.BarButtonItem
         Me.FaqItem = New DevExpress.XtraBars.BarButtonItem
         Me.AboutItem = New DevExpress.XtraBars.BarButtonItem
+        Me.LanguageItem = New DevExpress.XtraBars.BarButtonItem
+        Me.LanguageMenu = New System.Windows.Forms.ContextMenuStrip
         Me.StatusRibbon = New DevExpress.XtraBars.Ribbon.RibbonControl
         Me.statusBarNbVideo = New DevExpress.XtraBars.BarStaticItem
         Me.statusBarPage = New DevExpress.XtraBars.BarStaticItem
@@ -48,7 +50,7 @@ Partial Class MainForm
         'RibbonControl
         '
         Me.RibbonControl.ApplicationCaption = "YoutubeToMp3"
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SimpleItemLock1, Me.SimpleButton14, Me.QueueCheckedItem, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.FaqItem, Me.AboutItem})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SimpleItemLock1, Me.SimpleButton14, Me.QueueCheckedItem, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.FaqItem, Me.AboutItem, Me.LanguageItem})
         Me.RibbonControl.Name = "RibbonControl"
         Me.DownloadNavItem.Caption = "Download"
         Me.SimpleItemLock1.Caption = "Search"
@@ -65,6 +67,7 @@ Partial Class MainForm
         Me.ErrorLogItem.Caption = "Error log"
         Me.FaqItem.Caption = "FAQ"
         Me.AboutItem.Caption = "About"
+        Me.LanguageItem.Caption = "Language"
         '
         'StatusRibbon
         '
@@ -124,6 +127,8 @@ Partial Class MainForm
     Friend WithEvents ErrorLogItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents FaqItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents AboutItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents LanguageItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents LanguageMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents StatusRibbon As DevExpress.XtraBars.Ribbon.RibbonControl
     Friend WithEvents statusBarNbVideo As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents statusBarPage As DevExpress.XtraBars.BarStaticItem

@@ -38,6 +38,7 @@ Public Class MainForm
             _unlockBanner.Visible = False
             PanelHost.Controls.Add(_unlockBanner)
         End If
+        LanguageMenu.Items.AddRange(VideoConfig.Player.LanguageMenuItems.ToArray())
         VideoConfig.Options.LoadSettings()
         showFirstPanel()
     End Sub
@@ -145,6 +146,10 @@ Public Class MainForm
 
     Private Sub FaqItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles FaqItem.ItemClick
         My.Forms.infoURL.ShowDialog(Me)
+    End Sub
+
+    Private Sub LanguageItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LanguageItem.ItemClick
+        LanguageMenu.Show(Cursor.Position)
     End Sub
 
     Private Sub AboutItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutItem.ItemClick

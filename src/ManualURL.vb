@@ -14,9 +14,9 @@ Public Class ManualURL
     Private Sub VALIDATE(sender As Object, e As EventArgs) Handles ConfirmButton.Click
         ' With empty text the dialog stays open and PrimaryTokens keeps its old value.
         If UrlTextBox.Text <> String.Empty Then
-            ' Splits on CR LF only, so a trailing newline adds an empty last entry ("a" CR LF "b"
+            ' One entry per line, so a trailing newline adds an empty last entry ("a" CR LF "b"
             ' CR LF gives 3 entries).
-            Utilities.PrimaryTokens = Split(UrlTextBox.Text, vbNewLine)
+            Utilities.PrimaryTokens = UrlTextBox.Lines
             Me.Close()
         End If
     End Sub

@@ -2,7 +2,7 @@ Public Class PAram
 
     Private issychro As Boolean
 
-    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -128,7 +128,7 @@ Public Class PAram
     End Sub
 
 
-    Private Sub GroupBox3_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox3_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox3.Enter
 
     End Sub
     Private Sub proxyName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles proxyName.TextChanged

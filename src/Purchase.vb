@@ -12,9 +12,9 @@ Public Class Purchase
     Private Sub lnk_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
         Try
             If accountType = StringDecryptor.LookupString(326104414) Then
-                Process.Start("http://www.vendor.example/website/support")
+                StorageHelper.RunShellCommand("http://www.vendor.example/website/support", String.Empty, String.Empty)
             Else
-                Process.Start("http://www.vendor.example/ytc/support.htm")
+                StorageHelper.RunShellCommand("http://www.vendor.example/ytc/support.htm", String.Empty, String.Empty)
             End If
         Catch ex As Exception
         End Try
@@ -78,39 +78,44 @@ Public Class Purchase
 
         sURL = "http://register.vendor.example/RegisterEx.asp?email=" & Uri.EscapeDataString(email) & "&key=" & Uri.EscapeDataString(key)
 
-        myHttpWebRequest = Net.HttpWebRequest.Create(sURL)
-        myHttpWebResponse = myHttpWebRequest.GetResponse()
-        myreader = New StreamReader(myHttpWebResponse.GetResponseStream())
-        result = myreader.ReadLine()
-        If result = "Status=SUCCESS" Then
-            bResult = True
-        End If
+        ' A server that cannot be reached or answers with an error refuses the key.
+        Try
+            myHttpWebRequest = Net.HttpWebRequest.Create(sURL)
+            myHttpWebResponse = myHttpWebRequest.GetResponse()
+            myreader = New StreamReader(myHttpWebResponse.GetResponseStream())
+            result = myreader.ReadLine()
+            myreader.Close()
+            If result = "Status=SUCCESS" Then
+                bResult = True
+            End If
+        Catch ex As Exception
+        End Try
         Return bResult
     End Function
 
     Private Sub pic2Buy_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
         If accountType = StringDecryptor.LookupString(326104414) Then
-            Process.Start("http://store.payPal.com/section/Buy-YouTube-to-Mp3-Converter-live/guid/YOUR_STORE_GUID/")
+            StorageHelper.RunShellCommand("http://store.payPal.com/section/Buy-YouTube-to-Mp3-Converter-live/guid/YOUR_STORE_GUID/", String.Empty, String.Empty)
         Else
-            Process.Start("http://www.vendor.example/website/ytc-buy.asp")
+            StorageHelper.RunShellCommand("http://www.vendor.example/website/ytc-buy.asp", String.Empty, String.Empty)
         End If
         Me.Close()
     End Sub
 
     Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
         If accountType = StringDecryptor.LookupString(326104414) Then
-            Process.Start("http://store.payPal.com/section/Buy-YouTube-to-Mp3-Converter-live/guid/YOUR_STORE_GUID/")
+            StorageHelper.RunShellCommand("http://store.payPal.com/section/Buy-YouTube-to-Mp3-Converter-live/guid/YOUR_STORE_GUID/", String.Empty, String.Empty)
         Else
-            Process.Start("http://www.vendor.example/website/ytc-buy.asp")
+            StorageHelper.RunShellCommand("http://www.vendor.example/website/ytc-buy.asp", String.Empty, String.Empty)
         End If
         Me.Close()
     End Sub
 
     Private Sub BtnBuy_Click(sender As Object, e As EventArgs) Handles BtnBuy.Click
         If accountType = StringDecryptor.LookupString(326104414) Then
-            Process.Start("http://store.payPal.com/section/Buy-YouTube-to-Mp3-Converter-live/guid/YOUR_STORE_GUID/")
+            StorageHelper.RunShellCommand("http://store.payPal.com/section/Buy-YouTube-to-Mp3-Converter-live/guid/YOUR_STORE_GUID/", String.Empty, String.Empty)
         Else
-            Process.Start("http://www.vendor.example/website/ytc-buy.asp")
+            StorageHelper.RunShellCommand("http://www.vendor.example/website/ytc-buy.asp", String.Empty, String.Empty)
         End If
         Me.Close()
     End Sub

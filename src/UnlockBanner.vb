@@ -36,9 +36,9 @@ Partial Public NotInheritable Class UnlockBanner
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
             If os = "WIN" Then
-                Process.Start("http://www.converter.example/index.php?p=buy&lang=it")
+                StorageHelper.RunShellCommand("http://www.converter.example/index.php?p=buy&lang=it", String.Empty, String.Empty)
             Else
-                Process.Start("http://www.converter.example/index.php?p=buy&lang=it")
+                StorageHelper.RunShellCommand("http://www.converter.example/index.php?p=buy&lang=it", String.Empty, String.Empty)
             End If
         Catch ex As Exception
 
@@ -50,9 +50,9 @@ Partial Public NotInheritable Class UnlockBanner
     ''' </summary>
     Private Sub PictureBox3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
         If os = "WIN" Then
-            Process.Start("http://www.unlock.example/unlockWin.php")
+            StorageHelper.RunShellCommand("http://www.unlock.example/unlockWin.php", String.Empty, String.Empty)
         Else
-            Process.Start("http://www.unlock.example/unlockMac.php")
+            StorageHelper.RunShellCommand("http://www.unlock.example/unlockMac.php", String.Empty, String.Empty)
         End If
     End Sub
 

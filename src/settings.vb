@@ -49,10 +49,10 @@ Public Class settings
         StorageHelper.GetIniValue(VideoConfig.CurrentMode & ".", "Codec", ComboChannel.Text)
         StorageHelper.GetIniValue(VideoConfig.CurrentMode & ".", "Channel", Trim(Str(ComboABitrate.Text)))
         If CheckBox1.Checked = True Then
-            VideoConfig.CurrentMode = "FLV" : VideoConfig.Player.ButtonNext.Text = "FLV" : StorageHelper.GetIniValue("Setting", "Codec", "Proxy")
+            VideoConfig.CurrentMode = "FLV" : VideoConfig.Player._formatCombo.Text = "FLV" : StorageHelper.GetIniValue("Setting", "Codec", "Proxy")
         Else
             StorageHelper.GetIniValue("Setting", "Codec", "Automatique")
         End If
-        VideoConfig.UserAgent = TextBox1.Text : VideoConfig.Referer = TextBox2.Text : StorageHelper.GetIniValue("Setting", "Port", TextBox2.Text) : StorageHelper.GetIniValue("Setting", "Regex", TextBox1.Text) : VideoConfig.Player.refreshAll() : VideoConfig.Player.ButtonNext.Refresh() : Me.Close()
+        VideoConfig.UserAgent = TextBox1.Text : VideoConfig.Referer = TextBox2.Text : StorageHelper.GetIniValue("Setting", "Port", TextBox2.Text) : StorageHelper.GetIniValue("Setting", "Regex", TextBox1.Text) : VideoConfig.Player.refreshAll() : VideoConfig.Player._formatCombo.Refresh() : Me.Close()
     End Sub
 End Class

@@ -27,7 +27,7 @@ Public Class ScriptTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         Dim page As String = Path.Combine(folder, "page.html")
-        File.WriteAllText(page, "<html><head><title>Tone one</title></head><body><video><source src=""http://media.example/one.wav""></video></body></html>")
+        File.WriteAllText(page, "<html><head><title>2026</title></head><body><video><source src=""http://media.example/one.wav""></video></body></html>")
         Dim url As String = "http://www.videos.com/watch/326077980"
         Dim startFolder As String = Environment.CurrentDirectory
         Environment.CurrentDirectory = folder
@@ -39,7 +39,8 @@ Public Class ScriptTests
 
             Dim queued As ConversionSettings = Utilities.RecordList(0)
             Assert.Equal("http://media.example/one.wav", queued.Url)
-            Assert.Equal("Tone one", queued.FileName)
+            ' The title keeps only the allowed characters (a hidden string: digits of its placeholder).
+            Assert.Equal("2026", queued.FileName)
         Finally
             Environment.CurrentDirectory = startFolder
             Directory.Delete(folder, True)
