@@ -4,7 +4,6 @@
 ' PopupMenu, and GalleryControl (checkable image+caption items in a wrapping grid). Only what the
 ' program's files use.
 Imports System.Collections.ObjectModel
-Imports System.Linq
 Imports DevExpress.Utils
 
 Namespace DevExpress.XtraBars

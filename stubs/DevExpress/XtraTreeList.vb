@@ -5,7 +5,6 @@
 ' shows its 0-100 value as a bar. Rows are selected with the mouse (Ctrl/Shift for more).
 ' Only what the program's files use.
 Imports System.Collections.ObjectModel
-Imports System.Linq
 Imports DevExpress.Utils
 Imports DevExpress.Utils.Menu
 Imports DevExpress.XtraEditors.Repository
