@@ -15,7 +15,15 @@ Public NotInheritable Class GalleryPanel
 
     Public Sub New()
         Me.Controls.Add(GalleryControl)
+        AddHandler GalleryControl.Gallery.ItemClick, AddressOf OnItemClick
         initInterface()
+    End Sub
+
+    ''' <summary>
+    ''' A click on an item shows its result's details, as a click on its row in the list does.
+    ''' </summary>
+    Private Sub OnItemClick(ByVal sender As Object, ByVal e As GalleryItemClickEventArgs)
+        VideoConfig.Options.SelectVideoById(CStr(e.Item.Tag))
     End Sub
 
     ''' <summary>

@@ -250,6 +250,12 @@ Namespace DevExpress.XtraBars.Ribbon
         Friend ReadOnly Box As New CheckBox With {.Appearance = System.Windows.Forms.Appearance.Button, .Size = New Size(100, 40),
                                                   .TextImageRelation = TextImageRelation.ImageAboveText, .TextAlign = ContentAlignment.BottomCenter, .AutoEllipsis = True}
 
+        Friend Owner As GalleryControlGallery
+
+        Public Sub New()
+            AddHandler Box.Click, Sub() If Owner IsNot Nothing Then Owner.OnItemClick(Me)
+        End Sub
+
         Public Property Tag As Object
         Public Property Description As String
 
@@ -326,6 +332,12 @@ Namespace DevExpress.XtraBars.Ribbon
 
         Public ReadOnly Property Groups As New GalleryCollection(Of GalleryItemGroup)
 
+        Public Event ItemClick As EventHandler(Of GalleryItemClickEventArgs)
+
+        Friend Sub OnItemClick(item As GalleryItem)
+            RaiseEvent ItemClick(Me, New GalleryItemClickEventArgs With {.Item = item})
+        End Sub
+
         Public Function GetCheckedItems() As List(Of GalleryItem)
             Return (From g In Groups, item In g.Items Where item.Checked Select item).ToList()
         End Function
@@ -337,12 +349,18 @@ Namespace DevExpress.XtraBars.Ribbon
             For Each g In Groups
                 g.Gallery = Me
                 For Each item In g.Items
+                    item.Owner = Me
                     _tips.SetToolTip(item.Box, item.Description)
                     _panel.Controls.Add(item.Box)
                 Next
             Next
             _panel.ResumeLayout()
         End Sub
+    End Class
+
+    Public Class GalleryItemClickEventArgs
+        Inherits EventArgs
+        Public Property Item As GalleryItem
     End Class
 
     Public Class GalleryControl
