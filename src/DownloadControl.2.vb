@@ -244,7 +244,7 @@ Partial Public NotInheritable Class DownloadControl
 
     ''' <summary>
     ''' The settings dialog calls this after it changed the audio settings: the chosen format's
-    ''' settings are applied again and its line in the combo is redrawn.
+    ''' settings are applied again.
     ''' </summary>
     Public Sub refreshAll()
         SaveSettings2()

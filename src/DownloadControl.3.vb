@@ -300,7 +300,7 @@ lnkdelete:
         End If
     End Sub
     ''' <summary>
-    ''' Locks the URL box and "Get audio" while ScanUrls adds the links of the links dialog. It is
+    ''' Locks "Get audio" while ScanUrls adds the links of the links dialog. It is
     ''' called from the scan thread, so the call is passed to the UI thread.
     ''' </summary>
     Private Sub SetControlsEnabled(ByVal enabled As Boolean)
