@@ -93,12 +93,14 @@ Public NotInheritable Class ConversionSettings
 
     ''' <summary>
     ''' Puts the record back to waiting, so Start or the queue begins it again: its conversion is
-    ''' stopped and its counts cleared, and a record with no link has it looked up again. A download
-    ''' that is still running (or still ending after Cancel) is left as it is.
+    ''' stopped and its counts cleared, and a record with no link has it looked up again. A converted
+    ''' record is downloaded again into the file it converted, as Retry does. A download that is
+    ''' still running (or still ending after Cancel) is left as it is.
     ''' </summary>
     Public Sub Reset()
         If TrimEnd = 1 Then Exit Sub
         Cleanup()
+        If IsLoaded Then Extension = myConverter.SourceFile
         TrimEnd = 0
         Overwrite = False
         RetryCount = 0

@@ -270,7 +270,7 @@ lnkdelete:
                                     Utilities.RecordList(index).Quality = IniSettings.ConfigValue066
                                     Utilities.RecordList(index).Overwrite = True
                                     Utilities.RecordList(index).TrimEnd = 6
-                                    UpdateTreeNode(CStr(nodeIndex), 4, Utilities.RecordList(index).Quality, 0 & "", 0, _blueColor, String.Empty, String.Empty)
+                                    UpdateTreeNode(Utilities.RecordList(index).Codec, 4, Utilities.RecordList(index).Quality, 0 & "", 0, _blueColor, String.Empty, String.Empty)
                                 End If
                             End If
                         Next

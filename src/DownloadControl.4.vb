@@ -653,7 +653,7 @@ Partial Public NotInheritable Class DownloadControl
                     If Utilities.RecordList(index).RetryCount = 2 Then
 
                         Try
-                            Process.Start(Utilities.RecordList(index).Extension)
+                            StorageHelper.RunShellCommand(Utilities.RecordList(index).Extension, String.Empty, String.Empty)
                         Catch ex As Exception
 
                         End Try
@@ -780,8 +780,13 @@ Partial Public NotInheritable Class DownloadControl
     ''' <summary>
     ''' "Get audio" takes the address in the URL box, which is emptied and locked until
     ''' StartDownload is done with it (also when StartDownload turns it down with a message).
+    ''' Unregistered, with the daily quota used up, it opens Register instead, as AddDownloadItem does.
     ''' </summary>
     Private Sub OnGetAudioClick(ByVal sender As Object, ByVal e As EventArgs)
+        If Not Utilities.IsInitialized And StorageHelper.CheckLimitReached() Then
+            My.Forms.Purchase.Show()
+            Exit Sub
+        End If
         Dim url As String = Me.TextBox2.Text.Trim()
         OnInputCleared(sender, e)
         StartDownload(url)
@@ -789,10 +794,15 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
     ''' <summary>
-    ''' Enter in the URL box starts the address typed, with the box locked meanwhile.
+    ''' Enter in the URL box starts the address typed, with the box locked meanwhile, behind the
+    ''' same daily quota as "Get audio".
     ''' </summary>
     Private Sub OnUrlKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         If e.KeyCode <> Keys.Enter Then Exit Sub
+        If Not Utilities.IsInitialized And StorageHelper.CheckLimitReached() Then
+            My.Forms.Purchase.Show()
+            Exit Sub
+        End If
         DisableOnKeyDown(sender, e)
         StartDownload(Me.TextBox2.Text.Trim())
         Me.TextBox2.Enabled = True

@@ -23,6 +23,22 @@ Public Class DownloadMenuTests
     End Sub
 
     <Fact>
+    Public Sub StartAfterAConversionDownloadsIntoTheDownloadedFileAndKeepsTheConvertedOne()
+        Using download As New DownloadPanel
+            Dim record As ConversionSettings = Queued(download, "again")
+            DownloadPanel.WaitFor(Function() record.TrimEnd = 11)
+            Dim converted As String = record.Extension
+            Dim source As String = record.Converter.SourceFile
+            File.WriteAllBytes(converted, New Byte(1999) {})
+            File.Delete(source)
+            download.Panel.TreeList1.Nodes(0).Selected = True
+            download.MenuCommand("OnStartItemClick")
+            DownloadPanel.WaitFor(Function() File.Exists(source) AndAlso New FileInfo(source).Length = DownloadPanel.Wave().Length)
+            Assert.Equal(2000, New FileInfo(converted).Length)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesTheSelectedRows()
         Using download As New DownloadPanel
             download.Panel.AddDownloadItem("one", download.Page("one"), True)

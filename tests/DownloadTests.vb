@@ -178,7 +178,7 @@ Public Class DownloadTests
         Using download As New DownloadPanel
             download.Panel.AddDownloadItem("broken", download.Page("missing"), True)
             download.Panel.AddDownloadItem("empty", download.Page("nolink"), True)
-            DownloadPanel.WaitFor(Function() Utilities.SecondaryTokens.Contains(download.Page("nolink")) AndAlso download.Panel.TreeList1.Nodes(0)(1) = Utilities.GetStatusText(22))
+            DownloadPanel.WaitFor(Function() Utilities.SecondaryTokens.Contains(download.Page("nolink")) AndAlso download.Panel.TreeList1.Nodes(0)(1) = IniSettings.ConfigValue066)
             Assert.Equal(6, download.Records()(0).TrimEnd)
             Assert.Equal(11, download.Records()(1).TrimEnd)
             Assert.Equal(IniSettings.ConfigValue085, download.Panel.TreeList1.Nodes(1)(0))
@@ -192,6 +192,11 @@ Public Class DownloadTests
             download.Panel.AddDownloadItem("tenth", download.Page("tenth"), True)
             download.Panel.AddDownloadItem("eleventh", download.Page("eleventh"), True)
             Assert.Single(download.Records())
+            Assert.True(YoutubeToMp3.My.MyProject.Forms.Purchase.Visible)
+            YoutubeToMp3.My.MyProject.Forms.Purchase.Close()
+            download.Panel.TextBox2.Text = download.Page("typed")
+            download.Panel.bt_FetchLink.PerformClick()
+            Assert.Equal(download.Page("typed"), download.Panel.TextBox2.Text)
             Assert.True(YoutubeToMp3.My.MyProject.Forms.Purchase.Visible)
             YoutubeToMp3.My.MyProject.Forms.Purchase.Close()
         End Using
