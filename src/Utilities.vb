@@ -329,6 +329,7 @@ Friend Module Utilities
             response = request.GetResponse()
             reader = New StreamReader(response.GetResponseStream())
             DownloadPage = reader.ReadToEnd()
+            response.Close()
 
 
         Catch caughtError
@@ -432,6 +433,7 @@ Friend Module Utilities
             ' the encoding.
             firstReader = New StreamReader(responseStream, textEncoding, True)
             firstPage = firstReader.ReadToEnd().Trim()
+            response.Close()
 
             token = FieldExtractor.GetField(firstPage, StringDecryptor.LookupString(326098291), StringDecryptor.LookupString(326102928), 1, True)
 
@@ -495,6 +497,7 @@ Friend Module Utilities
             textEncoding = Encoding.UTF8
             secondReader = New StreamReader(responseStream, textEncoding, True)
             secondPage = secondReader.ReadToEnd().Trim()
+            response.Close()
 
             DownloadPageWithCookies = secondPage
 

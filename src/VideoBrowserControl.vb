@@ -926,7 +926,7 @@ Public NotInheritable Class VideoBrowserControl
     ''' This starts ytdl.exe from the application folder with ddl as its only arguments. It does not
     ''' wait for the process and captures no output. A failure to start is ignored.
     ''' </summary>
-    Private Sub convertToCorrectFormat(ByVal size As Integer, ByVal fromLink As String, ByVal fileName As String, ByVal ddl As String)
+    Private Sub convertToCorrectFormat(ByVal size As Integer, ByVal fromLink As String, ByVal fileName As String, ByVal ddl As String) Handles myDownloader.linkFound
 
         Try
             Dim myProcess As New Process()

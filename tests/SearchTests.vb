@@ -163,6 +163,27 @@ Public Class SearchTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' With the video choice, Player has the result's media link looked up and starts ytdl.exe on
+    ''' it, which saves it in the program's folder.
+    ''' </summary>
+    <Fact>
+    Public Sub PlayerWithTheVideoChoiceHandsTheFoundLinkToTheDownloader()
+        Using download As New DownloadPanel
+            Dim panel As VideoBrowserControl = VideoConfig.Options
+            Dim saved As String = Path.Combine(Application.StartupPath, "clip.wav")
+            panel.Show()
+            RaiseResult(panel, download.Page("clip"), "Clip")
+            CType(CType(panel.ViewDropDown.DropDownControl, DXPopupMenu).Items(1), DXMenuCheckItem).Checked = True
+            panel.ViewDropDown.PerformClick()
+            Try
+                WaitFor(Function() File.Exists(saved) AndAlso New FileInfo(saved).Length = DownloadPanel.Wave().Length)
+            Finally
+                File.Delete(saved)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SettingsComeBackInANewPanel()
         Using panel As New VideoBrowserControl()

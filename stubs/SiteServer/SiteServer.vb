@@ -1,8 +1,8 @@
 ' Stand-in for the web servers the program talks to (video pages, media files, thumbnails, vendor,
 ' update and licence servers). Listens on 127.0.0.1:PORT (first argument, default 8765) and also
 ' works as an HTTP proxy for any host: every request is answered by its path alone.
-'   path or query containing 326077980 -> HTML video page: <title>Tone NAME</title> and <source src="/media/NAME.wav">
 '   /media/NAME.wav                -> a 3 s 440 Hz PCM WAV, sent in slow chunks (about 2.5 s) with Content-Length
+'   other path or query containing 326077980 -> HTML video page: <title>Tone NAME</title> and <source src="/media/NAME.wav">
 '   path ending .jpg/.jpeg/.png/.gif -> a small generated image
 '   anything else                  -> text/plain "0" (licence and registration requests are always refused)
 Module Program
@@ -45,12 +45,12 @@ Module Program
                 If name.Length = 0 Then name = "video"
                 Dim extension As String = IO.Path.GetExtension(path).ToLowerInvariant()
 
-                If pathAndQuery.Contains("326077980") Then
+                If path.StartsWith("/media/") AndAlso extension = ".wav" Then
+                    Send(stream, requestLine, "audio/wav", MakeWave(3, 440), 25)
+                ElseIf pathAndQuery.Contains("326077980") Then
                     Dim page As String = "<html><head><title>Tone " & name & "</title></head><body>" &
                         "<video controls><source src=""/media/" & name & ".wav"" type=""audio/wav""></video></body></html>"
                     Send(stream, requestLine, "text/html; charset=utf-8", Encoding.UTF8.GetBytes(page), 1)
-                ElseIf path.StartsWith("/media/") AndAlso extension = ".wav" Then
-                    Send(stream, requestLine, "audio/wav", MakeWave(3, 440), 25)
                 ElseIf extension = ".jpg" OrElse extension = ".jpeg" OrElse extension = ".png" OrElse extension = ".gif" Then
                     Send(stream, requestLine, "image/" & If(extension = ".jpg", "jpeg", extension.Substring(1)), MakeImage(extension), 1)
                 Else
