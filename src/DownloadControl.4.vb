@@ -626,9 +626,9 @@ Partial Public NotInheritable Class DownloadControl
             If Utilities.RecordList(index) IsNot Nothing Then
                 If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(0).Tag Then
 
-                    My.Forms.EditForm.OutputFolderTextEdit.Text = Utilities.RecordList(index).OutputFolder
-                    My.Forms.EditForm.UrlTextEdit.Text = Utilities.RecordList(index).Url
-                    My.Forms.EditForm.ShowDialog()
+                    My.Forms.infoURL.video.Text = Utilities.RecordList(index).OutputFolder
+                    My.Forms.infoURL.url.Text = Utilities.RecordList(index).Url
+                    My.Forms.infoURL.ShowDialog()
                 End If
 
             End If

@@ -32,7 +32,6 @@ Partial Class MainForm
         Me.SettingsItem = New DevExpress.XtraBars.BarButtonItem
         Me.PluginsItem = New DevExpress.XtraBars.BarButtonItem
         Me.ErrorLogItem = New DevExpress.XtraBars.BarButtonItem
-        Me.FaqItem = New DevExpress.XtraBars.BarButtonItem
         Me.AboutItem = New DevExpress.XtraBars.BarButtonItem
         Me.LanguageItem = New DevExpress.XtraBars.BarButtonItem
         Me.LanguageMenu = New System.Windows.Forms.ContextMenuStrip
@@ -50,7 +49,7 @@ Partial Class MainForm
         'RibbonControl
         '
         Me.RibbonControl.ApplicationCaption = "YoutubeToMp3"
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SimpleItemLock1, Me.SimpleButton14, Me.QueueCheckedItem, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.FaqItem, Me.AboutItem, Me.LanguageItem})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SimpleItemLock1, Me.SimpleButton14, Me.QueueCheckedItem, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.AboutItem, Me.LanguageItem})
         Me.RibbonControl.Name = "RibbonControl"
         Me.DownloadNavItem.Caption = "Download"
         Me.SimpleItemLock1.Caption = "Search"
@@ -65,7 +64,6 @@ Partial Class MainForm
         Me.SettingsItem.Caption = "Settings"
         Me.PluginsItem.Caption = "Plugins"
         Me.ErrorLogItem.Caption = "Error log"
-        Me.FaqItem.Caption = "FAQ"
         Me.AboutItem.Caption = "About"
         Me.LanguageItem.Caption = "Language"
         '
@@ -125,7 +123,6 @@ Partial Class MainForm
     Friend WithEvents SettingsItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents PluginsItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ErrorLogItem As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents FaqItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents AboutItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents LanguageItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents LanguageMenu As System.Windows.Forms.ContextMenuStrip

@@ -24,6 +24,7 @@ Public Class MainForm
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _instance = Me
         getParameters()
+        Utilities.IsEnabled = StorageHelper.ReadIniString("VERSION", "EXTRACTAUDIO", "1") <> "0"
         VideoConfig.Player = New DownloadControl
         VideoConfig.Options = New VideoBrowserControl
         VideoConfig.Playlist = New PlayQueue
@@ -141,11 +142,9 @@ Public Class MainForm
     End Sub
 
     Private Sub ErrorLogItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ErrorLogItem.ItemClick
-        My.Forms.LogError.ShowDialog(Me)
-    End Sub
-
-    Private Sub FaqItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles FaqItem.ItemClick
-        My.Forms.infoURL.ShowDialog(Me)
+        Using log As New LogError
+            log.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub LanguageItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LanguageItem.ItemClick

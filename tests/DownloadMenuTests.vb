@@ -39,6 +39,24 @@ Public Class DownloadMenuTests
     End Sub
 
     <Fact>
+    Public Sub PropertiesShowTheRowsMediaLinkAndItsPage()
+        Using download As New DownloadPanel
+            Dim record As ConversionSettings = Queued(download, "shown")
+            Dim shown As String() = Nothing
+            Dim timer As New Timer With {.Interval = 300}
+            AddHandler timer.Tick, Sub()
+                                       timer.Stop()
+                                       Dim dialog As infoURL = Application.OpenForms.OfType(Of infoURL)().Single()
+                                       shown = {dialog.url.Text, dialog.video.Text}
+                                       dialog.Close()
+                                   End Sub
+            timer.Start()
+            download.MenuCommand("OnPropertiesItemClick")
+            Assert.Equal({record.Url, download.Page("shown")}, shown)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesTheSelectedRows()
         Using download As New DownloadPanel
             download.Panel.AddDownloadItem("one", download.Page("one"), True)
