@@ -778,15 +778,22 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
     ''' <summary>
+    ''' Unregistered, with the daily quota used up, opens Register as AddDownloadItem does and
+    ''' answers True.
+    ''' </summary>
+    Private Function QuotaReached() As Boolean
+        If Utilities.IsInitialized Or Not StorageHelper.CheckLimitReached() Then Return False
+        My.Forms.Purchase.Show()
+        Return True
+    End Function
+
+    ''' <summary>
     ''' "Get audio" takes the address in the URL box, which is emptied and locked until
     ''' StartDownload is done with it (also when StartDownload turns it down with a message).
-    ''' Unregistered, with the daily quota used up, it opens Register instead, as AddDownloadItem does.
+    ''' With the daily quota used up it opens Register instead (QuotaReached).
     ''' </summary>
     Private Sub OnGetAudioClick(ByVal sender As Object, ByVal e As EventArgs)
-        If Not Utilities.IsInitialized And StorageHelper.CheckLimitReached() Then
-            My.Forms.Purchase.Show()
-            Exit Sub
-        End If
+        If QuotaReached() Then Exit Sub
         Dim url As String = Me.TextBox2.Text.Trim()
         OnInputCleared(sender, e)
         StartDownload(url)
@@ -799,10 +806,7 @@ Partial Public NotInheritable Class DownloadControl
     ''' </summary>
     Private Sub OnUrlKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         If e.KeyCode <> Keys.Enter Then Exit Sub
-        If Not Utilities.IsInitialized And StorageHelper.CheckLimitReached() Then
-            My.Forms.Purchase.Show()
-            Exit Sub
-        End If
+        If QuotaReached() Then Exit Sub
         DisableOnKeyDown(sender, e)
         StartDownload(Me.TextBox2.Text.Trim())
         Me.TextBox2.Enabled = True

@@ -10,7 +10,7 @@ Module Program
         Dim name As String = Path.GetFileName(link.LocalPath)
         If name.Length = 0 Then name = "video"
         Using client As New WebClient
-            client.DownloadFile(link, Path.Combine(Environment.CurrentDirectory, name))
+            client.DownloadFile(link, name)
         End Using
         Return 0
     End Function
