@@ -131,11 +131,12 @@ Public NotInheritable Class ConversionSettings
     End Sub
 
     ''' <summary>
-    ''' Gives the record a new file path. A file still being written keeps its name until the
-    ''' queue moves it (Verbose, Notes); one the record has downloaded is moved now, keeping its
-    ''' extension.
+    ''' Gives the record a new file path, made unique as a new download's is when another file
+    ''' has it. A file still being written keeps its name until the queue moves it (Verbose,
+    ''' Notes); one the record has downloaded is moved now, keeping its extension.
     ''' </summary>
     Public Sub SetFilePath(ByVal path As String)
+        If path <> Extension Then path = Utilities.GetUniqueFileName(path)
         If TrimEnd = 1 Or RetryCount = 1 Then
             Notes = path
             Verbose = True

@@ -334,9 +334,8 @@ Partial Public NotInheritable Class DownloadControl
                 Dim itempt As String
                 Select Case e.Index
                     Case 1
-                        ' Drawing an item also switches the active quality and loads that item's
-                        ' settings, and SaveSettings2 then runs, so painting the list changes
-                        ' state. The settings left in place are those of the last item painted.
+                        ' Drawing an item switches to that item's quality and settings to describe
+                        ' it, and SaveSettings2 then applies the chosen item's settings again.
                         VideoConfig.UseLowQuality()
                         VideoConfig.LoadSettings(StringDecryptor.LookupString(326091373))
                         itempt = VideoConfig.BuildShortInfo()
@@ -353,10 +352,13 @@ Partial Public NotInheritable Class DownloadControl
                 Me.SaveSettings2()
                 gfx.DrawString(itempt, NormalFont, brGray, e.Bounds.Left + img.Width + 5, e.Bounds.Top + 17)
 
+                br.Dispose()
                 bg.Dispose()
                 brTr.Dispose()
                 brBlack.Dispose()
                 brGray.Dispose()
+                BoldFont.Dispose()
+                NormalFont.Dispose()
 
                 bg = Nothing
                 brTr = Nothing
@@ -532,8 +534,8 @@ Partial Public NotInheritable Class DownloadControl
         response = CType(request.GetResponse(), HttpWebResponse)
 
         responseStream = response.GetResponseStream()
-        ' The buffer holds 100001 bytes, and anything past that is not read. The whole buffer is
-        ' decoded, so a shorter page leaves trailing NUL characters in content.
+        ' The buffer starts at 100001 bytes and grows by as much whenever it is full, and only the
+        ' bytes read are decoded.
         ReDim buffer(100000)
         remaining = buffer.Length
         offset = 0
@@ -544,11 +546,17 @@ Partial Public NotInheritable Class DownloadControl
             End If
             offset = offset + bytesRead
             remaining = remaining - bytesRead
+            If remaining = 0 Then
+                ReDim Preserve buffer(buffer.Length + 100000)
+                remaining = buffer.Length - offset
+            End If
         Loop
 
 
         response.Close()
-        content = Encoding.UTF8.GetString(buffer)
+        content = Encoding.UTF8.GetString(buffer, 0, offset)
+        ' Err keeps the number of any error skipped above, so only a clean fetch reports True.
+        result = (Err.Number = 0)
 
         Return result
 

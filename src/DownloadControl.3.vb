@@ -278,9 +278,10 @@ lnkdelete:
                 End If
             Next
         Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
         Finally
-            ' Errors in any phase are swallowed, and the flag is released so the next tick can run
-            ' again.
+            ' An error in any phase ends the pass and is shown on the status bar, and the flag is
+            ' released so the next tick can run again.
             _isBusy = False
         End Try
     End Sub

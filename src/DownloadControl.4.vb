@@ -282,7 +282,7 @@ Partial Public NotInheritable Class DownloadControl
                                 Dim filterChars As String = StringDecryptor.LookupString(326077963)
                                 title = Utilities.FilterCharacters(title, filterChars)
                                 If title.Length > 255 Then title = title.Substring(0, 255)
-                                title.Trim()
+                                title = title.Trim()
                                 If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
                                 item.Initialize(link, title, Utilities.DataFolder & title & StringDecryptor.LookupString(326102144), url, False)
                                 ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
@@ -319,7 +319,7 @@ Partial Public NotInheritable Class DownloadControl
             Dim index As Integer = 0
             While index <= Utilities.RecordList.Length - 1
 
-                If e.Node.Tag = Utilities.RecordList(index).Codec Then
+                If Utilities.RecordList(index) IsNot Nothing AndAlso e.Node.Tag = Utilities.RecordList(index).Codec Then
                     If Utilities.RecordList(index).TrimEnd = 1 Or Utilities.RecordList(index).TrimEnd = 6 Then
                         e.RepositoryItem = Me.RepositoryItemProgressBar1
                         Exit While
@@ -491,7 +491,7 @@ Partial Public NotInheritable Class DownloadControl
 
             My.Forms.MainForm.changeGroup(StringDecryptor.LookupString(326104584))
             While index <= Utilities.RecordList.Length - 1
-                If Utilities.RecordList(index).Codec = node.Tag.ToString() Then
+                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = node.Tag.ToString() Then
                     VideoConfig.Playlist.SelectItem(Utilities.RecordList(index).OutputFolder)
                     Exit Sub
                 End If
@@ -511,7 +511,7 @@ Partial Public NotInheritable Class DownloadControl
             If node Is Nothing Then Exit Sub
 
             While index <= Utilities.RecordList.Length - 1
-                If Utilities.RecordList(index).Codec = node.Tag.ToString() Then
+                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = node.Tag.ToString() Then
                     Utilities.RecordList(index).Retry()
                     Exit Sub
                 End If
@@ -534,11 +534,12 @@ Partial Public NotInheritable Class DownloadControl
                 Dim fileName As String = Me.SaveFileDialog1.FileNames(0).ToString()
                 Dim writer As StreamWriter = Nothing
                 Try
-                    writer = New System.IO.StreamWriter(fileName, True)
+                    writer = New System.IO.StreamWriter(fileName, False)
 
                 Catch
 
                     MessageBox.Show(IniSettings.ConfigValue083 & StringDecryptor.LookupString(326078075))
+                    Exit Sub
                 End Try
 
                 Try
@@ -691,7 +692,7 @@ Partial Public NotInheritable Class DownloadControl
                 Dim filterChars As String = StringDecryptor.LookupString(326088921)
                 fileName = Utilities.FilterCharacters(fileName, filterChars)
                 If fileName.Length > 255 Then fileName = fileName.Substring(0, 255)
-                fileName.Trim()
+                fileName = fileName.Trim()
                 If fileName.Length = 0 Then fileName = StringDecryptor.LookupString(326088712)
             End If
             item.Initialize(String.Empty, fileName, Utilities.DataFolder & fileName & StringDecryptor.LookupString(326102144), url, True)
@@ -710,7 +711,7 @@ Partial Public NotInheritable Class DownloadControl
                     Dim filterChars As String = StringDecryptor.LookupString(326088921)
                     title = Utilities.FilterCharacters(title, filterChars)
                     If title.Length > 255 Then title = title.Substring(0, 255)
-                    title.Trim()
+                    title = title.Trim()
                     If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
                     If link.Length = 0 Then
                         title = IniSettings.ConfigValue085

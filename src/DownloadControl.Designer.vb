@@ -480,7 +480,7 @@ Partial Public NotInheritable Class DownloadControl
         Me.ConvertionTimerCheck.Enabled = True
         Me.ConvertionTimerCheck.Interval = 500
         'ConvertButtonImageList
-        Me.ConvertButtonImageList.ImageStream = CType(resources.GetObject("ConvertionTimerCheck.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ConvertButtonImageList.ImageStream = CType(resources.GetObject("ConvertButtonImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ConvertButtonImageList.TransparentColor = System.Drawing.Color.Transparent
         Me.ConvertButtonImageList.Images.SetKeyName(0, "loading_11.png")
         Me.ConvertButtonImageList.Images.SetKeyName(1, "loading_12.png")

@@ -68,6 +68,32 @@ Public Class DownloadMenuTests
         End Using
     End Sub
 
+    ''' <summary>Runs Rename for the first selected row and answers its question with the title.</summary>
+    Private Shared Sub Rename(ByVal download As DownloadPanel, ByVal title As String)
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   Dim box As Form = Application.OpenForms.Cast(Of Form)().Last()
+                                   box.Controls.OfType(Of TextBox)().Single().Text = title
+                                   box.AcceptButton.PerformClick()
+                               End Sub
+        timer.Start()
+        download.MenuCommand("OnRenameItemClick")
+    End Sub
+
+    <Fact>
+    Public Sub RenamingARunningDownloadToATakenNameKeepsTheOtherFile()
+        Using download As New DownloadPanel
+            Dim record As ConversionSettings = Queued(download, "running")
+            Dim taken As String = Utilities.DataFolder & "8923" & StringDecryptor.LookupString(326102144)
+            File.WriteAllText(taken, "kept")
+            Rename(download, "8923")
+            Assert.NotEqual(taken, record.Notes)
+            DownloadPanel.WaitFor(Function() record.TrimEnd >= 10)
+            Assert.Equal("kept", File.ReadAllText(taken))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RenameNamesTheRowAndMovesTheFinishedFile()
         Using download As New DownloadPanel
@@ -77,15 +103,7 @@ Public Class DownloadMenuTests
             File.WriteAllBytes(record.Extension, New Byte(1999) {})
             record.TrimEnd = 10
             record.Channels = 2000
-            Dim timer As New Timer With {.Interval = 300}
-            AddHandler timer.Tick, Sub()
-                                       timer.Stop()
-                                       Dim box As Form = Application.OpenForms.Cast(Of Form)().Last()
-                                       box.Controls.OfType(Of TextBox)().Single().Text = "8923"
-                                       box.AcceptButton.PerformClick()
-                                   End Sub
-            timer.Start()
-            download.MenuCommand("OnRenameItemClick")
+            Rename(download, "8923")
             Assert.Equal("8923", record.FileName)
             Assert.Equal("8923", download.Panel.TreeList1.Nodes(0)(0))
             Assert.Equal(Utilities.DataFolder & "8923" & StringDecryptor.LookupString(326102144) & ".wav", record.Extension)
