@@ -79,10 +79,11 @@ Public Class ManualURL
         Dim sw As StreamWriter
 
         Try
-            ' True appends to an existing file instead of overwriting it.
-            sw = New StreamWriter(path, True)
+            ' False overwrites a file the user chose to replace.
+            sw = New StreamWriter(path, False)
         Catch ex As Exception
             MessageBox.Show(IniSettings.ConfigValue083 + vbNewLine)
+            Exit Sub
         End Try
 
         Try

@@ -180,11 +180,11 @@ Public NotInheritable Class SearchWorker
                 Next
             End If
         Catch ex As Exception
-
+            MainForm.changeBarErrorText(ex.Message)
         Finally
             ' The Finally block always clears IsRunning and raises Finished, including when a site
-            ' throws. Any exception is absorbed by the empty Catch, and the remaining sites in the
-            ' list are not run.
+            ' throws. Its exception is shown on the status bar, and the remaining sites in the list
+            ' are not run.
             IsRunning = False
             RaiseEvent Finished()
         End Try
@@ -196,10 +196,15 @@ Public NotInheritable Class SearchWorker
 
     ''' <summary>
     ''' EndInvoke is paired with every BeginInvoke to finish the asynchronous call. Any exception
-    ''' thrown inside FetchPrimaryPage is rethrown here, on the callback thread.
+    ''' thrown inside FetchPrimaryPage is rethrown here, on the callback thread, and shown on the
+    ''' status bar.
     ''' </summary>
     Private Sub PrimaryPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchPrimaryHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchPrimaryHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -290,12 +295,16 @@ Public NotInheritable Class SearchWorker
                 Uploader = Trim(Uploader)
                 ' Addresses are checked and added here, and the check applies to every site, so an
                 ' address reported by an earlier site in the list is not reported again.
-                If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
-                    ' For this site, the site key sent to handlers is the same string that
-                    ' ExtractResult matched on.
-                    RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102029), String.Empty)
-                End If
+                ' Three pages of this site are parsed at once, so the check and the add are made
+                ' under one lock.
+                SyncLock m_Result_Saved_List
+                    If Not Contains(VideoAddress) Then
+                        m_Result_Saved_List.Add(VideoAddress)
+                        ' For this site, the site key sent to handlers is the same string that
+                        ' ExtractResult matched on.
+                        RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102029), String.Empty)
+                    End If
+                End SyncLock
             End If
         End While
     End Sub
@@ -380,10 +389,14 @@ Public NotInheritable Class SearchWorker
 #Region "Query pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchQueryPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchQueryPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub QueryPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchSecondaryHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchSecondaryHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -500,10 +513,14 @@ Public NotInheritable Class SearchWorker
 #Region "Listing pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchListingPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchListingPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub ListingPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchListingHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchListingHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -602,10 +619,14 @@ Public NotInheritable Class SearchWorker
 #Region "Detail pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchDetailPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchDetailPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub DetailPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchDetailHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchDetailHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -701,10 +722,14 @@ Public NotInheritable Class SearchWorker
 #Region "Summary pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchSummaryPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchSummaryPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub SummaryPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchSummaryHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchSummaryHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -806,10 +831,14 @@ Public NotInheritable Class SearchWorker
 #Region "Title pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchTitlePage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchTitlePage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub TitlePageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchTitlesHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchTitlesHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -912,10 +941,14 @@ Public NotInheritable Class SearchWorker
 #Region "Link pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchLinkPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchLinkPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub LinkPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchLinksHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchLinksHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1018,10 +1051,14 @@ Public NotInheritable Class SearchWorker
 #Region "Extract pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchExtractPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchExtractPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub ExtractPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchExtractsHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchExtractsHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1142,10 +1179,14 @@ Public NotInheritable Class SearchWorker
 #Region "Record pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchRecordPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchRecordPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub RecordPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchRecordsHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchRecordsHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1244,10 +1285,14 @@ Public NotInheritable Class SearchWorker
 #Region "Entry pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchEntryPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchEntryPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub EntryPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchEntriesHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchEntriesHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1344,10 +1389,14 @@ Public NotInheritable Class SearchWorker
 #Region "Batch pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchBatchPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchBatchPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub BatchPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchBatchHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchBatchHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1440,10 +1489,14 @@ Public NotInheritable Class SearchWorker
 #Region "Range pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchRangePage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchRangePage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub RangePageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchRangeHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchRangeHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1536,10 +1589,14 @@ Public NotInheritable Class SearchWorker
 #Region "Archive pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchArchivePage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchArchivePage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub ArchivePageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchArchiveHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchArchiveHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1644,10 +1701,14 @@ Public NotInheritable Class SearchWorker
 #Region "Fallback pages"
 
     ''' <summary>
-    ''' Pairs each BeginInvoke of FetchFallbackPage. Any exception from the fetch is rethrown here.
+    ''' Pairs each BeginInvoke of FetchFallbackPage. An exception from the fetch goes to the status bar.
     ''' </summary>
     Private Sub FallbackPageDone(ByVal Result As IAsyncResult)
-        Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchFallbackHandler).EndInvoke(Result)
+        Try
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchFallbackHandler).EndInvoke(Result)
+        Catch ex As Exception
+            MainForm.changeBarErrorText(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>

@@ -333,6 +333,7 @@ Friend Module Utilities
 
 
         Catch caughtError
+            If response IsNot Nothing Then response.Close()
             MainForm.changeBarErrorText(caughtError.Message.ToString)
             DownloadPage = String.Empty
         End Try
@@ -502,6 +503,7 @@ Friend Module Utilities
             DownloadPageWithCookies = secondPage
 
         Catch caughtError
+            If response IsNot Nothing Then response.Close()
             MainForm.changeBarErrorText(caughtError.Message.ToString())
             DownloadPageWithCookies = String.Empty
         End Try
@@ -707,7 +709,7 @@ Err_Handler:
     ''' <summary>
     ''' Replaces every 5- or 6-character token known to LookupReplacement. After each replacement
     ''' the scan restarts at the first character, so replacements that create new tokens are handled
-    ''' too. The loop ends only after a full pass finds no token. Text shorter than seven characters
+    ''' too. The loop ends only after a full pass finds no token. Text shorter than five characters
     ''' is returned unchanged because the scan range is empty.
     ''' </summary>
     Public Function ReplaceEncodedTokens(ByVal text As String) As String
@@ -719,7 +721,7 @@ Err_Handler:
 
             firstIndex = 1
             ' Recomputed on every restart because each replacement can change the length of text.
-            lastIndex = Len(text) - 6
+            lastIndex = Len(text) - 4
 
             Dim index As Integer
 

@@ -31,7 +31,7 @@ Public Class plugins
             If Not (entry = IniSettings.PT) And Not (entry = IniSettings.INS) Then
                 If Not ((GetAttr(Windows.Forms.Application.StartupPath & IniSettings.DEV & entry) And FileAttribute.Directory) = FileAttribute.Directory) Then
                     ' Compares only the last three characters of the name, with case kept.
-                    If Mid(entry, Len(entry) - 2, 3) = IniSettings.INI Then
+                    If Strings.Right(entry, 3) = IniSettings.INI Then
                         Dim author = String.Empty
                         Dim version = String.Empty
                         LoadInfo(Windows.Forms.Application.StartupPath & IniSettings.DEV & entry, author, version)

@@ -136,6 +136,24 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub LinksSavedOverAnExistingFileReplaceIt()
+        Dim saved As String = StorageHelper._basePath & "links.txt"
+        File.WriteAllText(saved, "http://old.example/326077980/1" & vbCrLf & "http://old.example/326077980/2")
+        Using dialog As New ManualURL
+            dialog.Show()
+            dialog.UrlTextBox.Text = "http://a.example/326077980/1"
+            dialog.SaveFileDialog.FileName = saved
+            ' The file dialog is accepted, and then its question whether to replace the file.
+            WhenShown(Sub()
+                          WhenShown(Sub() Application.OpenForms.Cast(Of Form).Last().AcceptButton.PerformClick())
+                          Application.OpenForms.Cast(Of Form).Last().AcceptButton.PerformClick()
+                      End Sub)
+            dialog.SaveButton.PerformClick()
+        End Using
+        Assert.Equal("http://a.example/326077980/1", File.ReadAllText(saved))
+    End Sub
+
+    <Fact>
     Public Sub ErrorLogListsTheFailedLinksFromIndexOne()
         Utilities.SecondaryTokens = {String.Empty, "http://a.example/1", "http://b.example/2"}
         Using dialog As New LogError
