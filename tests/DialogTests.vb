@@ -131,6 +131,7 @@ Public Class DialogTests
             End While
             Assert.Equal(links, queued())
         Finally
+            DownloadPanel.WaitFor(Function() VideoConfig.Player.DOWNLOADER2.canEnd, 40)
             main.Close()
         End Try
     End Sub

@@ -117,7 +117,9 @@ Friend NotInheritable Class DownloadPanel
         End Try
     End Sub
 
+    ''' <summary>Lets page lookups still running end first, so none reaches the next test's list.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        WaitFor(Function() Panel.DOWNLOADER2.canEnd)
         Form.Close()
         Form.Dispose()
         _listener.Close()
