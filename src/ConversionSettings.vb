@@ -4,26 +4,26 @@
 ''' </summary>
 Public NotInheritable Class ConversionSettings
     Public Url As String
-    Public OutputFolder As String
-    Public FileName As String
-    Public Extension As String
-    Public TrimStart As Long
+    Public PageUrl As String
+    Public Title As String
+    Public FilePath As String
+    Public TotalBytes As Long
     Public TrimEnd As Long = 0
-    Public Overwrite As Boolean = False
-    Public Quality As String
-    Public Codec As String
+    Public IsStopped As Boolean = False
+    Public ErrorText As String
+    Public Key As String
     Public Bitrate As Long
     Public SampleRate As Long
-    Public Channels As Long
+    Public ReceivedBytes As Long
     Public Container As String
-    Public Size As Long
+    Public DownloadPercent As Long
     Public CreatedAt As DateTime
-    Public UseCustomPath As Boolean = False
+    Public IsRemovalRequested As Boolean = False
     Public KeepVideo As Boolean = False
-    Public AutoStart As Boolean = True
-    Public Verbose As Boolean = False
-    Public Notes As String = String.Empty
-    Public RetryCount As Integer = 0
+    Public IsBeingAdded As Boolean = True
+    Public HasPendingMove As Boolean = False
+    Public PendingFilePath As String = String.Empty
+    Public ConversionState As Integer = 0
     Public DefaultDirectory As String = String.Empty
     Public Enabled As Boolean = True
     ''' <summary>
@@ -31,49 +31,49 @@ Public NotInheritable Class ConversionSettings
     ''' new one.
     ''' </summary>
     Friend WithEvents myConverter As ConversionJob
-    Public Volume As Integer
-    Public Priority As Integer
+    Public ConversionStage As Integer
+    Public ConversionPercent As Integer
     Public Width As Long
-    Public Height As Long
-    Public IsLoaded As Boolean
+    Public ConversionSecondsLeft As Long
+    Public IsConverted As Boolean
     Private _lastLine As String
     Private _isRunning As Boolean = False
-    Public ShowLog As Boolean = False
-    Public Minimized As Boolean = False
+    Public IsLookingUpLink As Boolean = False
+    Public NeedsLinkLookup As Boolean = False
 
     Private Delegate Sub LogLineHandler(ByVal text As String, ByVal level As String)
 
     ''' <summary>
     ''' Fills a new queue record. link is the media link, title the row's title, filePath the file
     ''' the download is written to and pageUrl the video page. With lookup True the link is still
-    ''' unknown (Minimized): Start has link #2 look it up first. Codec gets a key no other record
+    ''' unknown (NeedsLinkLookup): Start has link #2 look it up first. Key gets a value no other record
     ''' has, which also tags the record's row.
     ''' </summary>
     Public Sub Initialize(ByVal link As String, ByVal title As String, ByVal filePath As String, ByVal pageUrl As String, ByVal lookup As Boolean)
         Url = link
-        FileName = title
-        Extension = filePath
-        OutputFolder = pageUrl
-        Minimized = lookup
-        Codec = Guid.NewGuid().ToString()
+        Me.Title = title
+        Me.FilePath = filePath
+        Me.PageUrl = pageUrl
+        NeedsLinkLookup = lookup
+        Key = Guid.NewGuid().ToString()
         CreatedAt = Date.Now
     End Sub
 
     ''' <summary>
-    ''' Starts a waiting record. One without its link has link #2 look it up and waits (ShowLog)
-    ''' until RenameItem fills it in; otherwise link #1 downloads Url to Extension under the key
-    ''' Codec, and its events tell SetProgress and UpdateStatus how the download goes.
+    ''' Starts a waiting record. One without its link has link #2 look it up and waits (IsLookingUpLink)
+    ''' until RenameItem fills it in; otherwise link #1 downloads Url to FilePath under
+    ''' Key, and its events tell SetProgress and UpdateStatus how the download goes.
     ''' </summary>
     Public Sub Start()
-        If TrimEnd <> 0 Or ShowLog Then Exit Sub
-        If Minimized Then
-            ShowLog = True
-            VideoConfig.Player.DOWNLOADER2.getVideoLinkAsync(OutputFolder)
+        If TrimEnd <> 0 Or IsLookingUpLink Then Exit Sub
+        If NeedsLinkLookup Then
+            IsLookingUpLink = True
+            VideoConfig.Player.DOWNLOADER2.getVideoLinkAsync(PageUrl)
             Exit Sub
         End If
         TrimEnd = 1
-        Overwrite = False
-        VideoConfig.Player.DOWNLOADER.download(Url, Extension, Codec)
+        IsStopped = False
+        VideoConfig.Player.DOWNLOADER.download(Url, FilePath, Key)
     End Sub
 
     ''' <summary>
@@ -82,12 +82,12 @@ Public NotInheritable Class ConversionSettings
     ''' </summary>
     Public Sub Cancel()
         If TrimEnd > 1 Then Exit Sub
-        Overwrite = True
+        IsStopped = True
         If TrimEnd = 1 Then
-            VideoConfig.Player.DOWNLOADER.cancelDownload(Codec)
+            VideoConfig.Player.DOWNLOADER.cancelDownload(Key)
         Else
             TrimEnd = 6
-            VideoConfig.Player.UpdateTreeNode(Codec, 4, Utilities.GetStatusText(42), String.Empty, 0, Color.Empty, String.Empty, String.Empty)
+            VideoConfig.Player.UpdateTreeNode(Key, 4, Utilities.GetStatusText(42), String.Empty, 0, Color.Empty, String.Empty, String.Empty)
         End If
     End Sub
 
@@ -100,18 +100,18 @@ Public NotInheritable Class ConversionSettings
     Public Sub Reset()
         If TrimEnd = 1 Then Exit Sub
         Cleanup()
-        If IsLoaded Then Extension = myConverter.SourceFile
+        If IsConverted Then FilePath = myConverter.SourceFile
         TrimEnd = 0
-        Overwrite = False
-        RetryCount = 0
-        IsLoaded = False
-        ShowLog = False
-        Minimized = String.IsNullOrEmpty(Url)
-        TrimStart = 0
-        Channels = 0
-        Size = 0
-        Quality = String.Empty
-        VideoConfig.Player.UpdateTreeNode(Codec, 3, IniSettings.ConfigValue065, String.Empty, 0, Color.Empty, String.Empty, String.Empty)
+        IsStopped = False
+        ConversionState = 0
+        IsConverted = False
+        IsLookingUpLink = False
+        NeedsLinkLookup = String.IsNullOrEmpty(Url)
+        TotalBytes = 0
+        ReceivedBytes = 0
+        DownloadPercent = 0
+        ErrorText = String.Empty
+        VideoConfig.Player.UpdateTreeNode(Key, 3, IniSettings.ConfigValue065, String.Empty, 0, Color.Empty, String.Empty, String.Empty)
     End Sub
 
     ''' <summary>
@@ -119,11 +119,11 @@ Public NotInheritable Class ConversionSettings
     ''' otherwise the record goes back to waiting and is downloaded again.
     ''' </summary>
     Public Sub Retry()
-        If IsLoaded AndAlso IO.File.Exists(myConverter.SourceFile) Then
-            Extension = myConverter.SourceFile
-            IsLoaded = False
-            RetryCount = 0
-            Overwrite = False
+        If IsConverted AndAlso IO.File.Exists(myConverter.SourceFile) Then
+            FilePath = myConverter.SourceFile
+            IsConverted = False
+            ConversionState = 0
+            IsStopped = False
             TrimEnd = 2
         Else
             Reset()
@@ -132,34 +132,34 @@ Public NotInheritable Class ConversionSettings
 
     ''' <summary>
     ''' Gives the record a new file path, made unique as a new download's is when another file
-    ''' has it. A file still being written keeps its name until the queue moves it (Verbose,
-    ''' Notes); one the record has downloaded is moved now, keeping its extension.
+    ''' has it. A file still being written keeps its name until the queue moves it (HasPendingMove,
+    ''' PendingFilePath); one the record has downloaded is moved now, keeping its extension.
     ''' </summary>
     Public Sub SetFilePath(ByVal path As String)
-        If path <> Extension Then path = Utilities.GetUniqueFileName(path)
-        If TrimEnd = 1 Or RetryCount = 1 Then
-            Notes = path
-            Verbose = True
-        ElseIf TrimEnd >= 2 AndAlso Channels > 0 AndAlso IO.File.Exists(Extension) Then
-            path = IO.Path.ChangeExtension(path, IO.Path.GetExtension(Extension))
-            IO.File.Move(Extension, path)
-            Extension = path
+        If path <> FilePath Then path = Utilities.GetUniqueFileName(path)
+        If TrimEnd = 1 Or ConversionState = 1 Then
+            PendingFilePath = path
+            HasPendingMove = True
+        ElseIf TrimEnd >= 2 AndAlso ReceivedBytes > 0 AndAlso IO.File.Exists(FilePath) Then
+            path = IO.Path.ChangeExtension(path, IO.Path.GetExtension(FilePath))
+            IO.File.Move(FilePath, path)
+            FilePath = path
         Else
-            Extension = path
+            FilePath = path
         End If
     End Sub
 
     ''' <summary>
     ''' Converts the downloaded file into a file of the chosen format, with the arguments that
-    ''' format's settings give. myConverter's events fill Priority (percent), Volume (stage) and
-    ''' Height (seconds left), and its end sets RetryCount 2, which ProcessQueue waits for.
+    ''' format's settings give. myConverter's events fill ConversionPercent, ConversionStage and
+    ''' ConversionSecondsLeft, and its end sets ConversionState 2, which ProcessQueue waits for.
     ''' </summary>
     Public Sub BeginConversion()
         myConverter = New ConversionJob
-        myConverter.SourceFile = Extension
-        myConverter.TargetFile = Utilities.GetUniqueFileName(IO.Path.ChangeExtension(Extension, VideoConfig.GetCurrentExtension()))
+        myConverter.SourceFile = FilePath
+        myConverter.TargetFile = Utilities.GetUniqueFileName(IO.Path.ChangeExtension(FilePath, VideoConfig.GetCurrentExtension()))
         myConverter.Format = VideoConfig.BuildArguments()
-        myConverter.Tag = Codec
+        myConverter.Tag = Key
         myConverter.Start()
     End Sub
 
@@ -181,16 +181,16 @@ Public NotInheritable Class ConversionSettings
     End Sub
 
     Private Sub OnConversionProgress(ByVal percent As Integer, ByVal stage As Integer, ByVal current As Long, ByVal total As Long) Handles myConverter.ProgressUpdate
-        Priority = percent
-        Volume = stage
-        Height = total - current
+        ConversionPercent = percent
+        ConversionStage = stage
+        ConversionSecondsLeft = total - current
     End Sub
 
     Private Sub OnConversionFinished() Handles myConverter.Finished
         _lastLine = myConverter.LastLine
         _isRunning = False
-        IsLoaded = True
-        RetryCount = 2
+        IsConverted = True
+        ConversionState = 2
     End Sub
 
     ''' <summary>
@@ -206,19 +206,19 @@ Public NotInheritable Class ConversionSettings
             Case 1
                 state = IniSettings.ConfigValue080
             Case 2
-                state = If(RetryCount = 1, IniSettings.ConfigValue063, IniSettings.ConfigValue065)
+                state = If(ConversionState = 1, IniSettings.ConfigValue063, IniSettings.ConfigValue065)
             Case 10
                 state = IniSettings.ConfigValue062
             Case Else
-                state = IniSettings.ConfigValue066 & " " & Quality
+                state = IniSettings.ConfigValue066 & " " & ErrorText
         End Select
-        Dim details As String = IniSettings.ConfigValue054 & ": " & FileName & vbCrLf &
-            IniSettings.ConfigValue104 & " " & OutputFolder & vbCrLf &
+        Dim details As String = IniSettings.ConfigValue054 & ": " & Title & vbCrLf &
+            IniSettings.ConfigValue104 & " " & PageUrl & vbCrLf &
             IniSettings.ConfigValue095 & " " & Url & vbCrLf &
-            IniSettings.ConfigValue058 & ": " & Extension & vbCrLf &
+            IniSettings.ConfigValue058 & ": " & FilePath & vbCrLf &
             IniSettings.ConfigValue055 & ": " & state & vbCrLf &
-            IniSettings.ConfigValue056 & ": " & Channels.ToString() & " / " & TrimStart.ToString()
-        If IsLoaded Then details = details & vbCrLf & myConverter.ExitCode.ToString() & ": " & _lastLine
+            IniSettings.ConfigValue056 & ": " & ReceivedBytes.ToString() & " / " & TotalBytes.ToString()
+        If IsConverted Then details = details & vbCrLf & myConverter.ExitCode.ToString() & ": " & _lastLine
         Return details
     End Function
 End Class

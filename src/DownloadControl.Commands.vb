@@ -287,7 +287,7 @@ Partial Public NotInheritable Class DownloadControl
                                 item.Initialize(link, title, Utilities.DataFolder & title & StringDecryptor.LookupString(326102144), url, False)
                                 ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
                                 Utilities.RecordList(lastIndex) = item
-                                Utilities.RecordList(lastIndex).AutoStart = False
+                                Utilities.RecordList(lastIndex).IsBeingAdded = False
                                 AddTreeNode(url, title, link, Utilities.RecordList(lastIndex))
                                 VideoConfig.IsLoaded = False
                             End If
@@ -319,12 +319,12 @@ Partial Public NotInheritable Class DownloadControl
             Dim index As Integer = 0
             While index <= Utilities.RecordList.Length - 1
 
-                If Utilities.RecordList(index) IsNot Nothing AndAlso e.Node.Tag = Utilities.RecordList(index).Codec Then
+                If Utilities.RecordList(index) IsNot Nothing AndAlso e.Node.Tag = Utilities.RecordList(index).Key Then
                     If Utilities.RecordList(index).TrimEnd = 1 Or Utilities.RecordList(index).TrimEnd = 6 Then
                         e.RepositoryItem = Me.RepositoryItemProgressBar1
                         Exit While
                     End If
-                    If Utilities.RecordList(index).RetryCount = 1 Then
+                    If Utilities.RecordList(index).ConversionState = 1 Then
                         e.RepositoryItem = Me.RepositoryItemProgressBar2
                         Exit While
                     Else
@@ -347,7 +347,7 @@ Partial Public NotInheritable Class DownloadControl
             Dim index As Integer = 0
             While index <= Utilities.RecordList.Length - 1
                 If Utilities.RecordList(index) IsNot Nothing Then
-                    If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(selectionIndex).Tag Then
+                    If Utilities.RecordList(index).Key = Me.TreeList1.Selection(selectionIndex).Tag Then
                         Utilities.RecordList(index).Reset()
                         Utilities.RecordList(index).Start()
                     End If
@@ -369,7 +369,7 @@ Partial Public NotInheritable Class DownloadControl
             Dim index As Integer = 0
             While index <= Utilities.RecordList.Length - 1
                 If Utilities.RecordList(index) IsNot Nothing Then
-                    If Utilities.RecordList(index).Codec = Me.TreeList1.Nodes(nodeIndex).Tag Then
+                    If Utilities.RecordList(index).Key = Me.TreeList1.Nodes(nodeIndex).Tag Then
                         Utilities.RecordList(index).Reset()
                         Utilities.RecordList(index).Start()
                     End If
@@ -453,8 +453,8 @@ Partial Public NotInheritable Class DownloadControl
                 Dim index As Integer = 0
                 While index <= Utilities.RecordList.Length - 1
                     If Utilities.RecordList(index) IsNot Nothing Then
-                        If Utilities.RecordList(index).Codec = node.Tag Then
-                            If Utilities.RecordList(index).TrimEnd > 2 And Not Utilities.RecordList(index).RetryCount = 1 Then
+                        If Utilities.RecordList(index).Key = node.Tag Then
+                            If Utilities.RecordList(index).TrimEnd > 2 And Not Utilities.RecordList(index).ConversionState = 1 Then
                                 Dim retryItem As DevExpress.Utils.Menu.DXMenuItem
                                 retryItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue158, AddressOf OnRetryItemClick)
                                 retryItem.Tag = node
@@ -491,8 +491,8 @@ Partial Public NotInheritable Class DownloadControl
 
             My.Forms.MainForm.changeGroup(StringDecryptor.LookupString(326104584))
             While index <= Utilities.RecordList.Length - 1
-                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = node.Tag.ToString() Then
-                    VideoConfig.Playlist.SelectItem(Utilities.RecordList(index).OutputFolder)
+                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Key = node.Tag.ToString() Then
+                    VideoConfig.Playlist.SelectItem(Utilities.RecordList(index).PageUrl)
                     Exit Sub
                 End If
                 index += 1
@@ -511,7 +511,7 @@ Partial Public NotInheritable Class DownloadControl
             If node Is Nothing Then Exit Sub
 
             While index <= Utilities.RecordList.Length - 1
-                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = node.Tag.ToString() Then
+                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Key = node.Tag.ToString() Then
                     Utilities.RecordList(index).Retry()
                     Exit Sub
                 End If
@@ -550,7 +550,7 @@ Partial Public NotInheritable Class DownloadControl
                         If Not Utilities.RecordList(i) Is Nothing Then
 
                             If Utilities.RecordList(i).KeepVideo = False Then
-                                writer.Write(Utilities.RecordList(i).OutputFolder)
+                                writer.Write(Utilities.RecordList(i).PageUrl)
                                 writer.Write(StringDecryptor.LookupString(326102581))
                             End If
                         End If
@@ -580,8 +580,8 @@ Partial Public NotInheritable Class DownloadControl
 
                     Dim nodeIndex As Integer = 0
                     While nodeIndex <= Me.TreeList1.Nodes.Count - 1
-                        If Utilities.RecordList(index).Codec = Me.TreeList1.Nodes(nodeIndex).Tag Then
-                            Utilities.RecordList(index).UseCustomPath = True
+                        If Utilities.RecordList(index).Key = Me.TreeList1.Nodes(nodeIndex).Tag Then
+                            Utilities.RecordList(index).IsRemovalRequested = True
                             Exit While
                         End If
                         nodeIndex += 1
@@ -604,7 +604,7 @@ Partial Public NotInheritable Class DownloadControl
         While index <= Utilities.RecordList.Length - 1
 
             If Utilities.RecordList(index) IsNot Nothing Then
-                If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(0).Tag Then
+                If Utilities.RecordList(index).Key = Me.TreeList1.Selection(0).Tag Then
 
                     My.Forms.DetailsForm.DetailsMemoEdit.Text = Utilities.RecordList(index).GetDetails()
                     My.Forms.DetailsForm.Show()
@@ -625,9 +625,9 @@ Partial Public NotInheritable Class DownloadControl
         While index <= Utilities.RecordList.Length - 1
 
             If Utilities.RecordList(index) IsNot Nothing Then
-                If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(0).Tag Then
+                If Utilities.RecordList(index).Key = Me.TreeList1.Selection(0).Tag Then
 
-                    My.Forms.infoURL.video.Text = Utilities.RecordList(index).OutputFolder
+                    My.Forms.infoURL.video.Text = Utilities.RecordList(index).PageUrl
                     My.Forms.infoURL.url.Text = Utilities.RecordList(index).Url
                     My.Forms.infoURL.ShowDialog()
                 End If
@@ -648,13 +648,13 @@ Partial Public NotInheritable Class DownloadControl
 
 
             If Not Utilities.RecordList(index) Is Nothing Then
-                If Utilities.RecordList(index).Codec = Me.TreeList1.Selection(0).Tag Then
+                If Utilities.RecordList(index).Key = Me.TreeList1.Selection(0).Tag Then
 
 
-                    If Utilities.RecordList(index).RetryCount = 2 Then
+                    If Utilities.RecordList(index).ConversionState = 2 Then
 
                         Try
-                            StorageHelper.RunShellCommand(Utilities.RecordList(index).Extension, String.Empty, String.Empty)
+                            StorageHelper.RunShellCommand(Utilities.RecordList(index).FilePath, String.Empty, String.Empty)
                         Catch ex As Exception
 
                         End Try
@@ -678,7 +678,7 @@ Partial Public NotInheritable Class DownloadControl
             Dim lastIndex As Long
             While index <= Utilities.RecordList.Length - 1
                 If Utilities.RecordList(index) IsNot Nothing Then
-                    If Utilities.RecordList(index).OutputFolder = url Then
+                    If Utilities.RecordList(index).PageUrl = url Then
                         Exit Sub
                     End If
                 End If
@@ -698,7 +698,7 @@ Partial Public NotInheritable Class DownloadControl
             item.Initialize(String.Empty, fileName, Utilities.DataFolder & fileName & StringDecryptor.LookupString(326102144), url, True)
             ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
             Utilities.RecordList(lastIndex) = item
-            Utilities.RecordList(lastIndex).AutoStart = False
+            Utilities.RecordList(lastIndex).IsBeingAdded = False
             AddTreeNode(url, fileName, String.Empty, Utilities.RecordList(lastIndex))
         End If
     End Sub
@@ -707,7 +707,7 @@ Partial Public NotInheritable Class DownloadControl
         Dim index As Integer = 0
         While index <= Utilities.RecordList.Length - 1
             If Utilities.RecordList(index) IsNot Nothing Then
-                If Utilities.RecordList(index).OutputFolder = url Then
+                If Utilities.RecordList(index).PageUrl = url Then
                     Dim filterChars As String = StringDecryptor.LookupString(326088921)
                     title = Utilities.FilterCharacters(title, filterChars)
                     If title.Length > 255 Then title = title.Substring(0, 255)
@@ -715,24 +715,24 @@ Partial Public NotInheritable Class DownloadControl
                     If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
                     If link.Length = 0 Then
                         title = IniSettings.ConfigValue085
-                        Utilities.RecordList(index).FileName = title
+                        Utilities.RecordList(index).Title = title
                         Utilities.RecordList(index).SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
-                        SetNodeValue(Utilities.RecordList(index).Codec, title)
-                        Utilities.RecordList(index).Quality = IniSettings.ConfigValue086
-                        Utilities.RecordList(index).Overwrite = True
+                        SetNodeValue(Utilities.RecordList(index).Key, title)
+                        Utilities.RecordList(index).ErrorText = IniSettings.ConfigValue086
+                        Utilities.RecordList(index).IsStopped = True
                         Utilities.RecordList(index).TrimEnd = 6
-                        Utilities.RecordList(index).Minimized = False
-                        Utilities.RecordList(index).ShowLog = False
-                        UpdateTreeNode(Utilities.RecordList(index).Codec, 4, Utilities.RecordList(index).Quality, StringDecryptor.LookupString(326089797), 0, _blueColor, String.Empty, String.Empty)
+                        Utilities.RecordList(index).NeedsLinkLookup = False
+                        Utilities.RecordList(index).IsLookingUpLink = False
+                        UpdateTreeNode(Utilities.RecordList(index).Key, 4, Utilities.RecordList(index).ErrorText, StringDecryptor.LookupString(326089797), 0, _blueColor, String.Empty, String.Empty)
                         Utilities.RecordList(index).TrimEnd = 11
                         Exit While
                     End If
-                    Utilities.RecordList(index).FileName = title
+                    Utilities.RecordList(index).Title = title
                     Utilities.RecordList(index).SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
-                    SetNodeValue(Utilities.RecordList(index).Codec, title)
+                    SetNodeValue(Utilities.RecordList(index).Key, title)
                     Utilities.RecordList(index).Url = link
-                    Utilities.RecordList(index).Minimized = False
-                    Utilities.RecordList(index).ShowLog = False
+                    Utilities.RecordList(index).NeedsLinkLookup = False
+                    Utilities.RecordList(index).IsLookingUpLink = False
                     Exit While
                 End If
             End If
@@ -838,7 +838,7 @@ Partial Public NotInheritable Class DownloadControl
         Dim node As TreeListNode = TryCast(menuItem.Tag, TreeListNode)
         If node Is Nothing Then Return Nothing
         For index As Integer = 0 To Utilities.RecordList.Length - 1
-            If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = node.Tag Then
+            If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Key = node.Tag Then
                 Return Utilities.RecordList(index)
             End If
         Next
@@ -855,7 +855,7 @@ Partial Public NotInheritable Class DownloadControl
     Private Sub OnStopItemClick(ByVal sender As Object, ByVal e As EventArgs)
         For selectionIndex As Integer = 0 To Me.TreeList1.Selection.Count - 1
             For index As Integer = 0 To Utilities.RecordList.Length - 1
-                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Codec = Me.TreeList1.Selection(selectionIndex).Tag Then
+                If Utilities.RecordList(index) IsNot Nothing AndAlso Utilities.RecordList(index).Key = Me.TreeList1.Selection(selectionIndex).Tag Then
                     Utilities.RecordList(index).Cancel()
                 End If
             Next
@@ -865,7 +865,7 @@ Partial Public NotInheritable Class DownloadControl
     Private Sub OnOpenFolderClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim record As ConversionSettings = GetMenuRecord(sender)
         If record Is Nothing Then Exit Sub
-        StorageHelper.RunShellCommand(Path.GetDirectoryName(record.Extension), String.Empty, String.Empty)
+        StorageHelper.RunShellCommand(Path.GetDirectoryName(record.FilePath), String.Empty, String.Empty)
     End Sub
 
     Private Sub OnDetailsItemClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -883,15 +883,15 @@ Partial Public NotInheritable Class DownloadControl
     Private Sub OnRenameItemClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim record As ConversionSettings = GetMenuRecord(sender)
         If record Is Nothing Then Exit Sub
-        Dim title As String = InputBox(IniSettings.ConfigValue155, IniSettings.ConfigValue155, record.FileName)
+        Dim title As String = InputBox(IniSettings.ConfigValue155, IniSettings.ConfigValue155, record.Title)
         If title.Length = 0 Then Exit Sub
         title = Utilities.FilterCharacters(title, StringDecryptor.LookupString(326088921))
         If title.Length > 255 Then title = title.Substring(0, 255)
         title = title.Trim()
         If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
-        record.FileName = title
+        record.Title = title
         record.SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
-        SetNodeValue(record.Codec, title)
+        SetNodeValue(record.Key, title)
     End Sub
 
     Private Sub OnPropertiesItemClick(ByVal sender As Object, ByVal e As EventArgs)

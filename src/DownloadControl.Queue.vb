@@ -65,12 +65,12 @@ lnkdelete:
                 If VideoConfig.IsLoaded Then
                     Exit Sub
                 End If
-                ' MarkSelected sets UseCustomPath on a record, and this step then removes that
+                ' MarkSelected sets IsRemovalRequested on a record, and this step then removes that
                 ' record's node from the list.
-                If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).UseCustomPath = True And Utilities.RecordList(index).KeepVideo = False)) Then
+                If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).IsRemovalRequested = True And Utilities.RecordList(index).KeepVideo = False)) Then
 
                     For nodeIndex As Integer = 0 To TreeList1.Nodes.Count - 1
-                        If (Utilities.RecordList(index).Codec = TreeList1.Nodes.Item(nodeIndex).Tag) Then
+                        If (Utilities.RecordList(index).Key = TreeList1.Nodes.Item(nodeIndex).Tag) Then
                             node = TreeList1.Nodes.Item(nodeIndex)
                             TreeList1.DeleteNode(node)
                             Utilities.RecordList(index).KeepVideo = True
@@ -91,9 +91,9 @@ lnkdelete:
                 If VideoConfig.IsLoaded Then
                     Exit Sub
                 End If
-                ' RetryCount 1 is set just before BeginConversion, so this counts conversions that
+                ' ConversionState 1 is set just before BeginConversion, so this counts conversions that
                 ' have begun and are not yet cleared.
-                If ((Not Utilities.RecordList(index) Is Nothing) AndAlso Utilities.RecordList(index).KeepVideo = False AndAlso Utilities.RecordList(index).RetryCount = 1) Then
+                If ((Not Utilities.RecordList(index) Is Nothing) AndAlso Utilities.RecordList(index).KeepVideo = False AndAlso Utilities.RecordList(index).ConversionState = 1) Then
                     queuedCount += 1
                 End If
             Next
@@ -133,9 +133,9 @@ lnkdelete:
                     Exit Sub
                 End If
                 If (Not Utilities.RecordList(index) Is Nothing) Then
-                    ' TrimEnd 1 with Overwrite False counts toward the parallel limit in
+                    ' TrimEnd 1 with IsStopped False counts toward the parallel limit in
                     ' Utilities.RetryCount.
-                    If Utilities.RecordList(index).TrimEnd = 1 And Utilities.RecordList(index).Overwrite = False Then
+                    If Utilities.RecordList(index).TrimEnd = 1 And Utilities.RecordList(index).IsStopped = False Then
                         runningCount += 1
                     End If
                     If Utilities.RecordList(index).KeepVideo = False Then
@@ -151,16 +151,16 @@ lnkdelete:
             My.Forms.MainForm.StatusPanel.SummaryItem.Caption = StringDecryptor.LookupString(326089781) & remainingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue079 & StringDecryptor.LookupString(326091072) & runningCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue080 & StringDecryptor.LookupString(326091072) & queuedCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue081 & StringDecryptor.LookupString(326089773)
 
 
-            ' Only the first record that is waiting (TrimEnd 0 and not Overwrite) and is not
-            ' ShowLog gets started. Further downloads start on later calls while the running count
+            ' Only the first record that is waiting (TrimEnd 0 and not IsStopped) and is not
+            ' IsLookingUpLink gets started. Further downloads start on later calls while the running count
             ' stays below the limit.
             If (runningCount < Utilities.RetryCount) Then
                 For index As Integer = 0 To Utilities.RecordList.Length - 1
                     If VideoConfig.IsLoaded Then
                         Exit Sub
                     End If
-                    If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).TrimEnd = 0 And Utilities.RecordList(index).Overwrite = False)) Then
-                        If Utilities.RecordList(index).ShowLog = True Then
+                    If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).TrimEnd = 0 And Utilities.RecordList(index).IsStopped = False)) Then
+                        If Utilities.RecordList(index).IsLookingUpLink = True Then
                             Continue For
                         Else
                             Utilities.RecordList(index).Start()
@@ -185,9 +185,9 @@ lnkdelete:
                     Exit Sub
                 End If
                 If (Not Utilities.RecordList(index) Is Nothing) Then
-                    ' AutoStart records are skipped. AddEntry sets AutoStart to False once a
+                    ' IsBeingAdded records are skipped. AddEntry sets IsBeingAdded to False once a
                     ' record and its node exist.
-                    If Utilities.RecordList(index).AutoStart Then Continue For
+                    If Utilities.RecordList(index).IsBeingAdded Then Continue For
                     If Utilities.RecordList(index).KeepVideo = False Then
                         durationInSecs = 0
                         readedBytes = 0
@@ -200,15 +200,15 @@ lnkdelete:
                                 Exit Sub
                             End If
 
-                            If (Utilities.RecordList(index).Codec = TreeList1.Nodes.Item(nodeIndex).Tag) Then
+                            If (Utilities.RecordList(index).Key = TreeList1.Nodes.Item(nodeIndex).Tag) Then
                                 ' UpdateStatus sets TrimEnd 2 when a download ends with error code
                                 ' 0.
                                 If (Utilities.RecordList(index).TrimEnd = 2) Then
-                                    If (Utilities.RecordList(index).RetryCount = 2) Then
-                                        ' When IsLoaded is set, the size check below uses the
+                                    If (Utilities.RecordList(index).ConversionState = 2) Then
+                                        ' When IsConverted is set, the size check below uses the
                                         ' converter's output file rather than the downloaded file.
-                                        If Utilities.RecordList(index).IsLoaded Then
-                                            Utilities.RecordList(index).Extension = Utilities.RecordList(index).Converter.OutputFile
+                                        If Utilities.RecordList(index).IsConverted Then
+                                            Utilities.RecordList(index).FilePath = Utilities.RecordList(index).Converter.OutputFile
                                         End If
 
                                         fileSize = 0
@@ -216,36 +216,36 @@ lnkdelete:
                                         ' A missing file is given 1024 bytes, exactly the
                                         ' threshold, so it takes the success branch rather than
                                         ' the delete branch.
-                                        If File.Exists(Utilities.RecordList(index).Extension) Then
-                                            infoReader = New FileInfo(Utilities.RecordList(index).Extension)
+                                        If File.Exists(Utilities.RecordList(index).FilePath) Then
+                                            infoReader = New FileInfo(Utilities.RecordList(index).FilePath)
                                             fileSize = infoReader.Length
                                         Else
                                             fileSize = 1024
                                         End If
                                         ' Outputs under 1024 bytes are deleted and reported with a
-                                        ' message that depends on IsLoaded. The final TrimEnd (11
+                                        ' message that depends on IsConverted. The final TrimEnd (11
                                         ' here, 10 on success) is no longer 2, so this record is
                                         ' not examined again.
                                         If (fileSize < 1024) Then
                                             Utilities.RecordList(index).TrimEnd = 6
-                                            File.Delete(Utilities.RecordList(index).Extension)
+                                            File.Delete(Utilities.RecordList(index).FilePath)
                                             Dim message As String
-                                            If (Utilities.RecordList(index).IsLoaded = False) Then
+                                            If (Utilities.RecordList(index).IsConverted = False) Then
                                                 message = IniSettings.ConfigValue064
                                             Else
                                                 message = IniSettings.ConfigValue088
                                             End If
-                                            UpdateTreeNode(Utilities.RecordList(index).Codec, 4, message, StringDecryptor.LookupString(326089765), 0, _blueColor, String.Empty, Utilities.RecordList(index).FileName)
+                                            UpdateTreeNode(Utilities.RecordList(index).Key, 4, message, StringDecryptor.LookupString(326089765), 0, _blueColor, String.Empty, Utilities.RecordList(index).Title)
                                             Utilities.RecordList(index).TrimEnd = 11
                                         Else
-                                            UpdateTreeNode(Utilities.RecordList(index).Codec, 2, IniSettings.ConfigValue062, StringDecryptor.LookupString(326089765), 100, _greenColor, String.Empty, Utilities.RecordList(index).FileName)
+                                            UpdateTreeNode(Utilities.RecordList(index).Key, 2, IniSettings.ConfigValue062, StringDecryptor.LookupString(326089765), 100, _greenColor, String.Empty, Utilities.RecordList(index).Title)
                                             Utilities.RecordList(index).TrimEnd = 10
                                             NotifyCompleted()
                                         End If
-                                    ElseIf (Utilities.RecordList(index).RetryCount = 1) Then
-                                        UpdateTreeNode(Utilities.RecordList(index).Codec, 1, IniSettings.ConfigValue063 + StringDecryptor.LookupString(326102360) + CStr(Utilities.RecordList(index).Volume) + StringDecryptor.LookupString(326089809), Utilities.RecordList(index).Priority.ToString + StringDecryptor.LookupString(326089804), CType(Utilities.RecordList(index).Priority.ToString, Long), _greenColor, Utilities.FormatDuration(Utilities.RecordList(index).Height), Utilities.RecordList(index).FileName)
+                                    ElseIf (Utilities.RecordList(index).ConversionState = 1) Then
+                                        UpdateTreeNode(Utilities.RecordList(index).Key, 1, IniSettings.ConfigValue063 + StringDecryptor.LookupString(326102360) + CStr(Utilities.RecordList(index).ConversionStage) + StringDecryptor.LookupString(326089809), Utilities.RecordList(index).ConversionPercent.ToString + StringDecryptor.LookupString(326089804), CType(Utilities.RecordList(index).ConversionPercent.ToString, Long), _greenColor, Utilities.FormatDuration(Utilities.RecordList(index).ConversionSecondsLeft), Utilities.RecordList(index).Title)
                                     Else
-                                        UpdateTreeNode(Utilities.RecordList(index).Codec, 3, IniSettings.ConfigValue065, String.Empty, 0, _blueColor, String.Empty, String.Empty)
+                                        UpdateTreeNode(Utilities.RecordList(index).Key, 3, IniSettings.ConfigValue065, String.Empty, 0, _blueColor, String.Empty, String.Empty)
                                     End If
 
                                     ' A conversion is begun only while begun conversions stay
@@ -253,24 +253,24 @@ lnkdelete:
                                     ' Returning right away keeps it to one per call, and the
                                     ' counts are rebuilt on the next call.
                                     If (queuedCount < Utilities.StartIndex) Then
-                                        If (Utilities.RecordList(index).RetryCount = 0 And My.Forms.MainForm.LinksDialog.Visible = False) Then
-                                            Utilities.RecordList(index).RetryCount = 1
+                                        If (Utilities.RecordList(index).ConversionState = 0 And My.Forms.MainForm.LinksDialog.Visible = False) Then
+                                            Utilities.RecordList(index).ConversionState = 1
                                             Utilities.RecordList(index).BeginConversion()
                                             Exit Sub
                                         End If
                                     End If
-                                    ' Verbose asks for a one-time rename to Notes. Clearing the
+                                    ' HasPendingMove asks for a one-time rename to PendingFilePath. Clearing the
                                     ' flag keeps File.Move from running again on the next call.
-                                    If Utilities.RecordList(index).Verbose Then
-                                        File.Move(Utilities.RecordList(index).Extension, Utilities.RecordList(index).Notes)
-                                        Utilities.RecordList(index).Extension = Utilities.RecordList(index).Notes
-                                        Utilities.RecordList(index).Verbose = False
+                                    If Utilities.RecordList(index).HasPendingMove Then
+                                        File.Move(Utilities.RecordList(index).FilePath, Utilities.RecordList(index).PendingFilePath)
+                                        Utilities.RecordList(index).FilePath = Utilities.RecordList(index).PendingFilePath
+                                        Utilities.RecordList(index).HasPendingMove = False
                                     End If
                                 ElseIf (Utilities.RecordList(index).TrimEnd = 6) Then
-                                    Utilities.RecordList(index).Quality = IniSettings.ConfigValue066
-                                    Utilities.RecordList(index).Overwrite = True
+                                    Utilities.RecordList(index).ErrorText = IniSettings.ConfigValue066
+                                    Utilities.RecordList(index).IsStopped = True
                                     Utilities.RecordList(index).TrimEnd = 6
-                                    UpdateTreeNode(Utilities.RecordList(index).Codec, 4, Utilities.RecordList(index).Quality, 0 & "", 0, _blueColor, String.Empty, String.Empty)
+                                    UpdateTreeNode(Utilities.RecordList(index).Key, 4, Utilities.RecordList(index).ErrorText, 0 & "", 0, _blueColor, String.Empty, String.Empty)
                                 End If
                             End If
                         Next
@@ -689,7 +689,7 @@ ErrorHandler:
             ' RecordList always ends in an empty slot.
             ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
             Utilities.RecordList(lastIndex) = item
-            Utilities.RecordList(lastIndex).AutoStart = False
+            Utilities.RecordList(lastIndex).IsBeingAdded = False
             AddTreeNode(url, title, pageUrl, Utilities.RecordList(lastIndex))
         Else
             Dim newIndex As Long = Utilities.SecondaryTokens.Length
@@ -714,7 +714,7 @@ ErrorHandler:
         If errorCode = 0 Then
             Dim index As Integer
             For index = 0 To Utilities.RecordList.Length - 1
-                If (Not Utilities.RecordList(index) Is Nothing AndAlso Utilities.RecordList(index).Codec = key) Then
+                If (Not Utilities.RecordList(index) Is Nothing AndAlso Utilities.RecordList(index).Key = key) Then
                     Utilities.RecordList(index).TrimEnd = 2
                     Exit For
                 End If
@@ -722,14 +722,14 @@ ErrorHandler:
         Else
             Dim index As Integer
             For index = 0 To Utilities.RecordList.Length - 1
-                If (Not Utilities.RecordList(index) Is Nothing AndAlso Utilities.RecordList(index).Codec = key) Then
+                If (Not Utilities.RecordList(index) Is Nothing AndAlso Utilities.RecordList(index).Key = key) Then
                     Utilities.RecordList(index).TrimEnd = 6
                     Exit For
                 End If
             Next
             ' A download cancelled by ClearAll ends after its record is gone.
             If index = Utilities.RecordList.Length Then Exit Sub
-            UpdateTreeNode(key, 4, Utilities.GetStatusText(errorCode), StringDecryptor.LookupString(326089797), Utilities.RecordList(index).Size, _blueColor, String.Empty, String.Empty)
+            UpdateTreeNode(key, 4, Utilities.GetStatusText(errorCode), StringDecryptor.LookupString(326089797), Utilities.RecordList(index).DownloadPercent, _blueColor, String.Empty, String.Empty)
 
         End If
     End Sub
@@ -740,10 +740,10 @@ ErrorHandler:
     ''' </summary>
     Private Sub SetProgress(ByVal key As String, ByVal status As String, ByVal message As String, ByVal totalBytes As Double, ByVal receivedBytes As Double, ByVal sizeValue As Integer, ByVal speed As Double, ByVal elapsed As Integer, ByVal remaining As Integer)
         For idx As Integer = 0 To Utilities.RecordList.Length - 1
-            If (Not Utilities.RecordList(idx) Is Nothing) AndAlso Utilities.RecordList(idx).Codec = key Then
-                Utilities.RecordList(idx).TrimStart = totalBytes
-                Utilities.RecordList(idx).Channels = receivedBytes
-                Utilities.RecordList(idx).Size = sizeValue
+            If (Not Utilities.RecordList(idx) Is Nothing) AndAlso Utilities.RecordList(idx).Key = key Then
+                Utilities.RecordList(idx).TotalBytes = totalBytes
+                Utilities.RecordList(idx).ReceivedBytes = receivedBytes
+                Utilities.RecordList(idx).DownloadPercent = sizeValue
                 Exit For
             End If
         Next
@@ -756,7 +756,7 @@ ErrorHandler:
 
     End Sub
     ''' <summary>
-    ''' Cancels each selected record and sets UseCustomPath, so the next ProcessQueue call removes
+    ''' Cancels each selected record and sets IsRemovalRequested, so the next ProcessQueue call removes
     ''' its node.
     ''' </summary>
     Private Sub MarkSelected()
@@ -768,10 +768,10 @@ ErrorHandler:
             For i As Integer = 0 To Utilities.RecordList.Length - 1
                 If Not Utilities.RecordList(i) Is Nothing Then
                     valNode = TreeList1.Selection.Item(selectedc)
-                    If Utilities.RecordList(i).Codec = valNode.Tag Then
+                    If Utilities.RecordList(i).Key = valNode.Tag Then
                         Utilities.RecordList(i).Cancel()
                         Utilities.RecordList(i).Cleanup()
-                        Utilities.RecordList(i).UseCustomPath = True
+                        Utilities.RecordList(i).IsRemovalRequested = True
                     End If
                 End If
             Next

@@ -701,10 +701,10 @@ Partial Public NotInheritable Class DownloadControl
                     With Me.TreeList1
                         ' A Nothing parent adds the node at root level. The four values fill the
                         ' name, status, size and progress columns in that order.
-                        node = .AppendNode(New Object() {item.FileName, String.Empty, 0, String.Empty}, parentNode)
+                        node = .AppendNode(New Object() {item.Title, String.Empty, 0, String.Empty}, parentNode)
                         ' The Tag holds the codec, which UpdateTreeNode later uses as the key to
                         ' find this row.
-                        node.Tag = item.Codec
+                        node.Tag = item.Key
                         node.ImageIndex = 3
                         node.SelectImageIndex = 3
                     End With
@@ -744,7 +744,7 @@ Partial Public NotInheritable Class DownloadControl
             If Not Utilities.RecordList(index) Is Nothing Then
                 ' Entries with a custom path are never treated as duplicates, and empty slots are
                 ' skipped.
-                If Utilities.RecordList(index).OutputFolder = url And (Not Utilities.RecordList(index).UseCustomPath) Then
+                If Utilities.RecordList(index).PageUrl = url And (Not Utilities.RecordList(index).IsRemovalRequested) Then
                     found = True
                     Exit For
                 End If
@@ -793,8 +793,8 @@ Partial Public NotInheritable Class DownloadControl
             ' IsLoaded is set.
             If VideoConfig.IsLoaded Then Exit Function
             If Utilities.RecordList(index) Is Nothing Then Continue For
-            ' A RetryCount of 1 marks an entry as still pending.
-            If Utilities.RecordList(index).RetryCount = 1 Then
+            ' A ConversionState of 1 marks an entry as still pending.
+            If Utilities.RecordList(index).ConversionState = 1 Then
                 Return True
             End If
         Next

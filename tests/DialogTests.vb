@@ -124,7 +124,7 @@ Public Class DialogTests
                           main.LinksDialog.ConfirmButton.PerformClick()
                       End Sub)
             VideoConfig.Player.StartScan()
-            Dim queued As Func(Of String()) = Function() Utilities.RecordList.Where(Function(r) r IsNot Nothing).Select(Function(r) r.OutputFolder).ToArray()
+            Dim queued As Func(Of String()) = Function() Utilities.RecordList.Where(Function(r) r IsNot Nothing).Select(Function(r) r.PageUrl).ToArray()
             Dim deadline As Date = Date.Now.AddSeconds(10)
             While queued().Length < 2 And Date.Now < deadline
                 Application.DoEvents()

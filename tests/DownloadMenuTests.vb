@@ -6,8 +6,8 @@ Public Class DownloadMenuTests
     Private Shared Function Queued(ByVal download As DownloadPanel, ByVal name As String) As ConversionSettings
         download.Panel.TextBox2.Text = download.Page(name)
         download.Panel.bt_FetchLink.PerformClick()
-        DownloadPanel.WaitFor(Function() download.Records().Any(Function(record) record.OutputFolder = download.Page(name) And record.TrimEnd = 1 And record.Channels > 0))
-        Return download.Records().Single(Function(record) record.OutputFolder = download.Page(name))
+        DownloadPanel.WaitFor(Function() download.Records().Any(Function(record) record.PageUrl = download.Page(name) And record.TrimEnd = 1 And record.ReceivedBytes > 0))
+        Return download.Records().Single(Function(record) record.PageUrl = download.Page(name))
     End Function
 
     <Fact>
@@ -18,7 +18,7 @@ Public Class DownloadMenuTests
             DownloadPanel.WaitFor(Function() record.TrimEnd = 6 AndAlso download.Panel.TreeList1.Nodes(0)(1) = Utilities.GetStatusText(42))
             download.MenuCommand("OnRetryItemClick")
             DownloadPanel.WaitFor(Function() record.TrimEnd >= 2 And record.TrimEnd <> 6)
-            Assert.Equal(DownloadPanel.Wave().Length, record.Channels)
+            Assert.Equal(DownloadPanel.Wave().Length, record.ReceivedBytes)
         End Using
     End Sub
 
@@ -27,7 +27,7 @@ Public Class DownloadMenuTests
         Using download As New DownloadPanel
             Dim record As ConversionSettings = Queued(download, "again")
             DownloadPanel.WaitFor(Function() record.TrimEnd = 11)
-            Dim converted As String = record.Extension
+            Dim converted As String = record.FilePath
             Dim source As String = record.Converter.SourceFile
             File.WriteAllBytes(converted, New Byte(1999) {})
             File.Delete(source)
@@ -64,7 +64,7 @@ Public Class DownloadMenuTests
             download.Panel.TreeList1.Nodes(1).Selected = True
             download.MenuCommand("OnDeleteItemClick")
             DownloadPanel.WaitFor(Function() download.Panel.TreeList1.Nodes.Count = 0)
-            Assert.All(download.Records(), Sub(record) Assert.True(record.KeepVideo And record.Overwrite))
+            Assert.All(download.Records(), Sub(record) Assert.True(record.KeepVideo And record.IsStopped))
         End Using
     End Sub
 
@@ -88,7 +88,7 @@ Public Class DownloadMenuTests
             Dim taken As String = Utilities.DataFolder & "8923" & StringDecryptor.LookupString(326102144)
             File.WriteAllText(taken, "kept")
             Rename(download, "8923")
-            Assert.NotEqual(taken, record.Notes)
+            Assert.NotEqual(taken, record.PendingFilePath)
             DownloadPanel.WaitFor(Function() record.TrimEnd >= 10)
             Assert.Equal("kept", File.ReadAllText(taken))
         End Using
@@ -99,15 +99,15 @@ Public Class DownloadMenuTests
         Using download As New DownloadPanel
             download.Panel.AddDownloadItem("old", download.Page("old"), True)
             Dim record As ConversionSettings = download.Records()(0)
-            record.Extension = download.Folder & "old.wav"
-            File.WriteAllBytes(record.Extension, New Byte(1999) {})
+            record.FilePath = download.Folder & "old.wav"
+            File.WriteAllBytes(record.FilePath, New Byte(1999) {})
             record.TrimEnd = 10
-            record.Channels = 2000
+            record.ReceivedBytes = 2000
             Rename(download, "8923")
-            Assert.Equal("8923", record.FileName)
+            Assert.Equal("8923", record.Title)
             Assert.Equal("8923", download.Panel.TreeList1.Nodes(0)(0))
-            Assert.Equal(Utilities.DataFolder & "8923" & StringDecryptor.LookupString(326102144) & ".wav", record.Extension)
-            Assert.Equal(2000, New FileInfo(record.Extension).Length)
+            Assert.Equal(Utilities.DataFolder & "8923" & StringDecryptor.LookupString(326102144) & ".wav", record.FilePath)
+            Assert.Equal(2000, New FileInfo(record.FilePath).Length)
         End Using
     End Sub
 
@@ -118,7 +118,7 @@ Public Class DownloadMenuTests
             download.MenuCommand("OnDetailsItemClick")
             Dim details As String = YoutubeToMp3.My.MyProject.Forms.DetailsForm.DetailsMemoEdit.Text
             Assert.True(YoutubeToMp3.My.MyProject.Forms.DetailsForm.Visible)
-            For Each part As String In {download.Page("details"), record.Url, record.Extension, IniSettings.ConfigValue080, record.Channels & " / " & DownloadPanel.Wave().Length}
+            For Each part As String In {download.Page("details"), record.Url, record.FilePath, IniSettings.ConfigValue080, record.ReceivedBytes & " / " & DownloadPanel.Wave().Length}
                 Assert.Contains(part, details)
             Next
             YoutubeToMp3.My.MyProject.Forms.DetailsForm.Close()

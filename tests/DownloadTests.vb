@@ -140,10 +140,10 @@ Public Class DownloadTests
             download.Panel.bt_FetchLink.PerformClick()
             DownloadPanel.WaitFor(Function() download.Records().Length = 1 AndAlso download.Records()(0).TrimEnd >= 2)
             Dim record As ConversionSettings = download.Records()(0)
-            Assert.Equal(download.Page("first"), record.OutputFolder)
+            Assert.Equal(download.Page("first"), record.PageUrl)
             Assert.EndsWith("/media/first.wav", record.Url)
             Assert.Equal(1, download.Panel.TreeList1.Nodes.Count)
-            Assert.Equal(DownloadPanel.Wave().Length, record.Channels)
+            Assert.Equal(DownloadPanel.Wave().Length, record.ReceivedBytes)
             Assert.Contains(Directory.GetFiles(download.Folder), Function(file) New FileInfo(file).Length = DownloadPanel.Wave().Length)
         End Using
     End Sub
@@ -166,12 +166,12 @@ Public Class DownloadTests
             download.Panel.StartScan()
             Dim most As Integer = 0
             DownloadPanel.WaitFor(Function()
-                                      most = Math.Max(most, download.Records().Count(Function(record) record.TrimEnd = 1 And Not record.Overwrite))
+                                      most = Math.Max(most, download.Records().Count(Function(record) record.TrimEnd = 1 And Not record.IsStopped))
                                       Return download.Records().Length = 3 AndAlso download.Records().All(Function(record) record.TrimEnd >= 2)
                                   End Function, 40)
             Assert.InRange(most, 1, 2)
             Assert.Equal(3, download.Panel.TreeList1.Nodes.Count)
-            Assert.All(download.Records(), Sub(record) Assert.Equal(DownloadPanel.Wave().Length, record.Channels))
+            Assert.All(download.Records(), Sub(record) Assert.Equal(DownloadPanel.Wave().Length, record.ReceivedBytes))
         End Using
     End Sub
 

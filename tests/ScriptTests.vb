@@ -40,7 +40,7 @@ Public Class ScriptTests
             Dim queued As ConversionSettings = Utilities.RecordList(0)
             Assert.Equal("http://media.example/one.wav", queued.Url)
             ' The title keeps only the allowed characters (a hidden string: digits of its placeholder).
-            Assert.Equal("2026", queued.FileName)
+            Assert.Equal("2026", queued.Title)
         Finally
             Environment.CurrentDirectory = startFolder
             Directory.Delete(folder, True)
