@@ -274,7 +274,7 @@ Partial Public NotInheritable Class DownloadControl
                             Dim title As String = String.Empty
                             If _script IsNot Nothing Then
                                 _script.getDownloadLink(url, link, title)
-                                VideoConfig.IsLoaded = True
+                                VideoConfig.IsAddingRecord = True
                                 Dim item As ConversionSettings
                                 Dim lastIndex As Long = Utilities.RecordList.Length - 1
                                 Utilities.NormalizeDataFolder()
@@ -289,7 +289,7 @@ Partial Public NotInheritable Class DownloadControl
                                 Utilities.RecordList(lastIndex) = item
                                 Utilities.RecordList(lastIndex).IsBeingAdded = False
                                 AddTreeNode(url, title, link, Utilities.RecordList(lastIndex))
-                                VideoConfig.IsLoaded = False
+                                VideoConfig.IsAddingRecord = False
                             End If
                         End If
                     Else
@@ -684,7 +684,7 @@ Partial Public NotInheritable Class DownloadControl
                 End If
                 index += 1
             End While
-            VideoConfig.IsLoaded = True
+            VideoConfig.IsAddingRecord = True
             lastIndex = Utilities.RecordList.Length - 1
             Utilities.NormalizeDataFolder()
             item = New ConversionSettings

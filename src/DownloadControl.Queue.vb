@@ -39,7 +39,7 @@ Partial Public NotInheritable Class DownloadControl
 
     ''' <summary>
     ''' Each call starts at most one download and at most one conversion. Otherwise it only
-    ''' refreshes counts and node text. VideoConfig.IsLoaded is checked before every phase because
+    ''' refreshes counts and node text. VideoConfig.IsAddingRecord is checked before every phase because
     ''' AddEntry sets it while it grows RecordList. Any Exit Sub still reaches the Finally block
     ''' that clears _isBusy.
     ''' </summary>
@@ -49,7 +49,7 @@ Partial Public NotInheritable Class DownloadControl
             System.Windows.Forms.Application.DoEvents()
 
             If _isBusy Then Exit Sub
-            If VideoConfig.IsLoaded Then Exit Sub
+            If VideoConfig.IsAddingRecord Then Exit Sub
             _isBusy = True
 ' Deleting a node shifts the indexes of the nodes after it, so the scan restarts from the top
 ' after each removal. Setting KeepVideo to True excludes that record from the next pass, so the
@@ -57,12 +57,12 @@ Partial Public NotInheritable Class DownloadControl
 lnkdelete:
             Dim node As TreeListNode
 
-            If VideoConfig.IsLoaded Then
+            If VideoConfig.IsAddingRecord Then
                 Exit Sub
             End If
 
             For index As Integer = 0 To Utilities.RecordList.Length - 1
-                If VideoConfig.IsLoaded Then
+                If VideoConfig.IsAddingRecord Then
                     Exit Sub
                 End If
                 ' MarkSelected sets IsRemovalRequested on a record, and this step then removes that
@@ -81,14 +81,14 @@ lnkdelete:
                 End If
             Next
 
-            If VideoConfig.IsLoaded Then
+            If VideoConfig.IsAddingRecord Then
                 Exit Sub
             End If
 
             Dim queuedCount As Integer = 0
 
             For index As Integer = 0 To Utilities.RecordList.Length - 1
-                If VideoConfig.IsLoaded Then
+                If VideoConfig.IsAddingRecord Then
                     Exit Sub
                 End If
                 ' ConversionState 1 is set just before BeginConversion, so this counts conversions that
@@ -103,24 +103,24 @@ lnkdelete:
             ' off and its checkbox is locked. The checkbox is unlocked only when both counts are
             ' at most 1, and then it shows the stored value unchanged.
             If Utilities.StartIndex > 1 Then
-                My.Forms.MainForm.IsEnabledLabel.Enabled = False
-                My.Forms.MainForm.IsEnabledCheckBox.Enabled = False
-                VideoConfig.IsEnabled = False
-                My.Forms.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                My.Forms.MainForm.OpenFolderLabel.Enabled = False
+                My.Forms.MainForm.OpenFolderCheckBox.Enabled = False
+                VideoConfig.OpenFolderWhenDone = False
+                My.Forms.MainForm.OpenFolderCheckBox.Checked = VideoConfig.OpenFolderWhenDone
             Else
                 If queuedCount > 1 Then
-                    My.Forms.MainForm.IsEnabledLabel.Enabled = False
-                    My.Forms.MainForm.IsEnabledCheckBox.Enabled = False
-                    VideoConfig.IsEnabled = False
-                    My.Forms.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                    My.Forms.MainForm.OpenFolderLabel.Enabled = False
+                    My.Forms.MainForm.OpenFolderCheckBox.Enabled = False
+                    VideoConfig.OpenFolderWhenDone = False
+                    My.Forms.MainForm.OpenFolderCheckBox.Checked = VideoConfig.OpenFolderWhenDone
                 Else
-                    My.Forms.MainForm.IsEnabledLabel.Enabled = True
-                    My.Forms.MainForm.IsEnabledCheckBox.Enabled = True
-                    My.Forms.MainForm.IsEnabledCheckBox.Checked = VideoConfig.IsEnabled
+                    My.Forms.MainForm.OpenFolderLabel.Enabled = True
+                    My.Forms.MainForm.OpenFolderCheckBox.Enabled = True
+                    My.Forms.MainForm.OpenFolderCheckBox.Checked = VideoConfig.OpenFolderWhenDone
                 End If
             End If
 
-            If VideoConfig.IsLoaded Then
+            If VideoConfig.IsAddingRecord Then
                 Exit Sub
             End If
 
@@ -129,7 +129,7 @@ lnkdelete:
 
 
             For index As Integer = 0 To Utilities.RecordList.Length - 1
-                If VideoConfig.IsLoaded Then
+                If VideoConfig.IsAddingRecord Then
                     Exit Sub
                 End If
                 If (Not Utilities.RecordList(index) Is Nothing) Then
@@ -144,7 +144,7 @@ lnkdelete:
                 End If
             Next
 
-            If VideoConfig.IsLoaded Then
+            If VideoConfig.IsAddingRecord Then
                 Exit Sub
             End If
 
@@ -156,7 +156,7 @@ lnkdelete:
             ' stays below the limit.
             If (runningCount < Utilities.RetryCount) Then
                 For index As Integer = 0 To Utilities.RecordList.Length - 1
-                    If VideoConfig.IsLoaded Then
+                    If VideoConfig.IsAddingRecord Then
                         Exit Sub
                     End If
                     If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).TrimEnd = 0 And Utilities.RecordList(index).IsStopped = False)) Then
@@ -170,7 +170,7 @@ lnkdelete:
                 Next
             End If
 
-            If VideoConfig.IsLoaded Then
+            If VideoConfig.IsAddingRecord Then
                 Exit Sub
             End If
 
@@ -181,7 +181,7 @@ lnkdelete:
             Dim rowIndex As Integer = 0
 
             For index As Integer = 0 To Utilities.RecordList.Length - 1
-                If VideoConfig.IsLoaded Then
+                If VideoConfig.IsAddingRecord Then
                     Exit Sub
                 End If
                 If (Not Utilities.RecordList(index) Is Nothing) Then
@@ -196,7 +196,7 @@ lnkdelete:
                         rowIndex = 0
 
                         For nodeIndex As Integer = 0 To TreeList1.Nodes.Count - 1
-                            If VideoConfig.IsLoaded Then
+                            If VideoConfig.IsAddingRecord Then
                                 Exit Sub
                             End If
 
@@ -296,7 +296,7 @@ lnkdelete:
     Private Sub NotifyCompleted()
         Dim done As String = StorageHelper.ReadIniStringAlt(StringDecryptor.LookupString(326085783), StringDecryptor.LookupString(326085760), String.Empty)
         StorageHelper.GetIniValueAlt(StringDecryptor.LookupString(326085783), StringDecryptor.LookupString(326085760), done & "1")
-        If VideoConfig.IsEnabled Then
+        If VideoConfig.OpenFolderWhenDone Then
             StorageHelper.RunShellCommand(Utilities.DataFolder, String.Empty, String.Empty)
         End If
     End Sub
@@ -577,11 +577,11 @@ ErrorHandler:
 
         Select Case VideoConfig.CurrentMode.ToUpper
             Case StringDecryptor.LookupString(326091373)
-                VideoConfig.UseLowQuality()
+                VideoConfig.UseAacDefaults()
             Case StringDecryptor.LookupString(326091367)
-                VideoConfig.UseMediumQuality()
+                VideoConfig.UseMp3Defaults()
             Case StringDecryptor.LookupString(326091665)
-                VideoConfig.UseHighQuality()
+                VideoConfig.UseFlvDefaults()
         End Select
 
         Dim ss_pubkey As String = _
@@ -611,10 +611,10 @@ ErrorHandler:
             VideoConfig.Destination = ss_ext
         End If
         If ss_vcodec_show <> String.Empty Then
-            VideoConfig.Container = ss_vcodec_show
+            VideoConfig.Frequency = ss_vcodec_show
         End If
         If ss_ext_show <> String.Empty Then
-            VideoConfig.Quality = ss_ext_show
+            VideoConfig.Channels = ss_ext_show
         End If
         If ss_aBitrate <> String.Empty Then
             ' Val reads only the leading number, so non-numeric text stores 0.
@@ -654,14 +654,14 @@ ErrorHandler:
     ''' SecondaryTokens.
     ''' </summary>
     Private Sub AddEntry(ByVal kind As Integer, ByVal url As String, ByVal title As String, ByVal pageUrl As String)
-        ' Waits until any other AddEntry has finished. Setting IsLoaded then makes ProcessQueue
+        ' Waits until any other AddEntry has finished. Setting IsAddingRecord then makes ProcessQueue
         ' exit while RecordList is resized.
-        While VideoConfig.IsLoaded
+        While VideoConfig.IsAddingRecord
             System.Threading.Thread.Sleep(50)
         End While
 
         If kind = 1 Then
-            VideoConfig.IsLoaded = True
+            VideoConfig.IsAddingRecord = True
             Dim lastIndex As Long = Utilities.RecordList.Length - 1
 
             Utilities.NormalizeDataFolder()
@@ -707,7 +707,7 @@ ErrorHandler:
     ''' marks it failed (TrimEnd 6) and shows the status text for that code.
     ''' </summary>
     Private Sub UpdateStatus(ByVal key As String, ByVal status As String, ByVal errorCode As Integer)
-        While VideoConfig.IsLoaded
+        While VideoConfig.IsAddingRecord
             System.Threading.Thread.Sleep(50)
         End While
 

@@ -60,11 +60,11 @@ Partial Public NotInheritable Class DownloadControl
         ' Blank or out-of-range values and 1 all mean enabled. Only 0 and values from 2 to 20 turn
         ' the option off.
         If Val(enabledValue) < 0 Or Val(enabledValue) > 20 Or enabledValue = String.Empty Then
-            VideoConfig.IsEnabled = True
+            VideoConfig.OpenFolderWhenDone = True
         ElseIf Val(enabledValue) = 1 Then
-            VideoConfig.IsEnabled = True
+            VideoConfig.OpenFolderWhenDone = True
         Else
-            VideoConfig.IsEnabled = False
+            VideoConfig.OpenFolderWhenDone = False
         End If
 
         Dim proxyValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090458), String.Empty)
@@ -104,22 +104,22 @@ Partial Public NotInheritable Class DownloadControl
         Me.DOWNLOADER2.proxyName = Utilities.ProxyAddress
         Me.DOWNLOADER2.proxyUser = Utilities.ProxyCredentials
 
-        ' User agent and referer are only overwritten when the file has a value, so otherwise the
+        ' The pattern and the port are only overwritten when the file has a value, so otherwise the
         ' values already in VideoConfig stay.
-        Dim headerValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326091745), StringDecryptor.LookupString(326091554), String.Empty)
-        If headerValue <> String.Empty Then
-            VideoConfig.UserAgent = headerValue
+        Dim settingValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326091745), StringDecryptor.LookupString(326091554), String.Empty)
+        If settingValue <> String.Empty Then
+            VideoConfig.RegexPattern = settingValue
         End If
 
-        headerValue = StorageHelper.ReadIniString(StringDecryptor.LookupString(326091745), StringDecryptor.LookupString(326091570), String.Empty)
-        If headerValue <> String.Empty Then
-            VideoConfig.Referer = headerValue
+        settingValue = StorageHelper.ReadIniString(StringDecryptor.LookupString(326091745), StringDecryptor.LookupString(326091570), String.Empty)
+        If settingValue <> String.Empty Then
+            VideoConfig.ConnectionPort = settingValue
         End If
 
-        headerValue = StorageHelper.ReadIniString(StringDecryptor.LookupString(326091745), StringDecryptor.LookupString(326091523), String.Empty)
+        settingValue = StorageHelper.ReadIniString(StringDecryptor.LookupString(326091745), StringDecryptor.LookupString(326091523), String.Empty)
         ' IsBusy is True only when the entry equals this one lookup string. Any other text,
         ' including a missing entry, gives False.
-        If headerValue <> StringDecryptor.LookupString(326104204) Then
+        If settingValue <> StringDecryptor.LookupString(326104204) Then
             VideoConfig.IsBusy = False
         Else
             VideoConfig.IsBusy = True
@@ -139,7 +139,7 @@ Partial Public NotInheritable Class DownloadControl
 
         ' The same key is written again just below, so whichever of those writes runs last decides
         ' the stored value.
-        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), VideoConfig.IsEnabled)
+        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), VideoConfig.OpenFolderWhenDone)
 
         If Utilities.StartIndex > 1 Then
             StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), StringDecryptor.LookupString(326093092))
@@ -336,15 +336,15 @@ Partial Public NotInheritable Class DownloadControl
                     Case 1
                         ' Drawing an item switches to that item's quality and settings to describe
                         ' it, and SaveSettings2 then applies the chosen item's settings again.
-                        VideoConfig.UseLowQuality()
+                        VideoConfig.UseAacDefaults()
                         VideoConfig.LoadSettings(StringDecryptor.LookupString(326091373))
                         itempt = VideoConfig.BuildShortInfo()
                     Case 0
-                        VideoConfig.UseMediumQuality()
+                        VideoConfig.UseMp3Defaults()
                         VideoConfig.LoadSettings(StringDecryptor.LookupString(326091367))
                         itempt = VideoConfig.BuildShortInfo()
                     Case 2
-                        VideoConfig.UseHighQuality()
+                        VideoConfig.UseFlvDefaults()
                         VideoConfig.LoadSettings(StringDecryptor.LookupString(326091665))
                         itempt = VideoConfig.BuildShortInfo()
                 End Select
@@ -720,9 +720,9 @@ Partial Public NotInheritable Class DownloadControl
 
         Finally
             ' The Finally runs on whichever thread called. After a marshalled Invoke it runs once
-            ' inside the UI call and again on the calling thread, so IsLoaded is always False once
+            ' inside the UI call and again on the calling thread, so IsAddingRecord is always False once
             ' this returns.
-            VideoConfig.IsLoaded = False
+            VideoConfig.IsAddingRecord = False
         End Try
     End Sub
 
@@ -790,8 +790,8 @@ Partial Public NotInheritable Class DownloadControl
         Dim index As Integer
         For index = 0 To Utilities.RecordList.Length - 1
             ' Exit Function here returns the default False, so no pending item is reported while
-            ' IsLoaded is set.
-            If VideoConfig.IsLoaded Then Exit Function
+            ' IsAddingRecord is set.
+            If VideoConfig.IsAddingRecord Then Exit Function
             If Utilities.RecordList(index) Is Nothing Then Continue For
             ' A ConversionState of 1 marks an entry as still pending.
             If Utilities.RecordList(index).ConversionState = 1 Then

@@ -40,8 +40,8 @@ Partial Class MainForm
         Me.statusBarPage = New DevExpress.XtraBars.BarStaticItem
         Me.statusBarError = New DevExpress.XtraBars.BarStaticItem
         Me.OptionLayout = New System.Windows.Forms.FlowLayoutPanel
-        Me.IsEnabledCheckBox = New System.Windows.Forms.CheckBox
-        Me.IsEnabledLabel = New System.Windows.Forms.Label
+        Me.OpenFolderCheckBox = New System.Windows.Forms.CheckBox
+        Me.OpenFolderLabel = New System.Windows.Forms.Label
         Me.PanelHost = New System.Windows.Forms.Panel
         Me.OptionLayout.SuspendLayout()
         Me.SuspendLayout()
@@ -76,16 +76,16 @@ Partial Class MainForm
         'OptionLayout
         '
         Me.OptionLayout.AutoSize = True
-        Me.OptionLayout.Controls.Add(Me.IsEnabledCheckBox)
-        Me.OptionLayout.Controls.Add(Me.IsEnabledLabel)
+        Me.OptionLayout.Controls.Add(Me.OpenFolderCheckBox)
+        Me.OptionLayout.Controls.Add(Me.OpenFolderLabel)
         Me.OptionLayout.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.OptionLayout.Name = "OptionLayout"
-        Me.IsEnabledCheckBox.AutoSize = True
-        Me.IsEnabledCheckBox.Name = "IsEnabledCheckBox"
-        Me.IsEnabledLabel.AutoSize = True
-        Me.IsEnabledLabel.Margin = New System.Windows.Forms.Padding(0, 5, 0, 0)
-        Me.IsEnabledLabel.Name = "IsEnabledLabel"
-        Me.IsEnabledLabel.Text = "Open the output folder when complete"
+        Me.OpenFolderCheckBox.AutoSize = True
+        Me.OpenFolderCheckBox.Name = "OpenFolderCheckBox"
+        Me.OpenFolderLabel.AutoSize = True
+        Me.OpenFolderLabel.Margin = New System.Windows.Forms.Padding(0, 5, 0, 0)
+        Me.OpenFolderLabel.Name = "OpenFolderLabel"
+        Me.OpenFolderLabel.Text = "Open the output folder when complete"
         '
         'PanelHost
         '
@@ -131,7 +131,7 @@ Partial Class MainForm
     Friend WithEvents statusBarPage As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents statusBarError As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents OptionLayout As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents IsEnabledCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents IsEnabledLabel As System.Windows.Forms.Label
+    Friend WithEvents OpenFolderCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents OpenFolderLabel As System.Windows.Forms.Label
     Friend WithEvents PanelHost As System.Windows.Forms.Panel
 End Class

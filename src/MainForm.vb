@@ -93,8 +93,8 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub IsEnabledCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles IsEnabledCheckBox.CheckedChanged
-        VideoConfig.IsEnabled = IsEnabledCheckBox.Checked
+    Private Sub IsEnabledCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenFolderCheckBox.CheckedChanged
+        VideoConfig.OpenFolderWhenDone = OpenFolderCheckBox.Checked
     End Sub
 
     Private Sub DownloadNavItem_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DownloadNavItem.ItemClick

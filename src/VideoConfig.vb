@@ -7,14 +7,14 @@ Module VideoConfig
     Public Player As DownloadControl
     Public Playlist As PlayQueue
     Public Options As VideoBrowserControl
-    Public IsLoaded As Boolean
+    Public IsAddingRecord As Boolean
     Public CurrentVideo As VideoShowerLib.video
     Public Pages As Collection
     Public Bookmarks As Collection
     Public Tags As Collection
-    Public ModeNames As Collection
-    Public Extensions As Collection
-    Public Codecs As Collection
+    Public Frequencies As Collection
+    Public ChannelModes As Collection
+    Public BitRates As Collection
 
     ''' <summary>
     ''' This starting mode uses the same lookup key as the first case in GetCurrentExtension and
@@ -22,7 +22,7 @@ Module VideoConfig
     ''' </summary>
     Public CurrentMode As String = StringDecryptor.LookupString(326091373)
     Public History As New ArrayList
-    Public IsEnabled As Boolean = True
+    Public OpenFolderWhenDone As Boolean = True
 
     Public MaxWidth As Long = 650
     Public BitRate As Long = 128
@@ -31,35 +31,35 @@ Module VideoConfig
     Public OutputPath As String = String.Empty
     Public Source As String = String.Empty
     Public Destination As String = String.Empty
-    Public Container As String = String.Empty
-    Public Quality As String = String.Empty
-    Public Referer As String = StringDecryptor.LookupString(326091503)
-    Public UserAgent As String = StringDecryptor.LookupString(326091615)
+    Public Frequency As String = String.Empty
+    Public Channels As String = String.Empty
+    Public ConnectionPort As String = StringDecryptor.LookupString(326091503)
+    Public RegexPattern As String = StringDecryptor.LookupString(326091615)
 
     Public IsBusy As Boolean = False
 
     ''' <summary>
-    ''' The three presets differ only in Format. Container, Quality and a bit rate of 128 are the
+    ''' The three presets differ only in Format. Frequency, Channels and a bit rate of 128 are the
     ''' same in all three.
     ''' </summary>
-    Public Sub UseLowQuality()
+    Public Sub UseAacDefaults()
         Format = StringDecryptor.LookupString(326091373)
-        Container = StringDecryptor.LookupString(326090902)
-        Quality = StringDecryptor.LookupString(326093406)
+        Frequency = StringDecryptor.LookupString(326090902)
+        Channels = StringDecryptor.LookupString(326093406)
         BitRate = 128
     End Sub
 
-    Public Sub UseMediumQuality()
+    Public Sub UseMp3Defaults()
         Format = StringDecryptor.LookupString(326091367)
-        Container = StringDecryptor.LookupString(326090902)
-        Quality = StringDecryptor.LookupString(326093406)
+        Frequency = StringDecryptor.LookupString(326090902)
+        Channels = StringDecryptor.LookupString(326093406)
         BitRate = 128
     End Sub
 
-    Public Sub UseHighQuality()
+    Public Sub UseFlvDefaults()
         Format = StringDecryptor.LookupString(326091665)
-        Container = StringDecryptor.LookupString(326090902)
-        Quality = StringDecryptor.LookupString(326093406)
+        Frequency = StringDecryptor.LookupString(326090902)
+        Channels = StringDecryptor.LookupString(326093406)
         BitRate = 128
     End Sub
 
@@ -71,44 +71,44 @@ Module VideoConfig
         Pages = New Collection
         Bookmarks = New Collection
         Tags = New Collection
-        ModeNames = New Collection
-        Extensions = New Collection
-        Codecs = New Collection
-        FillModeNames()
-        FillExtensions()
-        FillCodecs()
+        Frequencies = New Collection
+        ChannelModes = New Collection
+        BitRates = New Collection
+        FillFrequencies()
+        FillChannelModes()
+        FillBitRates()
     End Sub
 
-    Private Sub FillExtensions()
-        Extensions.Add(StringDecryptor.LookupString(326104204))
-        Extensions.Add(StringDecryptor.LookupString(326093406))
+    Private Sub FillChannelModes()
+        ChannelModes.Add(StringDecryptor.LookupString(326104204))
+        ChannelModes.Add(StringDecryptor.LookupString(326093406))
     End Sub
 
-    Private Sub FillCodecs()
-        Codecs.Add(StringDecryptor.LookupString(326090882))
-        Codecs.Add(StringDecryptor.LookupString(326090939))
-        Codecs.Add(StringDecryptor.LookupString(326090932))
-        Codecs.Add(StringDecryptor.LookupString(326090925))
-        Codecs.Add(StringDecryptor.LookupString(326090918))
-        Codecs.Add(StringDecryptor.LookupString(326090975))
-        Codecs.Add(StringDecryptor.LookupString(326090952))
-        Codecs.Add(StringDecryptor.LookupString(326090946))
-        Codecs.Add(StringDecryptor.LookupString(326091004))
-        Codecs.Add(StringDecryptor.LookupString(326090998))
-        Codecs.Add(StringDecryptor.LookupString(326090976))
-        Codecs.Add(StringDecryptor.LookupString(326090778))
-        Codecs.Add(StringDecryptor.LookupString(326090772))
+    Private Sub FillBitRates()
+        BitRates.Add(StringDecryptor.LookupString(326090882))
+        BitRates.Add(StringDecryptor.LookupString(326090939))
+        BitRates.Add(StringDecryptor.LookupString(326090932))
+        BitRates.Add(StringDecryptor.LookupString(326090925))
+        BitRates.Add(StringDecryptor.LookupString(326090918))
+        BitRates.Add(StringDecryptor.LookupString(326090975))
+        BitRates.Add(StringDecryptor.LookupString(326090952))
+        BitRates.Add(StringDecryptor.LookupString(326090946))
+        BitRates.Add(StringDecryptor.LookupString(326091004))
+        BitRates.Add(StringDecryptor.LookupString(326090998))
+        BitRates.Add(StringDecryptor.LookupString(326090976))
+        BitRates.Add(StringDecryptor.LookupString(326090778))
+        BitRates.Add(StringDecryptor.LookupString(326090772))
     End Sub
 
-    Private Sub FillModeNames()
-        ModeNames.Add(StringDecryptor.LookupString(326090766))
-        ModeNames.Add(StringDecryptor.LookupString(326090810))
-        ModeNames.Add(StringDecryptor.LookupString(326090806))
-        ModeNames.Add(StringDecryptor.LookupString(326090786))
-        ModeNames.Add(StringDecryptor.LookupString(326090846))
-        ModeNames.Add(StringDecryptor.LookupString(326090826))
-        ModeNames.Add(StringDecryptor.LookupString(326090902))
-        ModeNames.Add(StringDecryptor.LookupString(326090822))
+    Private Sub FillFrequencies()
+        Frequencies.Add(StringDecryptor.LookupString(326090766))
+        Frequencies.Add(StringDecryptor.LookupString(326090810))
+        Frequencies.Add(StringDecryptor.LookupString(326090806))
+        Frequencies.Add(StringDecryptor.LookupString(326090786))
+        Frequencies.Add(StringDecryptor.LookupString(326090846))
+        Frequencies.Add(StringDecryptor.LookupString(326090826))
+        Frequencies.Add(StringDecryptor.LookupString(326090902))
+        Frequencies.Add(StringDecryptor.LookupString(326090822))
     End Sub
 
     ''' <summary>
@@ -155,11 +155,11 @@ Module VideoConfig
         ' that as empty. An unknown mode returns Nothing.
         Select Case CurrentMode
             Case StringDecryptor.LookupString(326091373)
-                Return StringDecryptor.LookupString(326091249) & GetFormatLabel(Format) & StringDecryptor.LookupString(326091037) & Container & StringDecryptor.LookupString(326091017) & Quality & StringDecryptor.LookupString(326091013) & BitRate.ToString() & StringDecryptor.LookupString(326091057)
+                Return StringDecryptor.LookupString(326091249) & GetFormatLabel(Format) & StringDecryptor.LookupString(326091037) & Frequency & StringDecryptor.LookupString(326091017) & Channels & StringDecryptor.LookupString(326091013) & BitRate.ToString() & StringDecryptor.LookupString(326091057)
             Case StringDecryptor.LookupString(326091367)
-                Return StringDecryptor.LookupString(326091053) & GetFormatLabel(Format) & StringDecryptor.LookupString(326091037) & Container & StringDecryptor.LookupString(326091017) & Quality & StringDecryptor.LookupString(326091013) & BitRate.ToString() & StringDecryptor.LookupString(326091057)
+                Return StringDecryptor.LookupString(326091053) & GetFormatLabel(Format) & StringDecryptor.LookupString(326091037) & Frequency & StringDecryptor.LookupString(326091017) & Channels & StringDecryptor.LookupString(326091013) & BitRate.ToString() & StringDecryptor.LookupString(326091057)
             Case StringDecryptor.LookupString(326091665)
-                Return StringDecryptor.LookupString(326091053) & GetFormatLabel(Format) & StringDecryptor.LookupString(326091037) & Container & StringDecryptor.LookupString(326091017) & Quality & StringDecryptor.LookupString(326091013) & BitRate.ToString() & StringDecryptor.LookupString(326091057)
+                Return StringDecryptor.LookupString(326091053) & GetFormatLabel(Format) & StringDecryptor.LookupString(326091037) & Frequency & StringDecryptor.LookupString(326091017) & Channels & StringDecryptor.LookupString(326091013) & BitRate.ToString() & StringDecryptor.LookupString(326091057)
         End Select
         Return Nothing
     End Function
@@ -169,26 +169,26 @@ Module VideoConfig
     End Function
 
     Public Function BuildShortInfo() As String
-        Return StringDecryptor.LookupString(326098580) & Format & StringDecryptor.LookupString(326091072) & BitRate.ToString() & StringDecryptor.LookupString(326091130) & Container & StringDecryptor.LookupString(326098563)
+        Return StringDecryptor.LookupString(326098580) & Format & StringDecryptor.LookupString(326091072) & BitRate.ToString() & StringDecryptor.LookupString(326091130) & Frequency & StringDecryptor.LookupString(326098563)
     End Function
 
-    Public Sub LoadSettings(ByVal settingsPath As String)
-        Dim bitRateValue, qualityValue As String
-        ' All four entries come from the same file, built from settingsPath plus a fixed suffix.
-        Dim formatValue As String = StorageHelper.ReadIniString(settingsPath & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
-        Dim containerValue As String = StorageHelper.ReadIniString(settingsPath & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
-        qualityValue = StorageHelper.ReadIniString(settingsPath & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
-        bitRateValue = StorageHelper.ReadIniString(settingsPath & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
+    Public Sub LoadSettings(ByVal mode As String)
+        Dim bitRateValue, channelsValue As String
+        ' All four entries come from the INI section of the mode plus a fixed suffix.
+        Dim formatValue As String = StorageHelper.ReadIniString(mode & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
+        Dim frequencyValue As String = StorageHelper.ReadIniString(mode & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
+        channelsValue = StorageHelper.ReadIniString(mode & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
+        bitRateValue = StorageHelper.ReadIniString(mode & StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
 
         ' An empty read keeps the current value, so a blank entry leaves the preset in place.
         If formatValue <> String.Empty Then
             Format = formatValue
         End If
-        If containerValue <> String.Empty Then
-            Container = containerValue
+        If frequencyValue <> String.Empty Then
+            Frequency = frequencyValue
         End If
-        If qualityValue <> String.Empty Then
-            Quality = qualityValue
+        If channelsValue <> String.Empty Then
+            Channels = channelsValue
         End If
         If bitRateValue <> String.Empty Then
             ' Val reads only the leading number: "192kbps" gives 192, while text with no number

@@ -14,9 +14,9 @@ Public Class settings
         ' Clearing first means a repeated Load refills the lists instead of appending duplicates.
         ComboFrequency.Items.Clear() : ComboChannel.Items.Clear() : ComboABitrate.Items.Clear()
         ' Indexes run from 1 to Count, so these lists are read as 1-based.
-        For i As Integer = 1 To VideoConfig.ModeNames.Count : ComboFrequency.Items.Add(VideoConfig.ModeNames(i)) : Next
-        For i As Integer = 1 To VideoConfig.Extensions.Count : ComboChannel.Items.Add(VideoConfig.Extensions(i)) : Next
-        For i As Integer = 1 To VideoConfig.Codecs.Count : ComboABitrate.Items.Add(VideoConfig.Codecs(i)) : Next
+        For i As Integer = 1 To VideoConfig.Frequencies.Count : ComboFrequency.Items.Add(VideoConfig.Frequencies(i)) : Next
+        For i As Integer = 1 To VideoConfig.ChannelModes.Count : ComboChannel.Items.Add(VideoConfig.ChannelModes(i)) : Next
+        For i As Integer = 1 To VideoConfig.BitRates.Count : ComboABitrate.Items.Add(VideoConfig.BitRates(i)) : Next
         TabControl1.SelectedTab = TabPage1 : ComboACodec.Items.Clear() : CheckBox1.Checked = False
         ' Only AAC, MP3 and FLV add a codec entry; any other mode leaves ComboACodec empty, so the
         ' later Text assignment selects nothing.
@@ -27,17 +27,17 @@ Public Class settings
         End Select
         ' constantComboBox must run after the lists are filled, because a DropDownList combo only
         ' takes a Text that matches an item.
-        TextBox1.Text = VideoConfig.UserAgent : TextBox2.Text = VideoConfig.Referer : constantComboBox()
+        TextBox1.Text = VideoConfig.RegexPattern : TextBox2.Text = VideoConfig.ConnectionPort : constantComboBox()
     End Sub
 
     Private Sub constantComboBox()
-        ComboACodec.Text = VideoConfig.Format : ComboFrequency.Text = VideoConfig.Container : ComboChannel.Text = VideoConfig.Quality : ComboABitrate.Text = VideoConfig.BitRate.ToString
+        ComboACodec.Text = VideoConfig.Format : ComboFrequency.Text = VideoConfig.Frequency : ComboChannel.Text = VideoConfig.Channels : ComboABitrate.Text = VideoConfig.BitRate.ToString
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        If VideoConfig.CurrentMode.ToUpper = "AAC" Then VideoConfig.UseLowQuality()
-        If VideoConfig.CurrentMode.ToUpper = "MP3" Then VideoConfig.UseMediumQuality()
-        If VideoConfig.CurrentMode.ToUpper = "FLV" Then VideoConfig.UseHighQuality()
+        If VideoConfig.CurrentMode.ToUpper = "AAC" Then VideoConfig.UseAacDefaults()
+        If VideoConfig.CurrentMode.ToUpper = "MP3" Then VideoConfig.UseMp3Defaults()
+        If VideoConfig.CurrentMode.ToUpper = "FLV" Then VideoConfig.UseFlvDefaults()
         constantComboBox() : VideoConfig.Player.refreshAll()
     End Sub
 
@@ -53,6 +53,6 @@ Public Class settings
         Else
             StorageHelper.GetIniValue("Setting", "Codec", "Automatique")
         End If
-        VideoConfig.UserAgent = TextBox1.Text : VideoConfig.Referer = TextBox2.Text : StorageHelper.GetIniValue("Setting", "Port", TextBox2.Text) : StorageHelper.GetIniValue("Setting", "Regex", TextBox1.Text) : VideoConfig.Player.refreshAll() : VideoConfig.Player._formatCombo.Refresh() : Me.Close()
+        VideoConfig.RegexPattern = TextBox1.Text : VideoConfig.ConnectionPort = TextBox2.Text : StorageHelper.GetIniValue("Setting", "Port", TextBox2.Text) : StorageHelper.GetIniValue("Setting", "Regex", TextBox1.Text) : VideoConfig.Player.refreshAll() : VideoConfig.Player._formatCombo.Refresh() : Me.Close()
     End Sub
 End Class

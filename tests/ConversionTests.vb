@@ -60,10 +60,10 @@ Public Class ConversionTests
                 DownloadPanel.WaitFor(Function() download.Panel.TreeList1.Nodes(2)(1) = IniSettings.ConfigValue065)
             Next
             Assert.Equal(0, first.ConversionState + second.ConversionState)
-            Assert.True(download.Form.IsEnabledCheckBox.Enabled)
+            Assert.True(download.Form.OpenFolderCheckBox.Enabled)
             Utilities.StartIndex = 3
             DownloadPanel.WaitFor(Function() first.ConversionState <> 0 And second.ConversionState <> 0)
-            Assert.False(download.Form.IsEnabledCheckBox.Enabled)
+            Assert.False(download.Form.OpenFolderCheckBox.Enabled)
         End Using
     End Sub
 

@@ -64,10 +64,10 @@ Public Class DialogTests
             dialog.ShowDialog()
         End Using
         Dim section As String = VideoConfig.CurrentMode & "."
-        Assert.Equal(CStr(VideoConfig.ModeNames(2)), StorageHelper.ReadIniString(section, "Frequence", String.Empty))
-        Assert.Equal(CStr(VideoConfig.Extensions(1)), StorageHelper.ReadIniString(section, "Codec", String.Empty))
-        Assert.Equal(CStr(VideoConfig.Codecs(3)), StorageHelper.ReadIniString(section, "Channel", String.Empty))
-        Assert.Equal("agent", VideoConfig.UserAgent)
+        Assert.Equal(CStr(VideoConfig.Frequencies(2)), StorageHelper.ReadIniString(section, "Frequence", String.Empty))
+        Assert.Equal(CStr(VideoConfig.ChannelModes(1)), StorageHelper.ReadIniString(section, "Codec", String.Empty))
+        Assert.Equal(CStr(VideoConfig.BitRates(3)), StorageHelper.ReadIniString(section, "Channel", String.Empty))
+        Assert.Equal("agent", VideoConfig.RegexPattern)
         Assert.Equal("agent", StorageHelper.ReadIniString("Setting", "Regex", String.Empty))
     End Sub
 

@@ -19,7 +19,7 @@ Friend NotInheritable Class DownloadPanel
     Public Sub New()
         StorageHelper._basePath = Folder
         StorageHelper.EnsureAppDataFolder()
-        VideoConfig.IsLoaded = False
+        VideoConfig.IsAddingRecord = False
         Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
         probe.Start()
         _address = "http://127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port & "/"
