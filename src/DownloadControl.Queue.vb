@@ -102,7 +102,7 @@ lnkdelete:
             ' When more than one conversion is allowed or running, VideoConfig.IsEnabled is forced
             ' off and its checkbox is locked. The checkbox is unlocked only when both counts are
             ' at most 1, and then it shows the stored value unchanged.
-            If Utilities.StartIndex > 1 Then
+            If Utilities.MaxConversions > 1 Then
                 My.Forms.MainForm.OpenFolderLabel.Enabled = False
                 My.Forms.MainForm.OpenFolderCheckBox.Enabled = False
                 VideoConfig.OpenFolderWhenDone = False
@@ -249,10 +249,10 @@ lnkdelete:
                                     End If
 
                                     ' A conversion is begun only while begun conversions stay
-                                    ' below Utilities.StartIndex and the links dialog is hidden.
+                                    ' below Utilities.MaxConversions and the links dialog is hidden.
                                     ' Returning right away keeps it to one per call, and the
                                     ' counts are rebuilt on the next call.
-                                    If (queuedCount < Utilities.StartIndex) Then
+                                    If (queuedCount < Utilities.MaxConversions) Then
                                         If (Utilities.RecordList(index).ConversionState = 0 And My.Forms.MainForm.LinksDialog.Visible = False) Then
                                             Utilities.RecordList(index).ConversionState = 1
                                             Utilities.RecordList(index).BeginConversion()
@@ -651,7 +651,7 @@ ErrorHandler:
     End Sub
     ''' <summary>
     ''' kind 1 adds a queue record and its node. Any other kind only records the URL in
-    ''' SecondaryTokens.
+    ''' FailedLinks.
     ''' </summary>
     Private Sub AddEntry(ByVal kind As Integer, ByVal url As String, ByVal title As String, ByVal pageUrl As String)
         ' Waits until any other AddEntry has finished. Setting IsAddingRecord then makes ProcessQueue
@@ -692,9 +692,9 @@ ErrorHandler:
             Utilities.RecordList(lastIndex).IsBeingAdded = False
             AddTreeNode(url, title, pageUrl, Utilities.RecordList(lastIndex))
         Else
-            Dim newIndex As Long = Utilities.SecondaryTokens.Length
-            ReDim Preserve Utilities.SecondaryTokens(newIndex)
-            Utilities.SecondaryTokens(newIndex) = url
+            Dim newIndex As Long = Utilities.FailedLinks.Length
+            ReDim Preserve Utilities.FailedLinks(newIndex)
+            Utilities.FailedLinks(newIndex) = url
             If _downloadRequested = True Then
                 MsgBox(IniSettings.ConfigValue070 + StringDecryptor.LookupString(326102360) + url)
             End If

@@ -45,23 +45,23 @@ Partial Public NotInheritable Class DownloadControl
             Utilities.RetryCount = CInt(Val(retryValue))
         End If
 
-        Dim startValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326093118), String.Empty)
+        Dim maxConversionsValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326093118), String.Empty)
 
         ' Values 0 to 5 are kept, and anything else becomes 1. CInt rounds a fractional entry, so
         ' "3.7" is stored as 4.
-        If Val(startValue) < 0 Or Val(startValue) > 5 Or startValue = String.Empty Then
-            Utilities.StartIndex = 1
+        If Val(maxConversionsValue) < 0 Or Val(maxConversionsValue) > 5 Or maxConversionsValue = String.Empty Then
+            Utilities.MaxConversions = 1
         Else
-            Utilities.StartIndex = CInt(Val(startValue))
+            Utilities.MaxConversions = CInt(Val(maxConversionsValue))
         End If
 
-        Dim enabledValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), String.Empty)
+        Dim openFolderValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), String.Empty)
 
         ' Blank or out-of-range values and 1 all mean enabled. Only 0 and values from 2 to 20 turn
         ' the option off.
-        If Val(enabledValue) < 0 Or Val(enabledValue) > 20 Or enabledValue = String.Empty Then
+        If Val(openFolderValue) < 0 Or Val(openFolderValue) > 20 Or openFolderValue = String.Empty Then
             VideoConfig.OpenFolderWhenDone = True
-        ElseIf Val(enabledValue) = 1 Then
+        ElseIf Val(openFolderValue) = 1 Then
             VideoConfig.OpenFolderWhenDone = True
         Else
             VideoConfig.OpenFolderWhenDone = False
@@ -141,7 +141,7 @@ Partial Public NotInheritable Class DownloadControl
         ' the stored value.
         StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), VideoConfig.OpenFolderWhenDone)
 
-        If Utilities.StartIndex > 1 Then
+        If Utilities.MaxConversions > 1 Then
             StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), StringDecryptor.LookupString(326093092))
         ElseIf Me.OpenFolderOnFinish_chk.CheckState = CheckState.Checked Then
             StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090412), StringDecryptor.LookupString(326104204))

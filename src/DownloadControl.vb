@@ -142,7 +142,7 @@ Partial Public NotInheritable Class DownloadControl
             ' empty.
             ReDim Utilities.RecordList(0)
             ReDim _downloadItems(0)
-            ReDim Utilities.SecondaryTokens(0)
+            ReDim Utilities.FailedLinks(0)
 
             Utilities.Config = Me
 

@@ -24,19 +24,18 @@ Friend Module IniSettings
     ''' The plugins folder under the program folder, the two folder entries a listing skips, and
     ''' the extension (last three characters) of a plugin file.
     ''' </summary>
-    Public ReadOnly DEV As String = Path.DirectorySeparatorChar & "plugins" & Path.DirectorySeparatorChar
-    Public Const PT As String = "."
-    Public Const INS As String = ".."
-    Public Const INI As String = "ini"
+    Public ReadOnly PluginsFolder As String = Path.DirectorySeparatorChar & "plugins" & Path.DirectorySeparatorChar
+    Public Const CurrentFolderEntry As String = "."
+    Public Const ParentFolderEntry As String = ".."
+    Public Const PluginExtension As String = "ini"
 
     ''' <summary>
     ''' The lines of a plugin file that give its author and its version start with these
     ''' prefixes (8 and 9 characters, lower case).
     ''' </summary>
-    Friend NotInheritable Class EDU
-        Public Const AFFICHE As String = "author: "
-        Public Const AFFI As String = AFFICHE
-        Public Const VERSIONE As String = "version: "
+    Friend NotInheritable Class PluginInfo
+        Public Const AuthorPrefix As String = "author: "
+        Public Const VersionPrefix As String = "version: "
     End Class
 
     ''' <summary>

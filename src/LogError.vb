@@ -4,8 +4,8 @@ Public Class LogError
         Dim i As Integer = 1
         ' Entry 0 is skipped, and each later entry ends in CR LF; arrays of zero or one entries
         ' show nothing.
-        For i = 1 To Utilities.SecondaryTokens.Length - 1
-            TextBox1.Text = TextBox1.Text & Utilities.SecondaryTokens(i) & ChrW(13) & ChrW(10)
+        For i = 1 To Utilities.FailedLinks.Length - 1
+            TextBox1.Text = TextBox1.Text & Utilities.FailedLinks(i) & vbCrLf
         Next
         Me.Text = IniSettings.ConfigValue106
 

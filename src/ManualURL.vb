@@ -4,14 +4,14 @@ Public Class ManualURL
     Dim TH As Threading.Thread
     Dim main As MainForm
 
-    Private Sub CANCEL_ALL(sender As Object, e As EventArgs) Handles SkipButton.Click
+    Private Sub SkipButton_Click(sender As Object, e As EventArgs) Handles SkipButton.Click
         ' Holds one element that is Nothing, not an empty array, so the count seen downstream is
         ' 1.
         Utilities.PrimaryTokens = New String(0) {}
         Me.Close()
     End Sub
 
-    Private Sub VALIDATE(sender As Object, e As EventArgs) Handles ConfirmButton.Click
+    Private Sub ConfirmButton_Click(sender As Object, e As EventArgs) Handles ConfirmButton.Click
         ' With empty text the dialog stays open and PrimaryTokens keeps its old value.
         If UrlTextBox.Text <> String.Empty Then
             ' One entry per line, so a trailing newline adds an empty last entry ("a" CR LF "b"

@@ -30,7 +30,7 @@ Public Class PAram
         ' SelectedIndexChanged, so loading writes the value straight back to Utilities and the
         ' INI. A value not in the list (above 2 unless extended) leaves the selection as it was.
         maxdownload.Text = CType(Utilities.RetryCount, String)
-        maxconvert.Text = CStr(Utilities.StartIndex)
+        maxconvert.Text = CStr(Utilities.MaxConversions)
 
         ' Seeds CHECKPSYCHO with "false" when the key reads back empty, so the check below always
         ' finds a value.
@@ -108,8 +108,8 @@ Public Class PAram
 
     Private Sub maxconvert_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles maxconvert.SelectedIndexChanged
         ' Val reads the leading number, so "4" gives 4 and empty text gives 0.
-        Utilities.StartIndex = CInt(Val(maxconvert.Text))
-        StorageHelper.GetIniValue("VERSION", "MAXCONVERT", Utilities.StartIndex.ToString.Trim)
+        Utilities.MaxConversions = CInt(Val(maxconvert.Text))
+        StorageHelper.GetIniValue("VERSION", "MAXCONVERT", Utilities.MaxConversions.ToString.Trim)
     End Sub
 
     Private Sub cbInformation_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbInformation.CheckedChanged

@@ -31,7 +31,7 @@ Friend Module Utilities
     Public RecordList() As ConversionSettings
 
     Public RetryCount As Integer = 2
-    Public StartIndex As Integer = 1
+    Public MaxConversions As Integer = 1
     Public IsEnabled As Boolean = True
 
     ''' <summary>
@@ -56,7 +56,7 @@ Friend Module Utilities
     Public StatusMessage As String
 
     Public PrimaryTokens() As String
-    Public SecondaryTokens() As String
+    Public FailedLinks() As String
     Public Config As DownloadControl
 
 

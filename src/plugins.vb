@@ -7,40 +7,37 @@ Public Class plugins
     ''' The author and version stay as passed in when no line matches, and a later matching line
     ''' overwrites an earlier one.
     ''' </summary>
-    Public Sub LoadInfo(ByVal plugins As String, ByRef author As String, ByRef version As String) ' load informations from plugin file
-        Dim line = File.OpenText(plugins)
-        Dim tconvert As Integer = 0
-        Do While Not line.EndOfStream
-            Dim str = line.ReadLine
-            If Mid(str, 1, 8).ToLower = EDU.AFFICHE Then
-                author = FieldExtractor.ReplaceText(str, EDU.AFFI, String.Empty)
+    Public Sub LoadInfo(ByVal pluginFile As String, ByRef author As String, ByRef version As String) ' load informations from plugin file
+        Dim reader = File.OpenText(pluginFile)
+        Do While Not reader.EndOfStream
+            Dim line = reader.ReadLine
+            If Mid(line, 1, 8).ToLower = PluginInfo.AuthorPrefix Then
+                author = FieldExtractor.ReplaceText(line, PluginInfo.AuthorPrefix, String.Empty)
             End If
-            If Mid(str, 1, 9).ToLower = EDU.VERSIONE Then
-                version = FieldExtractor.ReplaceText(str, EDU.VERSIONE, String.Empty)
+            If Mid(line, 1, 9).ToLower = PluginInfo.VersionPrefix Then
+                version = FieldExtractor.ReplaceText(line, PluginInfo.VersionPrefix, String.Empty)
             End If
-            tconvert += 1
         Loop
-        line.Close()
+        reader.Close()
     End Sub
     Private Sub LoadPlugins()
-        Dim num = 0
         ' Dir returns one entry per call and an empty string when none are left; Dir() with no
         ' arguments continues the same listing, so no other Dir call may run inside this loop.
-        Dim entry As String = Dir(Windows.Forms.Application.StartupPath & IniSettings.DEV, FileAttribute.Archive Or FileAttribute.Directory Or FileAttribute.Hidden Or FileAttribute.System)
+        Dim entry As String = Dir(Windows.Forms.Application.StartupPath & IniSettings.PluginsFolder, FileAttribute.Archive Or FileAttribute.Directory Or FileAttribute.Hidden Or FileAttribute.System)
         Do While entry <> String.Empty
-            If Not (entry = IniSettings.PT) And Not (entry = IniSettings.INS) Then
-                If Not ((GetAttr(Windows.Forms.Application.StartupPath & IniSettings.DEV & entry) And FileAttribute.Directory) = FileAttribute.Directory) Then
+            If Not (entry = IniSettings.CurrentFolderEntry) And Not (entry = IniSettings.ParentFolderEntry) Then
+                If Not ((GetAttr(Windows.Forms.Application.StartupPath & IniSettings.PluginsFolder & entry) And FileAttribute.Directory) = FileAttribute.Directory) Then
                     ' Compares only the last three characters of the name, with case kept.
-                    If Strings.Right(entry, 3) = IniSettings.INI Then
+                    If Strings.Right(entry, 3) = IniSettings.PluginExtension Then
                         Dim author = String.Empty
                         Dim version = String.Empty
-                        LoadInfo(Windows.Forms.Application.StartupPath & IniSettings.DEV & entry, author, version)
+                        LoadInfo(Windows.Forms.Application.StartupPath & IniSettings.PluginsFolder & entry, author, version)
                         Dim item = New ListViewItem
                         ' Drops the last four characters, so a 10-character file name shows its
                         ' first 6.
                         item.Text = Mid(entry, 1, Len(entry) - 4)
                         ' The full path is kept in Tag for the double-click handler to run.
-                        item.Tag = Windows.Forms.Application.StartupPath & IniSettings.DEV & entry
+                        item.Tag = Windows.Forms.Application.StartupPath & IniSettings.PluginsFolder & entry
                         item.ImageIndex = 0
                         Dim subitem = New ListViewItem.ListViewSubItem
                         subitem.Text = author
@@ -72,9 +69,9 @@ Public Class plugins
         If Me.PluginList.SelectedItems Is Nothing Then Exit Sub
         ' SelectedItems(0) is only valid once at least one row is selected.
         If Me.PluginList.SelectedItems.Count = 0 Then Exit Sub
-        Dim ret As Long = StorageHelper.RunShellCommand(CStr(PluginList.SelectedItems(0).Tag), Windows.Forms.Application.StartupPath & IniSettings.DEV, String.Empty)
+        StorageHelper.RunShellCommand(CStr(PluginList.SelectedItems(0).Tag), Windows.Forms.Application.StartupPath & IniSettings.PluginsFolder, String.Empty)
     End Sub
     Private Sub WebsiteLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WebsiteLabel.Click
-        Dim ret As Long = StorageHelper.RunShellCommand(Windows.Forms.Application.StartupPath & IniSettings.DEV, Windows.Forms.Application.StartupPath & IniSettings.DEV, String.Empty)
+        StorageHelper.RunShellCommand(Windows.Forms.Application.StartupPath & IniSettings.PluginsFolder, Windows.Forms.Application.StartupPath & IniSettings.PluginsFolder, String.Empty)
     End Sub
 End Class

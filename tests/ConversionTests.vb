@@ -1,6 +1,6 @@
 ''' <summary>
 ''' What the download queue does once a download has ended: it converts the file with ffmpeg, at
-''' most Utilities.StartIndex at a time, and judges the result by its size.
+''' most Utilities.MaxConversions at a time, and judges the result by its size.
 ''' </summary>
 Public Class ConversionTests
 
@@ -49,7 +49,7 @@ Public Class ConversionTests
     End Sub
 
     <Fact>
-    Public Sub NoMoreThanStartIndexConversionsRunAtOnce()
+    Public Sub NoMoreThanMaxConversionsRunAtOnce()
         Using download As New DownloadPanel
             Dim running As ConversionSettings = Downloaded(download, "running", 2000)
             running.ConversionState = 1
@@ -61,7 +61,7 @@ Public Class ConversionTests
             Next
             Assert.Equal(0, first.ConversionState + second.ConversionState)
             Assert.True(download.Form.OpenFolderCheckBox.Enabled)
-            Utilities.StartIndex = 3
+            Utilities.MaxConversions = 3
             DownloadPanel.WaitFor(Function() first.ConversionState <> 0 And second.ConversionState <> 0)
             Assert.False(download.Form.OpenFolderCheckBox.Enabled)
         End Using

@@ -73,7 +73,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub PluginsListsTheAuthorAndVersionLinesOfAPluginFile()
-        Dim folder As String = Application.StartupPath & IniSettings.DEV
+        Dim folder As String = Application.StartupPath & IniSettings.PluginsFolder
         Dim made As Boolean = Not Directory.Exists(folder)
         Directory.CreateDirectory(folder)
         File.WriteAllLines(folder & "dialogtest.ini", {"[dialogtest]", "author: Ann", "version: 1.2"})
@@ -156,7 +156,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub ErrorLogListsTheFailedLinksFromIndexOne()
-        Utilities.SecondaryTokens = {String.Empty, "http://a.example/1", "http://b.example/2"}
+        Utilities.FailedLinks = {String.Empty, "http://a.example/1", "http://b.example/2"}
         Using dialog As New LogError
             dialog.Show()
             Assert.Equal("http://a.example/1" & vbCrLf & "http://b.example/2" & vbCrLf, dialog.TextBox1.Text)

@@ -180,7 +180,7 @@ Public Class DownloadTests
         Using download As New DownloadPanel
             download.Panel.AddDownloadItem("broken", download.Page("missing"), True)
             download.Panel.AddDownloadItem("empty", download.Page("nolink"), True)
-            DownloadPanel.WaitFor(Function() Utilities.SecondaryTokens.Contains(download.Page("nolink")) AndAlso download.Panel.TreeList1.Nodes(0)(1) = IniSettings.ConfigValue066)
+            DownloadPanel.WaitFor(Function() Utilities.FailedLinks.Contains(download.Page("nolink")) AndAlso download.Panel.TreeList1.Nodes(0)(1) = IniSettings.ConfigValue066)
             Assert.Equal(6, download.Records()(0).TrimEnd)
             Assert.Equal(11, download.Records()(1).TrimEnd)
             Assert.Equal(IniSettings.ConfigValue085, download.Panel.TreeList1.Nodes(1)(0))
