@@ -310,8 +310,8 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
 
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        MarkSelected()
+    Private Sub OnDeleteSelectedClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MarkSelectedForRemoval()
     End Sub
 
     Private Sub OnCustomNodeCellEdit(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.GetCustomNodeCellEditEventArgs)
@@ -337,7 +337,7 @@ Partial Public NotInheritable Class DownloadControl
         End If
     End Sub
 
-    Private Sub RefreshSelectedItems()
+    Private Sub RestartSelectedItems()
         If Me.TreeList1.Selection Is Nothing Then Exit Sub
         If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
@@ -359,7 +359,7 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
 
-    Private Sub RefreshAllItems()
+    Private Sub RestartAllItems()
         If Me.TreeList1.Selection Is Nothing Then Exit Sub
         If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
@@ -443,7 +443,7 @@ Partial Public NotInheritable Class DownloadControl
             End If
 
             Dim groupItem As DevExpress.Utils.Menu.DXMenuItem
-            groupItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue157, AddressOf OnChangeGroupClick)
+            groupItem = New DevExpress.Utils.Menu.DXMenuItem(IniSettings.ConfigValue157, AddressOf OnShowInPlaylistClick)
             groupItem.Tag = node
             groupItem.Image = ImageResources.Group()
             menu.Items.Add(groupItem)
@@ -481,7 +481,7 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
 
-    Private Sub OnChangeGroupClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnShowInPlaylistClick(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim index As Integer
             Dim menuItem As DevExpress.Utils.Menu.DXMenuItem = TryCast(sender, DevExpress.Utils.Menu.DXMenuItem)
@@ -616,7 +616,7 @@ Partial Public NotInheritable Class DownloadControl
         End While
     End Sub
 
-    Private Sub EditSelectedItem()
+    Private Sub ShowSelectedProperties()
         If Me.TreeList1.Selection Is Nothing Then Exit Sub
         If Me.TreeList1.Selection.Count = 0 Then Exit Sub
 
@@ -637,7 +637,7 @@ Partial Public NotInheritable Class DownloadControl
         End While
     End Sub
 
-    Private Sub OpenSelectedLink(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OpenSelectedFile(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
         If Me.TreeList1.Selection Is Nothing Then Exit Sub
         If Me.TreeList1.Selection.Count = 0 Then Exit Sub
@@ -717,7 +717,7 @@ Partial Public NotInheritable Class DownloadControl
                         title = IniSettings.ConfigValue085
                         Utilities.RecordList(index).Title = title
                         Utilities.RecordList(index).SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
-                        SetNodeValue(Utilities.RecordList(index).Key, title)
+                        SetNodeTitle(Utilities.RecordList(index).Key, title)
                         Utilities.RecordList(index).ErrorText = IniSettings.ConfigValue086
                         Utilities.RecordList(index).IsStopped = True
                         Utilities.RecordList(index).TrimEnd = 6
@@ -729,7 +729,7 @@ Partial Public NotInheritable Class DownloadControl
                     End If
                     Utilities.RecordList(index).Title = title
                     Utilities.RecordList(index).SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
-                    SetNodeValue(Utilities.RecordList(index).Key, title)
+                    SetNodeTitle(Utilities.RecordList(index).Key, title)
                     Utilities.RecordList(index).Url = link
                     Utilities.RecordList(index).NeedsLinkLookup = False
                     Utilities.RecordList(index).IsLookingUpLink = False
@@ -756,9 +756,9 @@ Partial Public NotInheritable Class DownloadControl
         AddHandler bt_TestOutDir.Click, AddressOf OnOpenOutputFolderClick
         AddHandler _formatCombo.DrawItem, AddressOf DrawComboItem
         AddHandler _formatCombo.MeasureItem, AddressOf MeasureComboItem
-        AddHandler _formatCombo.SelectionChangeCommitted, AddressOf SaveSettings2
+        AddHandler _formatCombo.SelectionChangeCommitted, AddressOf ApplySelectedFormat
         AddHandler TreeList1.MouseUp, AddressOf ShowContextMenu
-        AddHandler TreeList1.MouseDoubleClick, AddressOf OpenSelectedLink
+        AddHandler TreeList1.MouseDoubleClick, AddressOf OpenSelectedFile
         AddHandler TreeList1.CustomNodeCellEdit, AddressOf OnCustomNodeCellEdit
         AddHandler DOWNLOADER.progress, AddressOf SetProgress
         AddHandler DOWNLOADER.finished, AddressOf UpdateStatus
@@ -846,7 +846,7 @@ Partial Public NotInheritable Class DownloadControl
     End Function
 
     Private Sub OnStartItemClick(ByVal sender As Object, ByVal e As EventArgs)
-        RefreshSelectedItems()
+        RestartSelectedItems()
     End Sub
 
     ''' <summary>
@@ -873,7 +873,7 @@ Partial Public NotInheritable Class DownloadControl
     End Sub
 
     Private Sub OnDeleteItemClick(ByVal sender As Object, ByVal e As EventArgs)
-        OnRefreshClick(sender, e)
+        OnDeleteSelectedClick(sender, e)
     End Sub
 
     ''' <summary>
@@ -891,11 +891,11 @@ Partial Public NotInheritable Class DownloadControl
         If title.Length = 0 Then title = StringDecryptor.LookupString(326088712)
         record.Title = title
         record.SetFilePath(Utilities.DataFolder & title & StringDecryptor.LookupString(326102144))
-        SetNodeValue(record.Key, title)
+        SetNodeTitle(record.Key, title)
     End Sub
 
     Private Sub OnPropertiesItemClick(ByVal sender As Object, ByVal e As EventArgs)
-        EditSelectedItem()
+        ShowSelectedProperties()
     End Sub
 
 #End Region

@@ -16,16 +16,16 @@ Partial Public NotInheritable Class DownloadControl
 
 
 #Region " Events "
-    Private Delegate Sub SetValueDelegate(ByVal key As String, ByVal value As String)
+    Private Delegate Sub SetNodeTitleDelegate(ByVal key As String, ByVal value As String)
 
     ''' <summary>
     ''' Safe to call from any thread, because a worker-thread call is re-sent through Invoke to the
     ''' UI thread. Only the first node whose Tag equals key has its column 0 set. An unknown key
     ''' changes nothing.
     ''' </summary>
-    Public Sub SetNodeValue(ByVal key As String, ByVal value As String)
+    Public Sub SetNodeTitle(ByVal key As String, ByVal value As String)
         If (Me.InvokeRequired) Then
-            Dim callback As New SetValueDelegate(AddressOf SetNodeValue)
+            Dim callback As New SetNodeTitleDelegate(AddressOf SetNodeTitle)
             Me.Invoke(callback, New Object() {key, value})
         Else
             For index As Integer = 0 To TreeList1.Nodes.Count - 1
@@ -65,7 +65,7 @@ lnkdelete:
                 If VideoConfig.IsAddingRecord Then
                     Exit Sub
                 End If
-                ' MarkSelected sets IsRemovalRequested on a record, and this step then removes that
+                ' MarkSelectedForRemoval sets IsRemovalRequested on a record, and this step then removes that
                 ' record's node from the list.
                 If ((Not Utilities.RecordList(index) Is Nothing) AndAlso (Utilities.RecordList(index).IsRemovalRequested = True And Utilities.RecordList(index).KeepVideo = False)) Then
 
@@ -85,7 +85,7 @@ lnkdelete:
                 Exit Sub
             End If
 
-            Dim queuedCount As Integer = 0
+            Dim convertingCount As Integer = 0
 
             For index As Integer = 0 To Utilities.RecordList.Length - 1
                 If VideoConfig.IsAddingRecord Then
@@ -94,7 +94,7 @@ lnkdelete:
                 ' ConversionState 1 is set just before BeginConversion, so this counts conversions that
                 ' have begun and are not yet cleared.
                 If ((Not Utilities.RecordList(index) Is Nothing) AndAlso Utilities.RecordList(index).KeepVideo = False AndAlso Utilities.RecordList(index).ConversionState = 1) Then
-                    queuedCount += 1
+                    convertingCount += 1
                 End If
             Next
 
@@ -108,7 +108,7 @@ lnkdelete:
                 VideoConfig.OpenFolderWhenDone = False
                 My.Forms.MainForm.OpenFolderCheckBox.Checked = VideoConfig.OpenFolderWhenDone
             Else
-                If queuedCount > 1 Then
+                If convertingCount > 1 Then
                     My.Forms.MainForm.OpenFolderLabel.Enabled = False
                     My.Forms.MainForm.OpenFolderCheckBox.Enabled = False
                     VideoConfig.OpenFolderWhenDone = False
@@ -124,7 +124,7 @@ lnkdelete:
                 Exit Sub
             End If
 
-            Dim runningCount As Integer = 0
+            Dim downloadingCount As Integer = 0
             Dim remainingCount As Integer = 0
 
 
@@ -136,7 +136,7 @@ lnkdelete:
                     ' TrimEnd 1 with IsStopped False counts toward the parallel limit in
                     ' Utilities.RetryCount.
                     If Utilities.RecordList(index).TrimEnd = 1 And Utilities.RecordList(index).IsStopped = False Then
-                        runningCount += 1
+                        downloadingCount += 1
                     End If
                     If Utilities.RecordList(index).KeepVideo = False Then
                         remainingCount += 1
@@ -148,13 +148,13 @@ lnkdelete:
                 Exit Sub
             End If
 
-            My.Forms.MainForm.StatusPanel.SummaryItem.Caption = StringDecryptor.LookupString(326089781) & remainingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue079 & StringDecryptor.LookupString(326091072) & runningCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue080 & StringDecryptor.LookupString(326091072) & queuedCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue081 & StringDecryptor.LookupString(326089773)
+            My.Forms.MainForm.StatusPanel.SummaryItem.Caption = StringDecryptor.LookupString(326089781) & remainingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue079 & StringDecryptor.LookupString(326091072) & downloadingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue080 & StringDecryptor.LookupString(326091072) & convertingCount.ToString & StringDecryptor.LookupString(326102360) & IniSettings.ConfigValue081 & StringDecryptor.LookupString(326089773)
 
 
             ' Only the first record that is waiting (TrimEnd 0 and not IsStopped) and is not
             ' IsLookingUpLink gets started. Further downloads start on later calls while the running count
             ' stays below the limit.
-            If (runningCount < Utilities.RetryCount) Then
+            If (downloadingCount < Utilities.RetryCount) Then
                 For index As Integer = 0 To Utilities.RecordList.Length - 1
                     If VideoConfig.IsAddingRecord Then
                         Exit Sub
@@ -252,7 +252,7 @@ lnkdelete:
                                     ' below Utilities.MaxConversions and the links dialog is hidden.
                                     ' Returning right away keeps it to one per call, and the
                                     ' counts are rebuilt on the next call.
-                                    If (queuedCount < Utilities.MaxConversions) Then
+                                    If (convertingCount < Utilities.MaxConversions) Then
                                         If (Utilities.RecordList(index).ConversionState = 0 And My.Forms.MainForm.LinksDialog.Visible = False) Then
                                             Utilities.RecordList(index).ConversionState = 1
                                             Utilities.RecordList(index).BeginConversion()
@@ -352,9 +352,8 @@ lnkdelete:
         percent = Math.Round(percent, 0)
         Return CLng(percent.ToString)
     End Function
-    Private Function FormatCount(ByVal value As Long) As String
-        Dim result As String = value.ToString + StringDecryptor.LookupString(326089855)
-        Return result
+    Private Function FormatSpeed(ByVal value As Long) As String
+        Return value.ToString + StringDecryptor.LookupString(326089855)
     End Function
     ''' <summary>
     ''' Bytes to mebibytes at one decimal. For example, 1,572,864 bytes gives 1.5 followed by the
@@ -569,7 +568,7 @@ ErrorHandler:
     ''' Applies the quality preset for the selected mode, then overrides VideoConfig only from keys
     ''' that hold text in that mode's section. Empty keys keep the current values.
     ''' </summary>
-    Public Sub SaveSettings2()
+    Public Sub ApplySelectedFormat()
         If (Me._formatCombo.Text = StringDecryptor.LookupString(326103375)) Then
             Me._formatCombo.Text = StringDecryptor.LookupString(326089509)
         End If
@@ -584,44 +583,44 @@ ErrorHandler:
                 VideoConfig.UseFlvDefaults()
         End Select
 
-        Dim ss_pubkey As String = _
+        Dim titleValue As String = _
          StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089567), String.Empty)
-        Dim ss_abr As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089536), String.Empty)
-        Dim ss_acodec As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089584), String.Empty)
-        Dim ss_ext As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089570), String.Empty)
-        Dim ss_aBitrate As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326088849), String.Empty)
-        Dim ss_abr_show As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
-        Dim ss_vcodec_show As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
-        Dim ss_ext_show As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
-        Dim ss_vcodec As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
+        Dim outputPathValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089536), String.Empty)
+        Dim sourceValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089584), String.Empty)
+        Dim destinationValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326089570), String.Empty)
+        Dim maxWidthValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326088849), String.Empty)
+        Dim formatValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091659), String.Empty)
+        Dim frequencyValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091708), String.Empty)
+        Dim channelsValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091681), String.Empty)
+        Dim bitRateValue As String = StorageHelper.ReadIniString(Me._formatCombo.Text + StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326091732), String.Empty)
 
-        If ss_pubkey <> String.Empty Then
-            VideoConfig.Title = ss_pubkey
+        If titleValue <> String.Empty Then
+            VideoConfig.Title = titleValue
         End If
-        If ss_abr_show <> String.Empty Then
-            VideoConfig.Format = ss_abr_show
+        If formatValue <> String.Empty Then
+            VideoConfig.Format = formatValue
         End If
-        If ss_abr <> String.Empty Then
-            VideoConfig.OutputPath = ss_abr
+        If outputPathValue <> String.Empty Then
+            VideoConfig.OutputPath = outputPathValue
         End If
-        If ss_acodec <> String.Empty Then
-            VideoConfig.Source = ss_acodec
+        If sourceValue <> String.Empty Then
+            VideoConfig.Source = sourceValue
         End If
-        If ss_ext <> String.Empty Then
-            VideoConfig.Destination = ss_ext
+        If destinationValue <> String.Empty Then
+            VideoConfig.Destination = destinationValue
         End If
-        If ss_vcodec_show <> String.Empty Then
-            VideoConfig.Frequency = ss_vcodec_show
+        If frequencyValue <> String.Empty Then
+            VideoConfig.Frequency = frequencyValue
         End If
-        If ss_ext_show <> String.Empty Then
-            VideoConfig.Channels = ss_ext_show
+        If channelsValue <> String.Empty Then
+            VideoConfig.Channels = channelsValue
         End If
-        If ss_aBitrate <> String.Empty Then
+        If maxWidthValue <> String.Empty Then
             ' Val reads only the leading number, so non-numeric text stores 0.
-            VideoConfig.MaxWidth = Val(ss_aBitrate)
+            VideoConfig.MaxWidth = Val(maxWidthValue)
         End If
-        If ss_vcodec <> String.Empty Then
-            VideoConfig.BitRate = Val(ss_vcodec)
+        If bitRateValue <> String.Empty Then
+            VideoConfig.BitRate = Val(bitRateValue)
         End If
         StorageHelper.GetIniValue(StringDecryptor.LookupString(326104196), StringDecryptor.LookupString(326090431), Me._formatCombo.Text)
 
@@ -653,7 +652,7 @@ ErrorHandler:
     ''' kind 1 adds a queue record and its node. Any other kind only records the URL in
     ''' FailedLinks.
     ''' </summary>
-    Private Sub AddEntry(ByVal kind As Integer, ByVal url As String, ByVal title As String, ByVal pageUrl As String)
+    Private Sub AddEntry(ByVal kind As Integer, ByVal pageUrl As String, ByVal title As String, ByVal link As String)
         ' Waits until any other AddEntry has finished. Setting IsAddingRecord then makes ProcessQueue
         ' exit while RecordList is resized.
         While VideoConfig.IsAddingRecord
@@ -670,8 +669,8 @@ ErrorHandler:
             Dim item As New ConversionSettings
 
 
-            Dim foldername As String = StringDecryptor.LookupString(326088921)
-            title = Utilities.FilterCharacters(title, foldername)
+            Dim allowedChars As String = StringDecryptor.LookupString(326088921)
+            title = Utilities.FilterCharacters(title, allowedChars)
 
             ' The title is cut to 255 characters before trimming, and a title that ends up empty
             ' gets a default name.
@@ -683,20 +682,20 @@ ErrorHandler:
                 title = StringDecryptor.LookupString(326088712)
             End If
 
-            item.Initialize(pageUrl, title, Utilities.DataFolder + title + StringDecryptor.LookupString(326102144), url, False)
+            item.Initialize(link, title, Utilities.DataFolder + title + StringDecryptor.LookupString(326102144), pageUrl, False)
 
             ' The new record fills the old last slot, and ReDim adds one more empty slot, so
             ' RecordList always ends in an empty slot.
             ReDim Preserve Utilities.RecordList(Utilities.RecordList.Length)
             Utilities.RecordList(lastIndex) = item
             Utilities.RecordList(lastIndex).IsBeingAdded = False
-            AddTreeNode(url, title, pageUrl, Utilities.RecordList(lastIndex))
+            AddTreeNode(pageUrl, title, link, Utilities.RecordList(lastIndex))
         Else
             Dim newIndex As Long = Utilities.FailedLinks.Length
             ReDim Preserve Utilities.FailedLinks(newIndex)
-            Utilities.FailedLinks(newIndex) = url
+            Utilities.FailedLinks(newIndex) = pageUrl
             If _downloadRequested = True Then
-                MsgBox(IniSettings.ConfigValue070 + StringDecryptor.LookupString(326102360) + url)
+                MsgBox(IniSettings.ConfigValue070 + StringDecryptor.LookupString(326102360) + pageUrl)
             End If
 
         End If
@@ -738,19 +737,19 @@ ErrorHandler:
     ''' Byte counts are stored on the first record with this key. The node is updated only when the
     ''' total exceeds 1000 bytes, so unknown or tiny sizes leave its text as it was.
     ''' </summary>
-    Private Sub SetProgress(ByVal key As String, ByVal status As String, ByVal message As String, ByVal totalBytes As Double, ByVal receivedBytes As Double, ByVal sizeValue As Integer, ByVal speed As Double, ByVal elapsed As Integer, ByVal remaining As Integer)
+    Private Sub SetProgress(ByVal key As String, ByVal status As String, ByVal message As String, ByVal totalBytes As Double, ByVal receivedBytes As Double, ByVal percent As Integer, ByVal speed As Double, ByVal elapsed As Integer, ByVal remaining As Integer)
         For idx As Integer = 0 To Utilities.RecordList.Length - 1
             If (Not Utilities.RecordList(idx) Is Nothing) AndAlso Utilities.RecordList(idx).Key = key Then
                 Utilities.RecordList(idx).TotalBytes = totalBytes
                 Utilities.RecordList(idx).ReceivedBytes = receivedBytes
-                Utilities.RecordList(idx).DownloadPercent = sizeValue
+                Utilities.RecordList(idx).DownloadPercent = percent
                 Exit For
             End If
         Next
 
 
         If (totalBytes > 1000) Then
-            UpdateTreeNode(key, 0, FormatMegabytes(CType(receivedBytes, Long)) + StringDecryptor.LookupString(326093545) + FormatMegabytes(CType(totalBytes, Long)) + StringDecryptor.LookupString(326088708) + FormatCount(CType(speed, Long)) + StringDecryptor.LookupString(326089773), _
+            UpdateTreeNode(key, 0, FormatMegabytes(CType(receivedBytes, Long)) + StringDecryptor.LookupString(326093545) + FormatMegabytes(CType(totalBytes, Long)) + StringDecryptor.LookupString(326088708) + FormatSpeed(CType(speed, Long)) + StringDecryptor.LookupString(326089773), _
                     FormatPercent(CType(totalBytes, Long), CType(receivedBytes, Long)), ComputePercent(CType(totalBytes, Long), CType(receivedBytes, Long)), _blueColor, Utilities.FormatDuration(CType(remaining, Long)), String.Empty)
         End If
 
@@ -759,16 +758,16 @@ ErrorHandler:
     ''' Cancels each selected record and sets IsRemovalRequested, so the next ProcessQueue call removes
     ''' its node.
     ''' </summary>
-    Private Sub MarkSelected()
+    Private Sub MarkSelectedForRemoval()
         If TreeList1.Selection Is Nothing Then Exit Sub
         If TreeList1.Selection.Count = 0 Then Exit Sub
 
-        Dim valNode As DevExpress.XtraTreeList.Nodes.TreeListNode
-        For selectedc As Integer = 0 To TreeList1.Selection.Count - 1
+        Dim selectedNode As DevExpress.XtraTreeList.Nodes.TreeListNode
+        For selectionIndex As Integer = 0 To TreeList1.Selection.Count - 1
             For i As Integer = 0 To Utilities.RecordList.Length - 1
                 If Not Utilities.RecordList(i) Is Nothing Then
-                    valNode = TreeList1.Selection.Item(selectedc)
-                    If Utilities.RecordList(i).Key = valNode.Tag Then
+                    selectedNode = TreeList1.Selection.Item(selectionIndex)
+                    If Utilities.RecordList(i).Key = selectedNode.Tag Then
                         Utilities.RecordList(i).Cancel()
                         Utilities.RecordList(i).Cleanup()
                         Utilities.RecordList(i).IsRemovalRequested = True

@@ -170,7 +170,7 @@ Partial Public NotInheritable Class DownloadControl
 
     ''' <summary>
     ''' The language menu's items, one for each language file in the language folder, named as the
-    ''' file without the suffix that OnMenuItemClicked and the start add back. The main window
+    ''' file without the suffix that OnLanguageMenuItemClicked and the start add back. The main window
     ''' shows them in its menu.
     ''' </summary>
     Public ReadOnly LanguageMenuItems As New List(Of ToolStripMenuItem)
@@ -181,15 +181,15 @@ Partial Public NotInheritable Class DownloadControl
         For Each languageFile As String In Directory.GetFiles(IniSettings.LanguageFolder(), "*" & suffix)
             Dim name As String = Path.GetFileName(languageFile)
             Dim item As New ToolStripMenuItem(name.Substring(0, name.Length - suffix.Length))
-            AddHandler item.Click, AddressOf OnMenuItemClicked
+            AddHandler item.Click, AddressOf OnLanguageMenuItemClicked
             LanguageMenuItems.Add(item)
         Next
     End Sub
 
-    Private Sub OnMenuItemClicked(ByVal sender As Object, ByVal e As EventArgs)
-        Dim rb As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        IniSettings.LoadConfiguration(rb.Text & StringDecryptor.LookupString(326104938))
-        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104927), StringDecryptor.LookupString(326104908), rb.Text)
+    Private Sub OnLanguageMenuItemClicked(ByVal sender As Object, ByVal e As EventArgs)
+        Dim item As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+        IniSettings.LoadConfiguration(item.Text & StringDecryptor.LookupString(326104938))
+        StorageHelper.GetIniValue(StringDecryptor.LookupString(326104927), StringDecryptor.LookupString(326104908), item.Text)
         ApplyLocalizedText()
     End Sub
 
@@ -247,7 +247,7 @@ Partial Public NotInheritable Class DownloadControl
     ''' settings are applied again.
     ''' </summary>
     Public Sub refreshAll()
-        SaveSettings2()
+        ApplySelectedFormat()
         Me._formatCombo.Invalidate()
     End Sub
 
@@ -335,7 +335,7 @@ Partial Public NotInheritable Class DownloadControl
                 Select Case e.Index
                     Case 1
                         ' Drawing an item switches to that item's quality and settings to describe
-                        ' it, and SaveSettings2 then applies the chosen item's settings again.
+                        ' it, and ApplySelectedFormat then applies the chosen item's settings again.
                         VideoConfig.UseAacDefaults()
                         VideoConfig.LoadSettings(StringDecryptor.LookupString(326091373))
                         itempt = VideoConfig.BuildShortInfo()
@@ -349,7 +349,7 @@ Partial Public NotInheritable Class DownloadControl
                         itempt = VideoConfig.BuildShortInfo()
                 End Select
 
-                Me.SaveSettings2()
+                Me.ApplySelectedFormat()
                 gfx.DrawString(itempt, NormalFont, brGray, e.Bounds.Left + img.Width + 5, e.Bounds.Top + 17)
 
                 br.Dispose()
@@ -589,14 +589,14 @@ Partial Public NotInheritable Class DownloadControl
         ' marker is found; otherwise it goes through DownloadPage with extra title cleanup.
         If position > 0 Then 'se pudo conectar
             fetched = Me.FetchPageContent(url, page)
-            fileName = NormalizeFileName(page)
+            fileName = ExtractFileName(page)
             title = FieldExtractor.GetField(page, StringDecryptor.LookupString(326090501), StringDecryptor.LookupString(326102928), 1, True)
             title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326101540), String.Empty)
             title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326101596), String.Empty)
             title = Trim(title)
         Else
             ' In this branch the file name comes from the probe page, not the video page.
-            fileName = NormalizeFileName(page)
+            fileName = ExtractFileName(page)
             page = Utilities.DownloadPage(url)
             title = FieldExtractor.GetField(page, StringDecryptor.LookupString(326090501), StringDecryptor.LookupString(326102928), 1, True)
             title = FieldExtractor.ReplaceText(title, StringDecryptor.LookupString(326101540), String.Empty)
@@ -632,7 +632,7 @@ Partial Public NotInheritable Class DownloadControl
 
     End Function
 
-    Private Function NormalizeFileName(ByRef pageContent As String) As String
+    Private Function ExtractFileName(ByRef pageContent As String) As String
 
         Dim fragment As String
         Dim parts() As String
@@ -676,7 +676,7 @@ Partial Public NotInheritable Class DownloadControl
     End Function
 
     Private Delegate Sub AddNodeHandler(ByVal url As String, ByVal title As String, ByVal extra As String, ByRef item As ConversionSettings)
-    Private Delegate Sub UpdateNodeHandler(ByVal key As String, ByVal imageIndex As Integer, ByVal status As String, ByVal info As String, ByVal bytes As Long, ByVal rowColor As Color, ByVal progress As String, ByVal newTitle As String)
+    Private Delegate Sub UpdateNodeHandler(ByVal key As String, ByVal imageIndex As Integer, ByVal status As String, ByVal info As String, ByVal percent As Long, ByVal rowColor As Color, ByVal timeLeft As String, ByVal newTitle As String)
 
     Private Sub AddTreeNode(ByVal url As String, ByVal title As String, ByVal extra As String, ByRef item As ConversionSettings)
 
@@ -702,7 +702,7 @@ Partial Public NotInheritable Class DownloadControl
                         ' A Nothing parent adds the node at root level. The four values fill the
                         ' name, status, size and progress columns in that order.
                         node = .AppendNode(New Object() {item.Title, String.Empty, 0, String.Empty}, parentNode)
-                        ' The Tag holds the codec, which UpdateTreeNode later uses as the key to
+                        ' The Tag holds the record's Key, which UpdateTreeNode later uses as the key to
                         ' find this row.
                         node.Tag = item.Key
                         node.ImageIndex = 3
@@ -755,11 +755,11 @@ Partial Public NotInheritable Class DownloadControl
 
     End Function
 
-    Public Sub UpdateTreeNode(ByVal key As String, ByVal imageIndex As Integer, ByVal status As String, ByVal info As String, ByVal bytes As Long, ByVal rowColor As Color, ByVal progress As String, ByVal newTitle As String)
+    Public Sub UpdateTreeNode(ByVal key As String, ByVal imageIndex As Integer, ByVal status As String, ByVal info As String, ByVal percent As Long, ByVal rowColor As Color, ByVal timeLeft As String, ByVal newTitle As String)
         If Me.InvokeRequired Then
 
             ' Off the UI thread the call is marshalled to the UI thread with all its arguments.
-            Me.Invoke(New UpdateNodeHandler(AddressOf UpdateTreeNode), key, imageIndex, status, info, bytes, rowColor, progress, newTitle)
+            Me.Invoke(New UpdateNodeHandler(AddressOf UpdateTreeNode), key, imageIndex, status, info, percent, rowColor, timeLeft, newTitle)
 
         Else
 
@@ -772,8 +772,8 @@ Partial Public NotInheritable Class DownloadControl
                     Me.TreeList1.Nodes(nodeIndex).ImageIndex = imageIndex
                     Me.TreeList1.Nodes(nodeIndex).SelectImageIndex = imageIndex
                     Me.TreeList1.Nodes(nodeIndex).Item(1) = status
-                    Me.TreeList1.Nodes(nodeIndex).Item(2) = bytes
-                    Me.TreeList1.Nodes(nodeIndex).Item(3) = progress
+                    Me.TreeList1.Nodes(nodeIndex).Item(2) = percent
+                    Me.TreeList1.Nodes(nodeIndex).Item(3) = timeLeft
 
                     ' An empty newTitle keeps the current title. newTitle must not be Nothing,
                     ' because Length is read on it.
@@ -785,7 +785,7 @@ Partial Public NotInheritable Class DownloadControl
         End If
     End Sub
 
-    Public Function HasPendingItems() As Boolean
+    Public Function IsAnyConverting() As Boolean
 
         Dim index As Integer
         For index = 0 To Utilities.RecordList.Length - 1

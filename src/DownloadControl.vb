@@ -101,22 +101,22 @@ Partial Public NotInheritable Class DownloadControl
 
             Call BuildLanguageMenu()
 
-            Dim _onStartup As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104927), StringDecryptor.LookupString(326104908), String.Empty)
+            Dim languageFile As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326104927), StringDecryptor.LookupString(326104908), String.Empty)
 
             ' An empty stored value is replaced by a fixed default. Otherwise a suffix is appended
             ' before LoadConfiguration receives it.
-            If _onStartup.Length = 0 Then
-                _onStartup = StringDecryptor.LookupString(326104952)
+            If languageFile.Length = 0 Then
+                languageFile = StringDecryptor.LookupString(326104952)
 
 
             Else
-                _onStartup = _onStartup & StringDecryptor.LookupString(326104938)
+                languageFile = languageFile & StringDecryptor.LookupString(326104938)
 
             End If
 
             ' This must run before ApplyLocalizedText and the IniSettings.ConfigValue002 lookup,
             ' which read the loaded configuration.
-            IniSettings.LoadConfiguration(_onStartup)
+            IniSettings.LoadConfiguration(languageFile)
 
             If IO.File.Exists(Application.StartupPath & StringDecryptor.LookupString(326104123) & IniSettings.ConfigValue002) Then
 
@@ -148,10 +148,10 @@ Partial Public NotInheritable Class DownloadControl
 
             VideoConfig.InitializeCollections()
 
-            Dim _noautoupdate As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326090260), StringDecryptor.LookupString(326104908), String.Empty)
+            Dim firstRunValue As String = StorageHelper.ReadIniString(StringDecryptor.LookupString(326090260), StringDecryptor.LookupString(326104908), String.Empty)
             ' The shell command runs only while the stored value differs from the marker.
             ' GetIniValue is called with that marker first.
-            If _noautoupdate <> StringDecryptor.LookupString(326090245) Then
+            If firstRunValue <> StringDecryptor.LookupString(326090245) Then
 
                 StorageHelper.GetIniValue(StringDecryptor.LookupString(326090260), StringDecryptor.LookupString(326104908), StringDecryptor.LookupString(326090245))
                 Dim ok As Long = StorageHelper.RunShellCommand(StringDecryptor.LookupString(326090288), String.Empty, String.Empty)
@@ -189,16 +189,16 @@ Partial Public NotInheritable Class DownloadControl
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Finally makes the base Dispose run even if disposing the components throws.
         Try
-            ' Components are released only on an explicit Dispose (e is True), not when called
+            ' Components are released only on an explicit Dispose (disposing is True), not when called
             ' from finalization.
-            If e AndAlso _components IsNot Nothing Then
+            If disposing AndAlso _components IsNot Nothing Then
                 _components.Dispose()
             End If
         Finally
-            MyBase.Dispose(e)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

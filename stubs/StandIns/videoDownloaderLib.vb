@@ -7,7 +7,7 @@ Namespace videoDownloaderLib
     Public Class link
 
         Public Event linkFound(ByVal kind As Integer, ByVal pageUrl As String, ByVal title As String, ByVal link As String)
-        Public Event progress(ByVal key As String, ByVal status As String, ByVal message As String, ByVal totalBytes As Double, ByVal receivedBytes As Double, ByVal sizeValue As Integer, ByVal speed As Double, ByVal elapsed As Integer, ByVal remaining As Integer)
+        Public Event progress(ByVal key As String, ByVal status As String, ByVal message As String, ByVal totalBytes As Double, ByVal receivedBytes As Double, ByVal percent As Integer, ByVal speed As Double, ByVal elapsed As Integer, ByVal remaining As Integer)
         Public Event finished(ByVal key As String, ByVal status As String, ByVal errorCode As Integer)
 
         ''' <summary>1 = use proxyName ("host:port") and proxyUser ("user:password" or "user").</summary>
