@@ -37,7 +37,7 @@ Public NotInheritable Class SearchWorker
     ''' still runs to the end.
     ''' </summary>
     Public StopRequested As Boolean
-    Dim m_retrivedData_Thread As Threading.Thread
+    Dim m_WorkerThread As Threading.Thread
     Dim m_Keyword As String
     ''' <summary>
     ''' Sort order selector. Each site maps 0, 1 and 2 to its own order text, and any other value
@@ -48,13 +48,13 @@ Public NotInheritable Class SearchWorker
     ''' Number of result pages requested per site. ScanPrimaryPages and ScanQueryPages treat 0 as 1.
     ''' ScanFallbackPages multiplies it by 20.
     ''' </summary>
-    Dim m_Page As Long
-    Dim m_ResultSeprate As String
+    Dim m_PageCount As Long
+    Dim m_SiteList As String
     ''' <summary>
     ''' Video addresses already reported in the current run, across all sites. It is cleared when a
     ''' run starts and is the only duplicate check before ResultFound.
     ''' </summary>
-    Dim m_Result_Saved_List As New ArrayList
+    Dim m_ReportedAddresses As New ArrayList
 
     Private NowInLevel As Integer
     ''' <summary>
@@ -73,7 +73,7 @@ Public NotInheritable Class SearchWorker
     ''' throws InvalidCastException.
     ''' </summary>
     Private Delegate Sub FetchPrimaryHandler(ByVal PageNumber As Integer, ByVal Order As String)
-    Private Delegate Sub FetchSecondaryHandler(ByVal PageNumber As Integer, ByVal Order As String)
+    Private Delegate Sub FetchQueryHandler(ByVal PageNumber As Integer, ByVal Order As String)
     Private Delegate Sub FetchListingHandler(ByVal PageNumber As Integer, ByVal Order As String)
     Private Delegate Sub FetchDetailHandler(ByVal PageNumber As Integer, ByVal Order As String)
     Private Delegate Sub FetchSummaryHandler(ByVal PageNumber As Integer, ByVal Order As String)
@@ -96,10 +96,10 @@ Public NotInheritable Class SearchWorker
     ''' the first equal entry. The cost grows with the number of results already reported in this
     ''' run.
     ''' </summary>
-    Public Function Contains(ByVal FindVideoAddress As String) As Boolean
+    Public Function Contains(ByVal VideoAddress As String) As Boolean
         Contains = False
-        For In_f As Integer = 0 To m_Result_Saved_List.Count - 1
-            If m_Result_Saved_List(In_f) = FindVideoAddress Then
+        For Index As Integer = 0 To m_ReportedAddresses.Count - 1
+            If m_ReportedAddresses(Index) = VideoAddress Then
                 Contains = True
                 Exit For
             End If
@@ -111,7 +111,7 @@ Public NotInheritable Class SearchWorker
 #Region "Private function"
 
     ''' <summary>
-    ''' Body of the worker thread. It runs every site named in m_ResultSeprate in the order given.
+    ''' Body of the worker thread. It runs every site named in m_SiteList in the order given.
     ''' Each site finishes its pages before the next one starts.
     ''' </summary>
     Private Sub ExtractResult()
@@ -122,59 +122,59 @@ Public NotInheritable Class SearchWorker
             NowInLevel = 0
             ' Cleared before Started so that addresses from an earlier run do not hide results in
             ' this one.
-            m_Result_Saved_List.Clear()
+            m_ReportedAddresses.Clear()
             RaiseEvent Started()
             ' A list without "|" yields one element, so a single site name works too. The same
             ' name listed twice runs that site twice, but the saved list suppresses the repeated
             ' addresses.
-            Dim AllResultSeprated() As String = m_ResultSeprate.Split(CChar("|"))
-            If AllResultSeprated.GetLength(0) > 0 Then
-                For In_R As Integer = 0 To AllResultSeprated.GetLength(0) - 1
-                    Dim Result_Seprated As String = AllResultSeprated(In_R)
+            Dim SiteNames() As String = m_SiteList.Split("|"c)
+            If SiteNames.GetLength(0) > 0 Then
+                For SiteIndex As Integer = 0 To SiteNames.GetLength(0) - 1
+                    Dim SiteName As String = SiteNames(SiteIndex)
                     ' Each token is upper-cased and then tested against every site key with
                     ' separate If blocks rather than ElseIf. Any token that matches no key is
                     ' skipped without a message.
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102029) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102029) Then
                         ScanPrimaryPages()
                     End If
                     NowInLevel = 0
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102075) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102075) Then
                         ScanQueryPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102061) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102061) Then
                         ScanListingPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102107) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102107) Then
                         ScanFallbackPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102090) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102090) Then
                         ScanDetailPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102137) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102137) Then
                         ScanSummaryPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102135) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102135) Then
                         ScanTitlePages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102463) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102463) Then
                         ScanLinkPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102115) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102115) Then
                         ScanExtractPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102418) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102418) Then
                         ScanRecordPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102401) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102401) Then
                         ScanEntryPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102443) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102443) Then
                         ScanBatchPages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102489) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102489) Then
                         ScanRangePages()
                     End If
-                    If Result_Seprated.ToUpper = StringDecryptor.LookupString(326102487) Then
+                    If SiteName.ToUpper = StringDecryptor.LookupString(326102487) Then
                         ScanArchivePages()
                     End If
                 Next
@@ -297,9 +297,9 @@ Public NotInheritable Class SearchWorker
                 ' address reported by an earlier site in the list is not reported again.
                 ' Three pages of this site are parsed at once, so the check and the add are made
                 ' under one lock.
-                SyncLock m_Result_Saved_List
+                SyncLock m_ReportedAddresses
                     If Not Contains(VideoAddress) Then
-                        m_Result_Saved_List.Add(VideoAddress)
+                        m_ReportedAddresses.Add(VideoAddress)
                         ' For this site, the site key sent to handlers is the same string that
                         ' ExtractResult matched on.
                         RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102029), String.Empty)
@@ -310,7 +310,7 @@ Public NotInheritable Class SearchWorker
     End Sub
 
     ''' <summary>
-    ''' Fetches m_Page pages of the primary site with up to three downloads in flight. It returns
+    ''' Fetches m_PageCount pages of the primary site with up to three downloads in flight. It returns
     ''' only when every started download has completed.
     ''' </summary>
     Private Sub ScanPrimaryPages()
@@ -324,7 +324,7 @@ Public NotInheritable Class SearchWorker
             Order = StringDecryptor.LookupString(326102009)
         End If
         ' A page count of 0 still fetches one page.
-        Dim PageCount As Long = m_Page
+        Dim PageCount As Long = m_PageCount
         If PageCount = 0 Then
             PageCount = 1
         End If
@@ -338,7 +338,7 @@ Public NotInheritable Class SearchWorker
         Dim Results(2) As IAsyncResult
         Dim InPage As Long = 1
         ' Pages are handed out in increasing order to whichever slot is empty or finished. For
-        ' example, with m_Page = 5, pages 1 to 3 start on the first pass, and pages 4 and 5 start
+        ' example, with m_PageCount = 5, pages 1 to 3 start on the first pass, and pages 4 and 5 start
         ' as slots free up.
         While InPage <= PageCount
             If StopRequested Then Exit While
@@ -393,7 +393,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Private Sub QueryPageDone(ByVal Result As IAsyncResult)
         Try
-            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchSecondaryHandler).EndInvoke(Result)
+            Call CType(CType(Result, AsyncResult).AsyncDelegate, FetchQueryHandler).EndInvoke(Result)
         Catch ex As Exception
             MainForm.changeBarErrorText(ex.Message)
         End Try
@@ -447,7 +447,7 @@ Public NotInheritable Class SearchWorker
                 Duration = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326101242), StringDecryptor.LookupString(326101220), 1, True)
                 Uploader = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326101020), StringDecryptor.LookupString(326101160), 1, True)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102075), String.Empty)
                 End If
             End If
@@ -461,7 +461,7 @@ Public NotInheritable Class SearchWorker
     Public Function ScanQueryPages() As Long
         NowInLevel = 0
         ' A page count of 0 still requests pages, because it is raised to 1 here.
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         If PageCount = 0 Then
             PageCount = 1
         End If
@@ -476,9 +476,9 @@ Public NotInheritable Class SearchWorker
         If m_SearchMode = 1 Then
             Order = StringDecryptor.LookupString(326101055)
         End If
-        Dim Fetch1 As New FetchSecondaryHandler(AddressOf FetchQueryPage)
-        Dim Fetch2 As New FetchSecondaryHandler(AddressOf FetchQueryPage)
-        Dim Fetch3 As New FetchSecondaryHandler(AddressOf FetchQueryPage)
+        Dim Fetch1 As New FetchQueryHandler(AddressOf FetchQueryPage)
+        Dim Fetch2 As New FetchQueryHandler(AddressOf FetchQueryPage)
+        Dim Fetch3 As New FetchQueryHandler(AddressOf FetchQueryPage)
         Dim Results(2) As IAsyncResult
         Dim InPage As Long
         While InPage <= PageCount
@@ -561,7 +561,7 @@ Public NotInheritable Class SearchWorker
                 Duration = Replace(Duration, StringDecryptor.LookupString(326101503), String.Empty)
                 Uploader = String.Empty
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102061), String.Empty)
                 End If
             End If
@@ -574,7 +574,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanListingPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326101483)
@@ -665,7 +665,7 @@ Public NotInheritable Class SearchWorker
                 Duration = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326100733), StringDecryptor.LookupString(326101220), 1, True)
                 Uploader = String.Empty
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102090), String.Empty)
                 End If
             End If
@@ -677,7 +677,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanDetailPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = String.Empty
@@ -773,7 +773,7 @@ Public NotInheritable Class SearchWorker
                 Duration = FieldExtractor.GetField(Duration, StringDecryptor.LookupString(326101410), StringDecryptor.LookupString(326101220), 1, True)
                 Uploader = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326100741), StringDecryptor.LookupString(326101220), 1, True)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326100788), String.Empty)
                 End If
             End If
@@ -786,7 +786,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanSummaryPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326100770)
@@ -884,7 +884,7 @@ Public NotInheritable Class SearchWorker
                 Duration = StringDecryptor.LookupString(326100001)
                 Uploader = StringDecryptor.LookupString(326100001)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326100058), String.Empty)
                 End If
             End If
@@ -896,7 +896,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanTitlePages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326101006)
@@ -994,7 +994,7 @@ Public NotInheritable Class SearchWorker
                 Uploader = FieldExtractor.ReplaceText(Uploader, StringDecryptor.LookupString(326102581), String.Empty)
                 Uploader = Uploader.Trim()
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326100300), String.Empty)
                 End If
             End If
@@ -1006,7 +1006,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanLinkPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326100344)
@@ -1122,7 +1122,7 @@ Public NotInheritable Class SearchWorker
                 ' Excluded addresses are never added to the saved list. A later site can therefore
                 ' still report the same address.
                 If Not Excluded AndAlso Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102115), String.Empty)
                 End If
             End If
@@ -1134,7 +1134,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanExtractPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = String.Empty
@@ -1228,7 +1228,7 @@ Public NotInheritable Class SearchWorker
                 Duration = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326100733), StringDecryptor.LookupString(326099773), 1, True)
                 Uploader = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326099766), StringDecryptor.LookupString(326099749), 1, True)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326099807), String.Empty)
                 End If
             End If
@@ -1240,7 +1240,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanRecordPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326099790)
@@ -1332,7 +1332,7 @@ Public NotInheritable Class SearchWorker
                 Duration = StringDecryptor.LookupString(326100001)
                 Uploader = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326099006), StringDecryptor.LookupString(326101160), 1, True)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326098976), String.Empty)
                 End If
             End If
@@ -1344,7 +1344,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanEntryPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = String.Empty
@@ -1432,7 +1432,7 @@ Public NotInheritable Class SearchWorker
                 Duration = StringDecryptor.LookupString(326100001)
                 Uploader = StringDecryptor.LookupString(326100001)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326099428), String.Empty)
                 End If
             End If
@@ -1444,7 +1444,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanBatchPages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326099218)
@@ -1532,7 +1532,7 @@ Public NotInheritable Class SearchWorker
                 Duration = StringDecryptor.LookupString(326100001)
                 Uploader = StringDecryptor.LookupString(326100001)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326106645), String.Empty)
                 End If
             End If
@@ -1544,7 +1544,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanRangePages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326106627)
@@ -1643,7 +1643,7 @@ Public NotInheritable Class SearchWorker
                 Duration = Duration.Replace(Environment.NewLine, String.Empty).Trim()
                 Uploader = StringDecryptor.LookupString(326100001)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326106884), String.Empty)
                 End If
             End If
@@ -1656,7 +1656,7 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanArchivePages() As Long
         NowInLevel = 0
-        Dim PageCount As Integer = CInt(m_Page)
+        Dim PageCount As Integer = CInt(m_PageCount)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326102878)
@@ -1746,7 +1746,7 @@ Public NotInheritable Class SearchWorker
                 Extra = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326106119), StringDecryptor.LookupString(326106165), 1, True)
                 Uploader = FieldExtractor.GetField(Entry, StringDecryptor.LookupString(326106148), StringDecryptor.LookupString(326106193), 1, True)
                 If Not Contains(VideoAddress) Then
-                    m_Result_Saved_List.Add(VideoAddress)
+                    m_ReportedAddresses.Add(VideoAddress)
                     RaiseEvent ResultFound(VideoAddress, Title, Description, ImageAddress, Uploader, Duration, Views, StringDecryptor.LookupString(326102107), Extra)
                 End If
             End If
@@ -1758,10 +1758,10 @@ Public NotInheritable Class SearchWorker
     ''' </summary>
     Public Function ScanFallbackPages() As Long
         NowInLevel = 0
-        ' The page count is m_Page times 20. For example, m_Page = 3 gives 60. A product above
+        ' The page count is m_PageCount times 20. For example, m_PageCount = 3 gives 60. A product above
         ' Integer.MaxValue makes CInt throw OverflowException, which ExtractResult absorbs, ending
         ' the run.
-        Dim PageCount As Integer = CInt(m_Page * 20)
+        Dim PageCount As Integer = CInt(m_PageCount * 20)
         Dim Order As String = String.Empty
         If m_SearchMode = 0 Then
             Order = StringDecryptor.LookupString(326106191)
@@ -1811,18 +1811,18 @@ Public NotInheritable Class SearchWorker
     ''' settings are fields that running fetches read, so a second call during a run changes them
     ''' for the fetches still in progress.
     ''' </summary>
-    Public Sub StartWorker(ByVal VideoS As String, ByVal SearchMode As Integer, ByVal Page As Long, ByVal ResultSeprate As String)
-        m_Keyword = VideoS
+    Public Sub StartWorker(ByVal Keyword As String, ByVal SearchMode As Integer, ByVal PageCount As Long, ByVal SiteList As String)
+        m_Keyword = Keyword
         m_SearchMode = SearchMode
-        m_Page = Page
-        ' ResultSeprate is the "|"-separated list of site names. Each name is upper-cased before
+        m_PageCount = PageCount
+        ' SiteList is the "|"-separated list of site names. Each name is upper-cased before
         ' it is matched.
-        m_ResultSeprate = ResultSeprate
+        m_SiteList = SiteList
         ' A new Thread is foreground by default, so the process stays alive until the run finishes
         ' or stops.
-        m_retrivedData_Thread = New Threading.Thread(AddressOf ExtractResult)
-        m_retrivedData_Thread.Name = StringDecryptor.LookupString(326106217)
-        m_retrivedData_Thread.Start()
+        m_WorkerThread = New Threading.Thread(AddressOf ExtractResult)
+        m_WorkerThread.Name = StringDecryptor.LookupString(326106217)
+        m_WorkerThread.Start()
     End Sub
 
 #End Region
