@@ -16,7 +16,7 @@ Public NotInheritable Class GalleryPanel
     Public Sub New()
         Me.Controls.Add(GalleryControl)
         AddHandler GalleryControl.Gallery.ItemClick, AddressOf OnItemClick
-        initInterface()
+        ClearResults()
     End Sub
 
     ''' <summary>
@@ -29,7 +29,7 @@ Public NotInheritable Class GalleryPanel
     ''' <summary>
     ''' Empties the gallery and the stored results, leaving one empty group for new items.
     ''' </summary>
-    Public Sub initInterface()
+    Public Sub ClearResults()
         _results.Clear()
         GalleryControl.Gallery.Groups.Clear()
         GalleryControl.Gallery.Groups.Add(New GalleryItemGroup())

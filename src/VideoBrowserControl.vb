@@ -32,8 +32,8 @@ Public NotInheritable Class VideoBrowserControl
            ) As Boolean
     End Function
 
-    Private interfaceForm_ As HtmlPreviewControl
-    Private downForm_ As GalleryPanel
+    Private htmlPlayer As HtmlPreviewControl
+    Private galleryView As GalleryPanel
     Private WithEvents clsSearch As SearchWorker
     Private thumbnailThread As System.Threading.Thread
     Private WithEvents myDownloader As videoDownloaderLib.link
@@ -52,10 +52,10 @@ Public NotInheritable Class VideoBrowserControl
 
         Me.InitializeComponent()
         Me.clsSearch = New SearchWorker()
-        interfaceForm_ = New HtmlPreviewControl()
-        Me.LayoutPlayer.Controls.Add(interfaceForm_, 0, 0)
-        interfaceForm_.Dock = DockStyle.Fill
-        interfaceForm_.Visible = False
+        htmlPlayer = New HtmlPreviewControl()
+        Me.LayoutPlayer.Controls.Add(htmlPlayer, 0, 0)
+        htmlPlayer.Dock = DockStyle.Fill
+        htmlPlayer.Visible = False
 
         ApplyLocalizedText()
 
@@ -65,15 +65,15 @@ Public NotInheritable Class VideoBrowserControl
         myDownloader = New videoDownloaderLib.link()
         myDownloader.setLicenceKey(7790, 136, 7334, 4579)
 
-        downForm_ = New GalleryPanel()
-        Me.MainSplitter.Panel1.Controls.Add(downForm_)
-        downForm_.Dock = DockStyle.Fill
-        downForm_.Visible = True
+        galleryView = New GalleryPanel()
+        Me.MainSplitter.Panel1.Controls.Add(galleryView)
+        galleryView.Dock = DockStyle.Fill
+        galleryView.Visible = True
         Me.VideoTree.Visible = False
     End Sub
 
     ''' <summary>
-    ''' The conversion menu items are only created here. SaveSettings and convertmp3 both read
+    ''' The conversion menu items are only created here. SaveSettings and PlaySelectedVideo both read
     ''' wcDownMp4 or wcDownMp3, so this must run before either of them.
     ''' </summary>
     Public Sub LoadSettings()
@@ -116,16 +116,16 @@ Public NotInheritable Class VideoBrowserControl
             ' as 0, selects the video conversion. A missing key also defaults to mp3.
             If Val(res) = 1 Then
 
-                Me.wcDownMp3 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en mp3", True, Nothing, AddressOf OnCheckedItemClick)
-                Me.wcDownMp4 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en avi [stream vidéo]", False, Nothing, AddressOf OnCheckedItemClick2)
+                Me.wcDownMp3 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en mp3", True, Nothing, AddressOf OnMp3ItemClick)
+                Me.wcDownMp4 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en avi [stream vidéo]", False, Nothing, AddressOf OnVideoItemClick)
             Else
-                Me.wcDownMp3 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en mp3", False, Nothing, AddressOf OnCheckedItemClick)
-                Me.wcDownMp4 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en avi [stream vidéo]", True, Nothing, AddressOf OnCheckedItemClick2)
+                Me.wcDownMp3 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en mp3", False, Nothing, AddressOf OnMp3ItemClick)
+                Me.wcDownMp4 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en avi [stream vidéo]", True, Nothing, AddressOf OnVideoItemClick)
             End If
 
         Else
-            Me.wcDownMp3 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en mp3", True, Nothing, AddressOf OnCheckedItemClick)
-            Me.wcDownMp4 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en avi [stream vidéo]", False, Nothing, AddressOf OnCheckedItemClick2)
+            Me.wcDownMp3 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en mp3", True, Nothing, AddressOf OnMp3ItemClick)
+            Me.wcDownMp4 = New DevExpress.Utils.Menu.DXMenuCheckItem("Conversion en avi [stream vidéo]", False, Nothing, AddressOf OnVideoItemClick)
         End If
 
         Me.convertMenu = New DevExpress.Utils.Menu.DXPopupMenu()
@@ -144,7 +144,7 @@ Public NotInheritable Class VideoBrowserControl
     ''' This keeps the two conversion items mutually exclusive. Clicking the checked item leaves it
     ''' checked. The flag stops re-entry while this handler changes Checked.
     ''' </summary>
-    Private Sub OnCheckedItemClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnMp3ItemClick(ByVal sender As Object, ByVal e As EventArgs)
         If Me.isCheckedMenu Then Return
         Me.isCheckedMenu = True
         If Me.wcDownMp4.Checked Then Me.wcDownMp4.Checked = False
@@ -152,7 +152,7 @@ Public NotInheritable Class VideoBrowserControl
         Me.isCheckedMenu = False
     End Sub
 
-    Private Sub OnCheckedItemClick2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnVideoItemClick(ByVal sender As Object, ByVal e As EventArgs)
         If Me.isCheckedMenu Then Return
         Me.isCheckedMenu = True
         If Me.wcDownMp3.Checked Then Me.wcDownMp3.Checked = False
@@ -235,8 +235,8 @@ Public NotInheritable Class VideoBrowserControl
         Me.clearDetail()
         Me.VideoTree.Nodes.Clear()
         My.Forms.MainForm.changestatusNbVideoText(String.Empty)
-        If downForm_ IsNot Nothing Then
-            downForm_.initInterface()
+        If galleryView IsNot Nothing Then
+            galleryView.ClearResults()
         End If
 
         Dim sSearch As String = "ytsearch"
@@ -246,7 +246,7 @@ Public NotInheritable Class VideoBrowserControl
         Me.clsSearch.StartWorker(Me.SearchBox.Text, Me.SortCombo.SelectedIndex, CLng(Val(Me.MaxResultsSpin.Text)), sSearch)
     End Sub
 
-    Private Sub searchFinishCallback(ByVal id As String, _
+    Private Sub AddResult(ByVal id As String, _
                                      ByVal title As String, _
                                      ByVal description As String, _
                                      ByVal imageUrl As String, _
@@ -260,7 +260,7 @@ Public NotInheritable Class VideoBrowserControl
         ' The worker can raise results off the UI thread. Invoke re-enters here on the UI thread
         ' and blocks the worker until the node has been added.
         If Me.InvokeRequired Then
-            Me.Invoke(New searchFinishHandler(AddressOf searchFinishCallback), id, title, description, imageUrl, addDate, nbView, duration, source, embedcode)
+            Me.Invoke(New AddResultHandler(AddressOf AddResult), id, title, description, imageUrl, addDate, nbView, duration, source, embedcode)
             Return
         End If
 
@@ -375,7 +375,7 @@ Public NotInheritable Class VideoBrowserControl
         ' switchModeView copies them over when the user switches.
         If Me.ViewModeCombo.SelectedIndex = 1 Then
 
-            downForm_.AddSearchResult(id, title, description, imageUrl, addDate, nbView, duration, source, embedcode)
+            galleryView.AddSearchResult(id, title, description, imageUrl, addDate, nbView, duration, source, embedcode)
         End If
 
         ' The count is refreshed after every result, so the status shows progress during the
@@ -392,18 +392,18 @@ Public NotInheritable Class VideoBrowserControl
         If Me.ViewModeCombo.SelectedIndex = 0 Then
 
             Me.VideoTree.Visible = True
-            downForm_.Visible = False
+            galleryView.Visible = False
         Else
 
             Me.VideoTree.Visible = False
-            downForm_.Visible = True
-            downForm_.initInterface()
+            galleryView.Visible = True
+            galleryView.ClearResults()
             If Me.VideoTree.Nodes.Count > 0 Then
                 For i As Integer = 0 To Me.VideoTree.Nodes.Count - 1
                     ' The argument order of AddSearchResult differs from the column order. Node
                     ' indices 7, 0, 1, 6, 4, 3, 2, 5, 8 map to id, title, description, image,
                     ' added, views, duration, source and embed code.
-                    downForm_.AddSearchResult(CStr(Me.VideoTree.Nodes(i)(7)), _
+                    galleryView.AddSearchResult(CStr(Me.VideoTree.Nodes(i)(7)), _
                                               CStr(Me.VideoTree.Nodes(i)(0)), _
                                               CStr(Me.VideoTree.Nodes(i)(1)), _
                                               CStr(Me.VideoTree.Nodes(i)(6)), _
@@ -416,7 +416,7 @@ Public NotInheritable Class VideoBrowserControl
         End If
     End Sub
 
-    Private Sub searchFinish(ByVal id As String, _
+    Private Sub OnResultFound(ByVal id As String, _
                                        ByVal title As String, _
                                        ByVal description As String, _
                                        ByVal imageUrl As String, _
@@ -425,10 +425,10 @@ Public NotInheritable Class VideoBrowserControl
                                        ByVal duration As String, _
                                        ByVal source As String, _
                                        ByVal embedcode As String) Handles clsSearch.ResultFound
-        Me.searchFinishCallback(id, title, description, imageUrl, addDate, nbView, duration, source, embedcode)
+        Me.AddResult(id, title, description, imageUrl, addDate, nbView, duration, source, embedcode)
     End Sub
 
-    Private Sub Cancel1() Handles clsSearch.Finished
+    Private Sub OnSearchFinished() Handles clsSearch.Finished
         Try
             My.Forms.MainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
         Catch ex As Exception
@@ -554,7 +554,7 @@ Public NotInheritable Class VideoBrowserControl
         If Me.VideoTree.Selection.Count = 0 Then
             Return
         End If
-        convertmp3()
+        PlaySelectedVideo()
     End Sub
 
     ''' <summary>
@@ -650,10 +650,10 @@ Public NotInheritable Class VideoBrowserControl
 
             End If
 
-            interfaceForm_.ShowWelcome()
+            htmlPlayer.ShowWelcome()
             PreviewImage.Visible = True
 
-            interfaceForm_.Visible = False
+            htmlPlayer.Visible = False
             PreviewImage.Image = Nothing
             PreviewImage.BackColor = Color.Black
             ' Column 7 holds the video id. The Tag is the only place the download, playlist and
@@ -702,7 +702,7 @@ Public NotInheritable Class VideoBrowserControl
     ''' Every menu item carries the right-clicked node in its Tag. The handlers act on that node,
     ''' not on the current selection.
     ''' </summary>
-    Private Sub displayToolStripMenu(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VideoTree.MouseDown
+    Private Sub ShowNodeMenu(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VideoTree.MouseDown
         If e.Button = MouseButtons.Right Then
             ' Afficher les bouton dependant du composants de la grille
             Dim selectedTreeNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
@@ -714,7 +714,7 @@ Public NotInheritable Class VideoBrowserControl
             Dim tlMenu As DevExpress.XtraTreeList.Menu.TreeListMenu
             tlMenu = New DevExpress.XtraTreeList.Menu.TreeListMenu(TryCast(sender, TreeList))
 
-            Dim mnDelete As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue038, (AddressOf Me.deletePanel))
+            Dim mnDelete As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue038, (AddressOf Me.deleteNode))
             mnDelete.Tag = selectedTreeNode
             mnDelete.Image = ImageResources.DeleteIcon
             tlMenu.Items.Add(mnDelete)
@@ -724,7 +724,7 @@ Public NotInheritable Class VideoBrowserControl
             mnClear.Image = ImageResources.ClearIcon
             tlMenu.Items.Add(mnClear)
 
-            Dim mnAll As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue040, (AddressOf Me.selectAll))
+            Dim mnAll As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue040, (AddressOf Me.checkAll))
             mnAll.Tag = selectedTreeNode
             mnAll.BeginGroup = True
             mnAll.Image = ImageResources.CheckAllIcon
@@ -735,22 +735,22 @@ Public NotInheritable Class VideoBrowserControl
             mnNone.Image = ImageResources.UncheckAllIcon
             tlMenu.Items.Add(mnNone)
 
-            Dim mnPlaylist As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue042, (AddressOf Me.player))
+            Dim mnPlaylist As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue042, (AddressOf Me.addToPlaylist))
             mnPlaylist.Tag = selectedTreeNode
             mnPlaylist.Image = ImageResources.PlaylistIcon
             mnPlaylist.BeginGroup = True
             tlMenu.Items.Add(mnPlaylist)
 
-            Dim mnPlay As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue043, (AddressOf Me.playItem))
-            mnPlay.Tag = selectedTreeNode
-            mnPlay.Image = ImageResources.DownloadIcon
-            tlMenu.Items.Add(mnPlay)
+            Dim mnDownload As DXMenuItem = New DXMenuItem(IniSettings.ConfigValue043, (AddressOf Me.downloadItem))
+            mnDownload.Tag = selectedTreeNode
+            mnDownload.Image = ImageResources.DownloadIcon
+            tlMenu.Items.Add(mnDownload)
 
             tlMenu.Show(e.Location)
         End If
     End Sub
 
-    Private Sub deletePanel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub deleteNode(ByVal sender As Object, ByVal e As EventArgs)
         Dim mnItem As DXMenuItem = TryCast(sender, DXMenuItem)
         If mnItem Is Nothing Then
             Return
@@ -765,7 +765,7 @@ Public NotInheritable Class VideoBrowserControl
         My.Forms.MainForm.changestatusNbVideoText(Me.VideoTree.Nodes.Count.ToString() & " videos " & IniSettings.ConfigValue036)
     End Sub
 
-    Private Sub player(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub addToPlaylist(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim mnItem As DXMenuItem = TryCast(sender, DXMenuItem)
             If mnItem Is Nothing Then
@@ -782,7 +782,7 @@ Public NotInheritable Class VideoBrowserControl
         End Try
     End Sub
 
-    Private Sub playItem(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub downloadItem(ByVal sender As Object, ByVal e As EventArgs)
         Dim mnItem As DXMenuItem = TryCast(sender, DXMenuItem)
         If mnItem Is Nothing Then
             Return
@@ -798,7 +798,7 @@ Public NotInheritable Class VideoBrowserControl
     End Sub
 
 
-    Private Sub selectAll(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub checkAll(ByVal sender As Object, ByVal e As EventArgs)
         Dim iTmp As Integer
         Dim selectTn As DevExpress.XtraTreeList.Nodes.TreeListNode
         Try
@@ -871,12 +871,12 @@ Public NotInheritable Class VideoBrowserControl
                     End If
                 Next
             Else
-                For Each item As GalleryItem In Me.downForm_.GalleryControl.Gallery.GetCheckedItems()
+                For Each item As GalleryItem In Me.galleryView.GalleryControl.Gallery.GetCheckedItems()
                     title = New String("")
                     id = New String("")
                     ' In the gallery, the item caption is read as a number and used to look up the
                     ' title and id of the stored result.
-                    Me.downForm_.GetSearchResult(CInt(Val(item.Caption)), title, id)
+                    Me.galleryView.GetSearchResult(CInt(Val(item.Caption)), title, id)
                     If Not Utilities.IsInitialized Then
                         If nbAdded + nbQueued + nbExisting < CDbl(Utilities.StatusMessage) Then
                             nbAdded += 1
@@ -906,8 +906,8 @@ Public NotInheritable Class VideoBrowserControl
         Me.clearDetail()
         Me.VideoTree.Nodes.Clear()
         My.Forms.MainForm.changestatusNbVideoText(String.Empty)
-        If downForm_ IsNot Nothing Then
-            downForm_.initInterface()
+        If galleryView IsNot Nothing Then
+            galleryView.ClearResults()
         End If
     End Sub
 
@@ -919,14 +919,14 @@ Public NotInheritable Class VideoBrowserControl
     End Sub
 
     Private Sub convertClick(ByVal sender As Object, ByVal e As EventArgs)
-        convertmp3(sender, e)
+        ViewDropDown_Click(sender, e)
     End Sub
 
     ''' <summary>
     ''' This starts ytdl.exe from the application folder with ddl as its only arguments. It does not
     ''' wait for the process and captures no output. A failure to start is ignored.
     ''' </summary>
-    Private Sub convertToCorrectFormat(ByVal size As Integer, ByVal fromLink As String, ByVal fileName As String, ByVal ddl As String) Handles myDownloader.linkFound
+    Private Sub OnLinkFound(ByVal size As Integer, ByVal fromLink As String, ByVal fileName As String, ByVal ddl As String) Handles myDownloader.linkFound
 
         Try
             Dim myProcess As New Process()
@@ -945,7 +945,7 @@ Public NotInheritable Class VideoBrowserControl
         End Try
     End Sub
 
-    Private Sub convertmp3()
+    Private Sub PlaySelectedVideo()
         ' For the two listed sources, or when video conversion is chosen, a direct link is
         ' requested for the id in PreviewImage.Tag. Otherwise the embedded player replaces the
         ' thumbnail in the same cell.
@@ -958,13 +958,13 @@ Public NotInheritable Class VideoBrowserControl
             ' The thumbnail and the HTML player share one layout cell, so only one of them is
             ' visible at a time.
             Me.PreviewImage.Visible = False
-            interfaceForm_.Visible = True
-            interfaceForm_.RenderContent(CStr(Me.PreviewImage.Tag), CStr(Me.DetailTitleLabel.Tag), CStr(Me.ViewDropDown.Tag))
+            htmlPlayer.Visible = True
+            htmlPlayer.RenderContent(CStr(Me.PreviewImage.Tag), CStr(Me.DetailTitleLabel.Tag), CStr(Me.ViewDropDown.Tag))
 
         End If
     End Sub
-    Private Sub convertmp3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewDropDown.Click
-        convertmp3()
+    Private Sub ViewDropDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewDropDown.Click
+        PlaySelectedVideo()
     End Sub
 
     Private Sub PageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageButton.Click
@@ -992,6 +992,6 @@ Public NotInheritable Class VideoBrowserControl
 
     Private Delegate Sub serverchangestatus(ByVal bEnable As Boolean, ByVal txt As String)
     Private Delegate Sub serverchangepage(ByVal txt As String)
-    Private Delegate Sub searchFinishHandler(ByVal id As String, ByVal title As String, ByVal description As String, ByVal imageUrl As String, ByVal addDate As String, ByVal nbView As String, ByVal duration As String, ByVal source As String, ByVal embedcode As String)
+    Private Delegate Sub AddResultHandler(ByVal id As String, ByVal title As String, ByVal description As String, ByVal imageUrl As String, ByVal addDate As String, ByVal nbView As String, ByVal duration As String, ByVal source As String, ByVal embedcode As String)
 
 End Class

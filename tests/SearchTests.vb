@@ -128,14 +128,14 @@ Public Class SearchTests
             For Each id As String In {"a", "b", "c", "d", "e"}
                 RaiseResult(panel, "http://video.example/" & id, id)
             Next
-            MenuCommand(panel, "selectAll")
+            MenuCommand(panel, "checkAll")
             Assert.True(panel.VideoTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode)().All(Function(n) n.Checked))
             MenuCommand(panel, "uncheckAll")
             Assert.False(panel.VideoTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode)().Any(Function(n) n.Checked))
 
             ' Seven downloads today leave three of the ten a day.
             StorageHelper.GetIniValueAlt(StringDecryptor.LookupString(326085783), StringDecryptor.LookupString(326085760), "1234567")
-            MenuCommand(panel, "selectAll")
+            MenuCommand(panel, "checkAll")
             Dim dialog As Func(Of String) = CloseNextDialog()
             panel.AddCheckedToPlaylist()
 
@@ -153,7 +153,7 @@ Public Class SearchTests
             Dim panel As VideoBrowserControl = VideoConfig.Options
             RaiseResult(panel, "v1", "First")
             RaiseResult(panel, "v2", "Second")
-            MenuCommand(panel, "player")
+            MenuCommand(panel, "addToPlaylist")
             Assert.True(VideoConfig.Playlist.Visible)
             Dim list As ListBox = VideoConfig.Playlist.Controls.OfType(Of ListBox)().Single()
             Assert.Equal(New Object() {"v1"}, list.Items.Cast(Of Object)().ToArray())

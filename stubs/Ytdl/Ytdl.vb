@@ -1,5 +1,5 @@
 ' Stand-in for ytdl.exe, the outside downloader that the search panel starts for "download as
-' video" (VideoBrowserControl.convertToCorrectFormat) with a media link as its only argument. It
+' video" (VideoBrowserControl.OnLinkFound) with a media link as its only argument. It
 ' downloads that link into the folder it is started in, named after the link's last path part,
 ' through the proxy that http_proxy names (Mono honours it).
 Module Program
