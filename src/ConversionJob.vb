@@ -5,7 +5,7 @@ Public NotInheritable Class ConversionJob
     Public Position As Long
     Public SourceFile As String
     Public TargetFile As String
-    Public Format As String
+    Public Arguments As String
     Public Tag As String
     Private _worker As System.Threading.Thread
     ''' <summary>
@@ -14,7 +14,7 @@ Public NotInheritable Class ConversionJob
     Private _process As Process = New Process()
     Private _cancelled As Boolean = False
     Private _exitCode As Integer
-    Public _toolPath As String = String.Empty
+    Public ToolPath As String = String.Empty
     Private _onStarted As StartedHandler
     Private _onProgressUpdate As ProgressUpdateHandler
     Private _onFinished As FinishedHandler
@@ -94,11 +94,11 @@ Public NotInheritable Class ConversionJob
 
     ''' <summary>
     ''' Converts SourceFile into TargetFile on its own thread, with ffmpeg (or the tool in
-    ''' _toolPath) and the arguments in Format. TargetFile is created first, so a run that writes
+    ''' ToolPath) and Arguments. TargetFile is created first, so a run that writes
     ''' nothing leaves an empty file, which the queue reports as a failed conversion.
     ''' </summary>
     Public Sub Start()
-        If _toolPath.Length = 0 Then _toolPath = "ffmpeg"
+        If ToolPath.Length = 0 Then ToolPath = "ffmpeg"
         IO.File.Create(TargetFile).Close()
         _worker = New System.Threading.Thread(AddressOf Run)
         _worker.IsBackground = True
@@ -125,7 +125,7 @@ Public NotInheritable Class ConversionJob
         RaiseEvent Started()
         Try
             InputSize = New IO.FileInfo(SourceFile).Length
-            _process.StartInfo = New ProcessStartInfo(_toolPath, "-nostdin -y -i """ & SourceFile & """ " & Format & " """ & TargetFile & """")
+            _process.StartInfo = New ProcessStartInfo(ToolPath, "-nostdin -y -i """ & SourceFile & """ " & Arguments & " """ & TargetFile & """")
             _process.StartInfo.UseShellExecute = False
             _process.StartInfo.RedirectStandardError = True
             _process.StartInfo.CreateNoWindow = True

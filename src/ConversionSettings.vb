@@ -158,7 +158,7 @@ Public NotInheritable Class ConversionSettings
         myConverter = New ConversionJob
         myConverter.SourceFile = FilePath
         myConverter.TargetFile = Utilities.GetUniqueFileName(IO.Path.ChangeExtension(FilePath, VideoConfig.GetCurrentExtension()))
-        myConverter.Format = VideoConfig.BuildArguments()
+        myConverter.Arguments = VideoConfig.BuildArguments()
         myConverter.Tag = Key
         myConverter.Start()
     End Sub

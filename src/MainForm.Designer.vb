@@ -21,8 +21,8 @@ Partial Class MainForm
     Private Sub InitializeComponent()
         Me.RibbonControl = New DevExpress.XtraBars.Ribbon.RibbonControl
         Me.DownloadNavItem = New DevExpress.XtraBars.BarButtonItem
-        Me.SimpleItemLock1 = New DevExpress.XtraBars.BarButtonItem
-        Me.SimpleButton14 = New DevExpress.XtraBars.BarButtonItem
+        Me.SearchNavItem = New DevExpress.XtraBars.BarButtonItem
+        Me.StopSearchItem = New DevExpress.XtraBars.BarButtonItem
         Me.QueueCheckedItem = New DevExpress.XtraBars.BarButtonItem
         Me.PlaylistNavItem = New DevExpress.XtraBars.BarButtonItem
         Me.PreviewNavItem = New DevExpress.XtraBars.BarButtonItem
@@ -49,12 +49,12 @@ Partial Class MainForm
         'RibbonControl
         '
         Me.RibbonControl.ApplicationCaption = "YoutubeToMp3"
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SimpleItemLock1, Me.SimpleButton14, Me.QueueCheckedItem, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.AboutItem, Me.LanguageItem})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.DownloadNavItem, Me.SearchNavItem, Me.StopSearchItem, Me.QueueCheckedItem, Me.PlaylistNavItem, Me.PreviewNavItem, Me.RegisterNavBarItem, Me.LinksItem, Me.OptionsItem, Me.SettingsItem, Me.PluginsItem, Me.ErrorLogItem, Me.AboutItem, Me.LanguageItem})
         Me.RibbonControl.Name = "RibbonControl"
         Me.DownloadNavItem.Caption = "Download"
-        Me.SimpleItemLock1.Caption = "Search"
-        Me.SimpleButton14.Caption = "Stop search"
-        Me.SimpleButton14.Visible = False
+        Me.SearchNavItem.Caption = "Search"
+        Me.StopSearchItem.Caption = "Stop search"
+        Me.StopSearchItem.Visible = False
         Me.QueueCheckedItem.Caption = "Download checked"
         Me.PlaylistNavItem.Caption = "Playlist"
         Me.PreviewNavItem.Caption = "Unlock"
@@ -112,8 +112,8 @@ Partial Class MainForm
     End Sub
     Friend WithEvents RibbonControl As DevExpress.XtraBars.Ribbon.RibbonControl
     Friend WithEvents DownloadNavItem As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents SimpleItemLock1 As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents SimpleButton14 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SearchNavItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents StopSearchItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents QueueCheckedItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents PlaylistNavItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents PreviewNavItem As DevExpress.XtraBars.BarButtonItem

@@ -101,11 +101,11 @@ Public Class MainForm
         showFirstPanel()
     End Sub
 
-    Private Sub SimpleItemLock1_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SimpleItemLock1.ItemClick
+    Private Sub SimpleItemLock1_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SearchNavItem.ItemClick
         ShowPanel(VideoConfig.Options)
     End Sub
 
-    Private Sub SimpleButton14_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SimpleButton14.ItemClick
+    Private Sub SimpleButton14_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopSearchItem.ItemClick
         VideoConfig.Options.CancelSearch()
     End Sub
 

@@ -1,6 +1,6 @@
 Public Class PAram
 
-    Private issychro As Boolean
+    Private _isLoading As Boolean
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -15,7 +15,7 @@ Public Class PAram
     Private Sub PAram_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' True only while Load runs.
-        issychro = True
+        _isLoading = True
 
         If (Utilities.IsInitialized = True) Then
             ' Extends the designer's choices of 1 and 2 to the range 1 through 20, and hides the
@@ -66,7 +66,7 @@ Public Class PAram
         Label2.Text = StringDecryptor.LookupString(326093057) & IniSettings.ConfigValue123
         enableAnimations.Text = IniSettings.ConfigValue124
 
-        issychro = False
+        _isLoading = False
     End Sub
 
     ''' <summary>
@@ -89,11 +89,11 @@ Public Class PAram
             VideoConfig.Player.DOWNLOADER2.isUsingProxy = 0
         End If
 
-        Dim proxyudvb As String = Utilities.ProxyAddress
+        Dim proxyAddress As String = Utilities.ProxyAddress
         ' Only DOWNLOADER has a Nothing address turned into an empty string; DOWNLOADER2 receives
         ' the value unchanged.
-        If proxyudvb IsNot Nothing Then
-            VideoConfig.Player.DOWNLOADER.proxyName = proxyudvb
+        If proxyAddress IsNot Nothing Then
+            VideoConfig.Player.DOWNLOADER.proxyName = proxyAddress
         Else
             VideoConfig.Player.DOWNLOADER.proxyName = ""
         End If

@@ -467,8 +467,8 @@ Public NotInheritable Class VideoBrowserControl
             Return
         End If
         Me.SearchButton.Enabled = bEnable
-        My.Forms.MainForm.SimpleItemLock1.Visible = bEnable
-        My.Forms.MainForm.SimpleButton14.Visible = Not (bEnable)
+        My.Forms.MainForm.SearchNavItem.Visible = bEnable
+        My.Forms.MainForm.StopSearchItem.Visible = Not (bEnable)
 
         My.Forms.MainForm.changestatusPageText(txt)
         If Not bEnable Then

@@ -5,7 +5,7 @@ Public Class settings
     ''' <summary>
     ''' Closing here writes nothing, so any edits made in the dialog are dropped.
     ''' </summary>
-    Private Sub BarButtonItem2_ItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()
     End Sub
 
@@ -25,12 +25,12 @@ Public Class settings
             Case "MP3" : ComboACodec.Items.Add("MP3")
             Case "FLV" : ComboACodec.Items.Add("FLV")
         End Select
-        ' constantComboBox must run after the lists are filled, because a DropDownList combo only
+        ' SelectCurrentValues must run after the lists are filled, because a DropDownList combo only
         ' takes a Text that matches an item.
-        TextBox1.Text = VideoConfig.RegexPattern : TextBox2.Text = VideoConfig.ConnectionPort : constantComboBox()
+        TextBox1.Text = VideoConfig.RegexPattern : TextBox2.Text = VideoConfig.ConnectionPort : SelectCurrentValues()
     End Sub
 
-    Private Sub constantComboBox()
+    Private Sub SelectCurrentValues()
         ComboACodec.Text = VideoConfig.Format : ComboFrequency.Text = VideoConfig.Frequency : ComboChannel.Text = VideoConfig.Channels : ComboABitrate.Text = VideoConfig.BitRate.ToString
     End Sub
 
@@ -38,7 +38,7 @@ Public Class settings
         If VideoConfig.CurrentMode.ToUpper = "AAC" Then VideoConfig.UseAacDefaults()
         If VideoConfig.CurrentMode.ToUpper = "MP3" Then VideoConfig.UseMp3Defaults()
         If VideoConfig.CurrentMode.ToUpper = "FLV" Then VideoConfig.UseFlvDefaults()
-        constantComboBox() : VideoConfig.Player.refreshAll()
+        SelectCurrentValues() : VideoConfig.Player.refreshAll()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -77,8 +77,8 @@ Public Class SearchTests
 
             Assert.Equal(New String() {"Started False", "Finished"}, events.ToArray())
             Assert.Equal("0 videos " & IniSettings.ConfigValue036, main.statusBarNbVideo.Caption)
-            Assert.True(main.SimpleItemLock1.Visible)
-            Assert.False(main.SimpleButton14.Visible)
+            Assert.True(main.SearchNavItem.Visible)
+            Assert.False(main.StopSearchItem.Visible)
         Finally
             main.Dispose()
         End Try
