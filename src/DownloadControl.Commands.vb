@@ -531,7 +531,7 @@ Partial Public NotInheritable Class DownloadControl
                 Me.SaveFileDialog1.Title = IniSettings.ConfigValue082
                 Me.SaveFileDialog1.Filter = StringDecryptor.LookupString(326094098)
                 Me.SaveFileDialog1.ShowDialog()
-                Dim fileName As String = Me.SaveFileDialog1.FileNames(0).ToString()
+                Dim fileName As String = Me.SaveFileDialog1.FileNames(0)
                 Dim writer As StreamWriter = Nothing
                 Try
                     writer = New System.IO.StreamWriter(fileName, False)

@@ -174,11 +174,7 @@ lnkdelete:
                 Exit Sub
             End If
 
-            Dim durationInSecs As Long = 0
-            Dim readedBytes As Long = 0
-            Dim fileLength As Long = 0
             Dim fileSize As Long = 0
-            Dim rowIndex As Integer = 0
 
             For index As Integer = 0 To Utilities.RecordList.Length - 1
                 If VideoConfig.IsAddingRecord Then
@@ -189,11 +185,7 @@ lnkdelete:
                     ' record and its node exist.
                     If Utilities.RecordList(index).IsBeingAdded Then Continue For
                     If Utilities.RecordList(index).KeepVideo = False Then
-                        durationInSecs = 0
-                        readedBytes = 0
-                        fileLength = 0
                         fileSize = 0
-                        rowIndex = 0
 
                         For nodeIndex As Integer = 0 To TreeList1.Nodes.Count - 1
                             If VideoConfig.IsAddingRecord Then
@@ -212,13 +204,11 @@ lnkdelete:
                                         End If
 
                                         fileSize = 0
-                                        Dim infoReader As FileInfo
                                         ' A missing file is given 1024 bytes, exactly the
                                         ' threshold, so it takes the success branch rather than
                                         ' the delete branch.
                                         If File.Exists(Utilities.RecordList(index).FilePath) Then
-                                            infoReader = New FileInfo(Utilities.RecordList(index).FilePath)
-                                            fileSize = infoReader.Length
+                                            fileSize = New FileInfo(Utilities.RecordList(index).FilePath).Length
                                         Else
                                             fileSize = 1024
                                         End If
@@ -243,7 +233,7 @@ lnkdelete:
                                             NotifyCompleted()
                                         End If
                                     ElseIf (Utilities.RecordList(index).ConversionState = 1) Then
-                                        UpdateTreeNode(Utilities.RecordList(index).Key, 1, IniSettings.ConfigValue063 + StringDecryptor.LookupString(326102360) + CStr(Utilities.RecordList(index).ConversionStage) + StringDecryptor.LookupString(326089809), Utilities.RecordList(index).ConversionPercent.ToString + StringDecryptor.LookupString(326089804), CType(Utilities.RecordList(index).ConversionPercent.ToString, Long), _greenColor, Utilities.FormatDuration(Utilities.RecordList(index).ConversionSecondsLeft), Utilities.RecordList(index).Title)
+                                        UpdateTreeNode(Utilities.RecordList(index).Key, 1, IniSettings.ConfigValue063 + StringDecryptor.LookupString(326102360) + CStr(Utilities.RecordList(index).ConversionStage) + StringDecryptor.LookupString(326089809), Utilities.RecordList(index).ConversionPercent.ToString + StringDecryptor.LookupString(326089804), Utilities.RecordList(index).ConversionPercent, _greenColor, Utilities.FormatDuration(Utilities.RecordList(index).ConversionSecondsLeft), Utilities.RecordList(index).Title)
                                     Else
                                         UpdateTreeNode(Utilities.RecordList(index).Key, 3, IniSettings.ConfigValue065, String.Empty, 0, _blueColor, String.Empty, String.Empty)
                                     End If
@@ -270,7 +260,7 @@ lnkdelete:
                                     Utilities.RecordList(index).ErrorText = IniSettings.ConfigValue066
                                     Utilities.RecordList(index).IsStopped = True
                                     Utilities.RecordList(index).TrimEnd = 6
-                                    UpdateTreeNode(Utilities.RecordList(index).Key, 4, Utilities.RecordList(index).ErrorText, 0 & "", 0, _blueColor, String.Empty, String.Empty)
+                                    UpdateTreeNode(Utilities.RecordList(index).Key, 4, Utilities.RecordList(index).ErrorText, "0", 0, _blueColor, String.Empty, String.Empty)
                                 End If
                             End If
                         Next
@@ -350,7 +340,7 @@ lnkdelete:
         percent /= total
         percent *= 100
         percent = Math.Round(percent, 0)
-        Return CLng(percent.ToString)
+        Return CLng(percent)
     End Function
     Private Function FormatSpeed(ByVal value As Long) As String
         Return value.ToString + StringDecryptor.LookupString(326089855)
@@ -374,8 +364,7 @@ lnkdelete:
     ''' </summary>
     Private Sub PasteUrl(ByVal sender As Object, ByVal e As System.EventArgs)
         On Error GoTo ErrorHandler
-        Dim _clipboardData As IDataObject = System.Windows.Forms.Clipboard.GetDataObject()
-        Dim data As IDataObject = _clipboardData
+        Dim data As IDataObject = System.Windows.Forms.Clipboard.GetDataObject()
         If data.GetDataPresent(DataFormats.Text) Then
             Dim text As String = CStr(data.GetData(DataFormats.Text))
             If LCase(Mid(text, 1, 4)) = StringDecryptor.LookupString(326089829) Or LCase(Mid(text, 1, 3)) = StringDecryptor.LookupString(326090128) Then
@@ -528,10 +517,9 @@ ErrorHandler:
         Try
             Dim fileStream As System.IO.FileStream = New FileStream(fileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
 
-            Dim inputStream As System.IO.Stream = fileStream
-            Dim buffer(Convert.ToInt32(inputStream.Length) - 1) As Byte
+            Dim buffer(Convert.ToInt32(fileStream.Length) - 1) As Byte
 
-            inputStream.Read(buffer, 0, Convert.ToInt32(inputStream.Length))
+            fileStream.Read(buffer, 0, Convert.ToInt32(fileStream.Length))
 
             ' ASCII decoding turns every byte above 127 into '?', so scripts must be plain ASCII.
             _scriptSource = Encoding.ASCII.GetString(buffer)
@@ -750,7 +738,7 @@ ErrorHandler:
 
         If (totalBytes > 1000) Then
             UpdateTreeNode(key, 0, FormatMegabytes(CType(receivedBytes, Long)) + StringDecryptor.LookupString(326093545) + FormatMegabytes(CType(totalBytes, Long)) + StringDecryptor.LookupString(326088708) + FormatSpeed(CType(speed, Long)) + StringDecryptor.LookupString(326089773), _
-                    FormatPercent(CType(totalBytes, Long), CType(receivedBytes, Long)), ComputePercent(CType(totalBytes, Long), CType(receivedBytes, Long)), _blueColor, Utilities.FormatDuration(CType(remaining, Long)), String.Empty)
+                    FormatPercent(CType(totalBytes, Long), CType(receivedBytes, Long)), ComputePercent(CType(totalBytes, Long), CType(receivedBytes, Long)), _blueColor, Utilities.FormatDuration(remaining), String.Empty)
         End If
 
     End Sub

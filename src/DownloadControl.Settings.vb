@@ -288,9 +288,7 @@ Partial Public NotInheritable Class DownloadControl
 
     Private Sub DrawComboItem(ByVal sender As Object, ByVal e As DrawItemEventArgs)
 
-        Dim br As Brush
         Dim brGray As Brush
-        Dim bg As Brush
         Dim brTr As Brush
         Dim brBlack As Brush
         Dim isSelected As Boolean
@@ -307,8 +305,6 @@ Partial Public NotInheritable Class DownloadControl
             If Not e.Index < 0 Then
                 itemText = _comboLabels(e.Index)
                 Dim gfx As Graphics = e.Graphics
-                br = New SolidBrush(Color.WhiteSmoke)
-                bg = New SolidBrush(Color.Blue)
                 brTr = New SolidBrush(Color.White)
                 brBlack = New SolidBrush(Color.Black)
                 brGray = New SolidBrush(Color.Gray)
@@ -327,14 +323,13 @@ Partial Public NotInheritable Class DownloadControl
 
                 gfx.FillRectangle(brTr, e.Bounds)
 
-                Dim img As Image = Me._formatCombo.Images(e.Index)
-                gfx.DrawImage(img, 5, e.Bounds.Top + (e.Bounds.Height - img.Height) \ 2)
-                gfx.DrawString(itemText, BoldFont, brBlack, e.Bounds.Left + img.Width + 5, e.Bounds.Top + 3)
+                gfx.DrawImage(itemImage, 5, e.Bounds.Top + (e.Bounds.Height - itemImage.Height) \ 2)
+                gfx.DrawString(itemText, BoldFont, brBlack, e.Bounds.Left + itemImage.Width + 5, e.Bounds.Top + 3)
 
                 Dim itempt As String
                 Select Case e.Index
                     Case 1
-                        ' Drawing an item switches to that item's quality and settings to describe
+                        ' Drawing an item switches to that item's preset and settings to describe
                         ' it, and ApplySelectedFormat then applies the chosen item's settings again.
                         VideoConfig.UseAacDefaults()
                         VideoConfig.LoadSettings(StringDecryptor.LookupString(326091373))
@@ -350,17 +345,14 @@ Partial Public NotInheritable Class DownloadControl
                 End Select
 
                 Me.ApplySelectedFormat()
-                gfx.DrawString(itempt, NormalFont, brGray, e.Bounds.Left + img.Width + 5, e.Bounds.Top + 17)
+                gfx.DrawString(itempt, NormalFont, brGray, e.Bounds.Left + itemImage.Width + 5, e.Bounds.Top + 17)
 
-                br.Dispose()
-                bg.Dispose()
                 brTr.Dispose()
                 brBlack.Dispose()
                 brGray.Dispose()
                 BoldFont.Dispose()
                 NormalFont.Dispose()
 
-                bg = Nothing
                 brTr = Nothing
                 brBlack = Nothing
                 brGray = Nothing
@@ -416,7 +408,7 @@ Partial Public NotInheritable Class DownloadControl
     End Function
 
     Private Function TrimAfterLastSeparator(ByVal value As String) As String
-        Dim result As String = New String(String.Empty)
+        Dim result As String = String.Empty
 
         ' Mid is 1-based, and the loop scans from the end. The result keeps the text up to and
         ' including the last separator, for example the first 5 characters when the last separator
@@ -637,15 +629,11 @@ Partial Public NotInheritable Class DownloadControl
         Dim fragment As String
         Dim parts() As String
         Dim segment As String
-        Dim lastIndex As Integer
-        Dim result As String
         Dim firstPart As String
 
         fragment = FieldExtractor.GetField(pageContent, StringDecryptor.LookupString(326089903), StringDecryptor.LookupString(326098652), 1, True)
         fragment = FieldExtractor.HtmlToText(fragment)
-        lastIndex = 0
         parts = Split(fragment, StringDecryptor.LookupString(326089950))
-        lastIndex = UBound(parts) - 1
 
         If UBound(parts) > 0 Then
             ' Adding a leading separator lets the same between-markers lookup find a field that
@@ -670,8 +658,7 @@ Partial Public NotInheritable Class DownloadControl
             segment = StringDecryptor.LookupString(326105992) & fragment & StringDecryptor.LookupString(326105992)
         End If
         ' Both values are wrapped in separators so the lookup matches whole fields only.
-        result = FieldExtractor.GetField(segment, StringDecryptor.LookupString(326105992) & firstPart & StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326105992), 1, True)
-        Return result
+        Return FieldExtractor.GetField(segment, StringDecryptor.LookupString(326105992) & firstPart & StringDecryptor.LookupString(326105992), StringDecryptor.LookupString(326105992), 1, True)
 
     End Function
 

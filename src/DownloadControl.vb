@@ -154,7 +154,7 @@ Partial Public NotInheritable Class DownloadControl
             If firstRunValue <> StringDecryptor.LookupString(326090245) Then
 
                 StorageHelper.GetIniValue(StringDecryptor.LookupString(326090260), StringDecryptor.LookupString(326104908), StringDecryptor.LookupString(326090245))
-                Dim ok As Long = StorageHelper.RunShellCommand(StringDecryptor.LookupString(326090288), String.Empty, String.Empty)
+                StorageHelper.RunShellCommand(StringDecryptor.LookupString(326090288), String.Empty, String.Empty)
             End If
 
             CheckForUpdate()
@@ -181,7 +181,7 @@ Partial Public NotInheritable Class DownloadControl
 
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
 
 

@@ -43,7 +43,7 @@ Public Class ManualURL
 
             ' On cancel FileNames is empty, so this throws and the empty Catch leaves the text
             ' unchanged.
-            Dim path As String = OpenFileDialog.FileNames(0).ToString
+            Dim path As String = OpenFileDialog.FileNames(0)
             Dim str As StreamReader = New StreamReader(path)
             Dim line As String = String.Empty
             Dim out As String = String.Empty
@@ -74,7 +74,7 @@ Public Class ManualURL
             Exit Sub
         End If
 
-        Dim path As String = SaveFileDialog.FileNames(0).ToString
+        Dim path As String = SaveFileDialog.FileNames(0)
 
         Dim sw As StreamWriter
 
