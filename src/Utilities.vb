@@ -221,7 +221,6 @@ Friend Module Utilities
     ''' and text is returned unfiltered.
     ''' </summary>
     Public Function FilterCharacters(ByRef text As String, ByRef allowedCharacters As String) As String
-        Dim result As String
         Dim index As Integer
         Dim filtered As String
         Dim caughtError As Exception
@@ -229,12 +228,10 @@ Friend Module Utilities
         Try
             Dim lastIndex As Integer
             Dim currentCharacter As String
-            Dim firstIndex As Integer
 
             filtered = String.Empty
-            firstIndex = 0
             lastIndex = text.Length - 1
-            index = firstIndex
+            index = 0
 
             Do While (index <= lastIndex)
                 currentCharacter = text.Substring(index, 1)
@@ -245,9 +242,7 @@ Friend Module Utilities
                 index = index + 1
             Loop
 
-            result = filtered
-
-            FilterCharacters = result
+            FilterCharacters = filtered
 
         Catch caughtError
 
@@ -293,8 +288,8 @@ Friend Module Utilities
                 If (parts.Length = 2) Then
                     ' Val returns a Double that is converted to Integer here: "8080" gives 8080,
                     ' and "abc" gives 0.
-                    port = Val(parts(1).ToString)
-                    proxy = New WebProxy(parts(0).ToString, port)
+                    port = Val(parts(1))
+                    proxy = New WebProxy(parts(0), port)
 
                     If ProxyCredentials.Length > 0 Then
                         parts = ProxyCredentials.Split(New Char() {":"c})
@@ -334,7 +329,7 @@ Friend Module Utilities
 
         Catch caughtError
             If response IsNot Nothing Then response.Close()
-            MainForm.changeBarErrorText(caughtError.Message.ToString)
+            MainForm.changeBarErrorText(caughtError.Message)
             DownloadPage = String.Empty
         End Try
 
@@ -387,8 +382,8 @@ Friend Module Utilities
                 firstParts = ProxyAddress.Split(New Char() {":"c})
 
                 If (firstParts.Length = 2) Then
-                    firstPort = Val(firstParts(1).ToString)
-                    firstProxy = New WebProxy(firstParts(0).ToString, firstPort)
+                    firstPort = Val(firstParts(1))
+                    firstProxy = New WebProxy(firstParts(0), firstPort)
 
                     If ProxyCredentials.Length > 0 Then
                         firstParts = ProxyCredentials.Split(New Char() {":"c})
@@ -455,8 +450,8 @@ Friend Module Utilities
                 secondParts = ProxyAddress.Split(New Char() {":"c})
 
                 If (secondParts.Length = 2) Then
-                    secondPort = Val(secondParts(1).ToString)
-                    secondProxy = New WebProxy(secondParts(0).ToString, secondPort)
+                    secondPort = Val(secondParts(1))
+                    secondProxy = New WebProxy(secondParts(0), secondPort)
 
                     If ProxyCredentials.Length > 0 Then
                         secondParts = ProxyCredentials.Split(New Char() {":"c})
@@ -504,7 +499,7 @@ Friend Module Utilities
 
         Catch caughtError
             If response IsNot Nothing Then response.Close()
-            MainForm.changeBarErrorText(caughtError.Message.ToString())
+            MainForm.changeBarErrorText(caughtError.Message)
             DownloadPageWithCookies = String.Empty
         End Try
 
@@ -568,8 +563,6 @@ Err_Handler:
     Public Function StripReservedCharacters(ByVal fileName As String) As String
         Dim result As String
         result = fileName
-        Dim characters() As String
-        Dim cleaned As String
         Dim index As Integer
         Dim reserved(14) As String
 
@@ -589,21 +582,12 @@ Err_Handler:
         reserved(13) = StringDecryptor.LookupString(326097655)
         reserved(14) = StringDecryptor.LookupString(326098652)
 
-        characters = reserved
+        For index = 0 To reserved.GetUpperBound(0)
 
-        Dim firstIndex As Integer
-        Dim lastIndex As Integer
-
-        firstIndex = 0
-        lastIndex = characters.GetUpperBound(0)
-
-        For index = firstIndex To lastIndex
-
-            result = result.Replace(characters(index), String.Empty)
+            result = result.Replace(reserved(index), String.Empty)
         Next index
 
-        cleaned = result
-        StripReservedCharacters = cleaned
+        StripReservedCharacters = result
     End Function
 
 
@@ -653,12 +637,9 @@ Err_Handler:
     ''' cannot be accessed. The DirectoryInfo constructor throws on Nothing and on paths with
     ''' invalid characters.
     ''' </summary>
-    Public Function DirectoryExists(ByVal _Path As String) As Boolean
+    Public Function DirectoryExists(ByVal folderPath As String) As Boolean
         'Purpose : Determine whether a directory exists
-        Dim aDirectory As System.IO.DirectoryInfo
-
-        aDirectory = New DirectoryInfo(_Path)
-        DirectoryExists = aDirectory.Exists
+        DirectoryExists = New DirectoryInfo(folderPath).Exists
     End Function
 
     ''' <summary>
@@ -682,7 +663,6 @@ Err_Handler:
     ''' four characters throw from Substring.
     ''' </summary>
     Public Function GetUniqueFileName(ByVal fileName As String) As String
-        Dim result As String
         If File.Exists(fileName) Then
             Dim counter As Integer
             counter = 1
@@ -700,8 +680,7 @@ Err_Handler:
             Loop
         End If
 
-        result = fileName
-        GetUniqueFileName = result
+        GetUniqueFileName = fileName
     End Function
 
 
@@ -755,11 +734,7 @@ Err_Handler:
     ''' </summary>
     Public Function LookupReplacement(ByVal token As String) As String
 
-        Dim candidate As String
-
-        candidate = token
-
-        Select Case candidate
+        Select Case token
 
             Case StringDecryptor.LookupString(326097420)
                 LookupReplacement = StringDecryptor.LookupString(326101220)
