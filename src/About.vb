@@ -22,7 +22,7 @@ Public Class About
     Private Sub ContactUs2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         ' The label's current text is spliced into the command, so changing LinkLabel2.Text
         ' changes what runs.
-        Dim result As Long = StorageHelper.RunShellCommand(StringDecryptor.LookupString(326094728) & LinkLabel2.Text & StringDecryptor.LookupString(326094727) & IniSettings.ConfigValue093 & StringDecryptor.LookupString(326102360) & Application.ProductName, "", "")
+        StorageHelper.RunShellCommand(StringDecryptor.LookupString(326094728) & LinkLabel2.Text & StringDecryptor.LookupString(326094727) & IniSettings.ConfigValue093 & StringDecryptor.LookupString(326102360) & Application.ProductName, "", "")
     End Sub
     Private Sub About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The designer texts of these controls are always replaced by these settings.

@@ -255,7 +255,6 @@ Public NotInheritable Class VideoBrowserControl
                                      ByVal duration As String, _
                                      ByVal source As String, _
                                      ByVal embedcode As String)
-        Dim parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode
         Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode
         ' The worker can raise results off the UI thread. Invoke re-enters here on the UI thread
         ' and blocks the worker until the node has been added.
@@ -268,12 +267,11 @@ Public NotInheritable Class VideoBrowserControl
         ' The load is bracketed for every single result, because results arrive one at a time from
         ' the worker.
         Me.VideoTree.BeginUnboundLoad()    ' Changer pour accelerer le chargment
-        parentNode = Nothing
         Try
             ' The value order must match the column order in VideoTree. Every other method reads
             ' nodes by index: 0 title, 1 description, 2 duration, 3 views, 4 added, 5 source
             ' (upper case), 6 image URL, 7 id, 8 embed code.
-            node = Me.VideoTree.AppendNode(New Object() {title, description, duration, nbView, addDate, source.ToUpper(), imageUrl, id, embedcode}, parentNode)
+            node = Me.VideoTree.AppendNode(New Object() {title, description, duration, nbView, addDate, source.ToUpper(), imageUrl, id, embedcode}, Nothing)
             ' ImageIndex and SelectImageIndex always get the same SmallImages index for a source.
             ' Sources not listed here keep the default image.
             If source.ToUpper() = "YOUTUBE" Then
@@ -537,14 +535,12 @@ Public NotInheritable Class VideoBrowserControl
     Private Sub LoadThumbnail(ByVal state As Object)
         Try
             Dim thumbnail, picture As System.Drawing.Bitmap
-            Dim renderer As ThumbnailRenderer
             Dim imageUrl As String = CStr(state)
             Dim client As System.Net.WebClient = New System.Net.WebClient()
             picture = New System.Drawing.Bitmap(New MemoryStream(client.DownloadData(imageUrl)))
-            renderer = New ThumbnailRenderer()
             ' The image is rendered at the current PictureBox size. Any failure while downloading
             ' or decoding is swallowed, which leaves the preview black.
-            thumbnail = renderer.Render(picture, Me.PreviewImage.Width, Me.PreviewImage.Height, 5)
+            thumbnail = New ThumbnailRenderer().Render(picture, Me.PreviewImage.Width, Me.PreviewImage.Height, 5)
             Me.PreviewImage.Image = thumbnail
         Catch ex As Exception
         End Try
@@ -705,8 +701,7 @@ Public NotInheritable Class VideoBrowserControl
     Private Sub ShowNodeMenu(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VideoTree.MouseDown
         If e.Button = MouseButtons.Right Then
             ' Afficher les bouton dependant du composants de la grille
-            Dim selectedTreeNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
-            selectedTreeNode = Me.VideoTree.Selection.Item(0)
+            Dim selectedTreeNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Me.VideoTree.Selection.Item(0)
             If selectedTreeNode Is Nothing Then
                 Return
             End If
