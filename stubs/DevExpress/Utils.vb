@@ -171,8 +171,7 @@ Namespace DevExpress.Utils.Menu
                 Dim menuItem As New ToolStripMenuItem(item.Caption, item.Image)
                 Dim checkItem = TryCast(item, DXMenuCheckItem)
                 menuItem.Checked = checkItem IsNot Nothing AndAlso checkItem.Checked
-                Dim clicked = item
-                AddHandler menuItem.Click, Sub(sender, e) clicked.PerformClick()
+                AddHandler menuItem.Click, Sub(sender, e) item.PerformClick()
                 strip.Items.Add(menuItem)
             Next
             strip.Show(control, location)

@@ -105,9 +105,6 @@ Namespace DevExpress.XtraBars
         Inherits Component
         Implements ISupportInitialize
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub

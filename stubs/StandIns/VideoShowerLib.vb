@@ -11,17 +11,13 @@ Namespace VideoShowerLib
     Public Class videoClass
         Implements video
 
-        Private _handle As Integer
-
         Public Sub initSDL(ByVal handle As Integer) Implements video.initSDL
-            _handle = handle
         End Sub
 
         Public Sub blankScreen() Implements video.blankScreen
         End Sub
 
         Public Sub unLoad() Implements video.unLoad
-            _handle = 0
         End Sub
 
     End Class
