@@ -99,7 +99,7 @@ lnkdelete:
             Next
 
 
-            ' When more than one conversion is allowed or running, VideoConfig.IsEnabled is forced
+            ' When more than one conversion is allowed or running, VideoConfig.OpenFolderWhenDone is forced
             ' off and its checkbox is locked. The checkbox is unlocked only when both counts are
             ' at most 1, and then it shows the stored value unchanged.
             If Utilities.MaxConversions > 1 Then

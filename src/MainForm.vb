@@ -24,7 +24,7 @@ Public Class MainForm
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _instance = Me
         getParameters()
-        Utilities.IsEnabled = StorageHelper.ReadIniString("VERSION", "EXTRACTAUDIO", "1") <> "0"
+        Utilities.AnimationsEnabled = StorageHelper.ReadIniString("VERSION", "EXTRACTAUDIO", "1") <> "0"
         VideoConfig.Player = New DownloadControl
         VideoConfig.Options = New VideoBrowserControl
         VideoConfig.Playlist = New PlayQueue

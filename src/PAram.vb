@@ -54,7 +54,7 @@ Public Class PAram
 
         proxyName.Text = Utilities.ProxyAddress
         proxyUser.Text = Utilities.ProxyCredentials
-        enableAnimations.Checked = Utilities.IsEnabled
+        enableAnimations.Checked = Utilities.AnimationsEnabled
 
         ' translation
         cbInformation.Text = IniSettings.ConfigValue118
@@ -136,8 +136,8 @@ Public Class PAram
     End Sub
 
     Private Sub enableAnimations_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enableAnimations.CheckedChanged
-        Utilities.IsEnabled = enableAnimations.Checked
-        If (Utilities.IsEnabled = True) Then
+        Utilities.AnimationsEnabled = enableAnimations.Checked
+        If (Utilities.AnimationsEnabled = True) Then
             ' Saved as "1"/"0", not the "true"/"false" used for CHECKPSYCHO.
             StorageHelper.GetIniValue("VERSION", "EXTRACTAUDIO", "1")
         Else

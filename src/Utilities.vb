@@ -32,7 +32,7 @@ Friend Module Utilities
 
     Public RetryCount As Integer = 2
     Public MaxConversions As Integer = 1
-    Public IsEnabled As Boolean = True
+    Public AnimationsEnabled As Boolean = True
 
     ''' <summary>
     ''' Expected as "host:port". A value that does not split on ":" into exactly two parts leaves

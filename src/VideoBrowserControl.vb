@@ -612,7 +612,7 @@ Public NotInheritable Class VideoBrowserControl
 
             ' The width and height are copied from Panel2 before undocking, because Left can only
             ' be moved while Dock is None. The timer re-docks it to Fill when the slide ends.
-            If Utilities.IsEnabled Then
+            If Utilities.AnimationsEnabled Then
                 Me.StartPop = True
                 Me.DetailSplitter.Width = Me.MainSplitter.Panel2.Width
                 Me.DetailSplitter.Height = Me.MainSplitter.Panel2.Height
